@@ -1,0 +1,496 @@
+Imports System.Web
+Imports System.Drawing.Printing
+Imports System.IO
+Imports System.Text
+Imports AppBasic.apphealth
+Imports RTFStand
+Imports System.Resources
+Imports WinOnly.RTBFuncs
+Imports WinOnly.DebugHand
+Imports ProbHand.BugFuncs
+
+
+Partial Friend Class PadForm
+    Inherits Form
+
+    ''' <summary>
+    ''' Routes a toolbar click by band and then by the button's Tag string, so a Tag must match its
+    ''' Case text exactly or the click does nothing. The toolbar state is refreshed after every
+    ''' click, matched or not.
+    ''' </summary>
+    Private Sub DispatchToolBarButton(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs, ByVal bandIndex As Integer) Handles ToolCoolbar.ButtonClick
+        AddDebugComment("frmPad.ToolBar1_ButtonClick " & e.Button.Tag)
+        Select Case bandIndex
+
+            Case 0
+                Select Case e.Button.Tag
+                    Case "Print"
+                        OnFilePrintClick(Nothing, Nothing)
+                    Case "New Root"
+                        AddNewRootBranch("")
+                    Case "New Sub Branch"
+                        AddBranch("")
+                    Case "Cut"
+                        CutSelection(Nothing, Nothing)
+                    Case "Copy"
+                        CopySelection(Nothing, Nothing)
+                    Case "Paste"
+                        PasteSelection(Nothing, Nothing)
+                    Case "Undo"
+                        UndoEdit(Nothing, Nothing)
+                    Case "Redo"
+                        RedoEdit(Nothing, Nothing)
+                    Case "Spelling"
+                        OnSpellingClick(Nothing, Nothing)
+                    Case "Insert Graphic"
+                        InsertGraphic(Nothing, Nothing)
+                    Case "Page Colour"
+                        ChangePageColour(Nothing, Nothing)
+                    Case "Rapid Entry"
+                        DoRapidEntry("")
+                End Select
+
+            Case 1
+                Select Case e.Button.Tag
+                    Case "Branch Properties"
+                        ShowBranchProperties(Nothing, Nothing)
+                    Case "Move Up"
+                        OnMoveBranchDownClick(Nothing, Nothing)
+                    Case "Move Down"
+                        OnMoveBranchUpClick(Nothing, Nothing)
+                    Case "Move Top"
+                        OnMoveTopicToTopClick(Nothing, Nothing)
+                    Case "Move Bottom"
+                        OnMoveTopicToBottomClick(Nothing, Nothing)
+                    Case "Expand"
+                        ExpandAllBranches(Nothing, Nothing)
+                    Case "Collapse"
+                        CollapseAllBranches(Nothing, Nothing)
+                End Select
+
+            Case 2
+                Select Case e.Button.Tag
+                    Case "Font Bold"
+                        ApplyFontStyle(FontStyle.Bold, Nothing, 0)
+                    Case "Font Italics"
+                        ApplyFontStyle(FontStyle.Italic, Nothing, 0)
+                    Case "Font Underlined"
+                        ApplyFontStyle(FontStyle.Underline, Nothing, 0)
+                    Case "Font Colour"
+                        With ColorPickerDialog
+                            .Color = Editor.SelectionColor
+                            .ShowDialog()
+                            Editor.SelectionColor = .Color
+                        End With
+                    Case "Highlight"
+                        SelectionBackColor(NoteEditor, _highlightColor, CHARFORMATRANGE.SCF_SELECTION, Editor)
+                    Case "Align Left"
+                        Editor.SelectionAlignment = HorizontalAlignment.Left
+                        Editor.Focus()
+                    Case "Align Centre"
+                        Editor.SelectionAlignment = HorizontalAlignment.Center
+                        Editor.Focus()
+                    Case "Align Right"
+                        Editor.SelectionAlignment = HorizontalAlignment.Right
+                        Editor.Focus()
+                    Case "Font style"
+                        OnRtfFontClick(Nothing, Nothing)
+                    Case "Bullets"
+                        ToggleBullets(Nothing, Nothing)
+                    Case "Word Wrap"
+                        ToggleWordWrap(Nothing, Nothing)
+                End Select
+
+            Case 3
+                Select Case e.Button.Tag
+
+                    ' Band 3, button 5 is one button that acts as both Search and Cancel.
+                    ' PerformSearch switches its Tag to "CancelSearch" while a search runs, and
+                    ' this branch switches it back.
+                    Case "CancelSearch"
+                        Me.ToolCoolbar.Bands(3).Buttons(5).Tag = "Search"
+                        ' PerformSearch sets this to 2 once both searches return. Here cancel sets
+                        ' it to 1.
+                        gintThreadEnd = 1
+                        LanguageComboBox.Enabled = True
+                    Case "Search"
+                        PerformSearch()
+                End Select
+
+        End Select
+        UpdateToolbarState()
+    End Sub
+    ''' <summary>
+    ''' Stops before changing any UI if the search box rejects the click.
+    ''' </summary>
+    Private Sub PerformSearch()
+        If _searchBox.ButtonClick(LanguageComboBox) = False Then Exit Sub
+
+        ' The caption is saved here so it can be restored after the button has shown the Cancel
+        ' text.
+        Dim strText As String = Me.ToolCoolbar.Bands(3).Buttons(5).Text
+        Me.ToolCoolbar.Bands(3).Buttons(5).Text = StandTextResources.GetString("StandText_Cancel")
+        Me.ToolCoolbar.Bands(3).Buttons(5).Tag = "CancelSearch"
+        ' The query box is disabled so the search text cannot change while a search runs.
+        LanguageComboBox.Enabled = False
+        Busy(Me, True)
+
+        Dim oFinding As New Finding
+        Dim oFindResults As New FindResults
+
+        ' get Title searches and content searches
+        oFinding.TitleSearch(oFindResults.TreeView1, LanguageComboBox.Text)
+        oFinding.DetailsSearch(oFindResults.TreeView1, Me.ProgressIndicator, LanguageComboBox.Text)
+
+        gintThreadEnd = 2
+
+        Busy(Me, False)
+
+        oFindResults.Owner = Me
+        oFindResults.aut = Me.TreeView1
+        ' Pending window messages are handled so the form repaints before the modal results dialog
+        ' opens.
+        Application.DoEvents()
+        oFindResults.ShowDialog()
+
+        ' A non-empty value means a result was chosen. The main tree is then moved to that topic
+        ' and the topic is loaded.
+        If oFindResults.aur <> "" Then
+            _viewMode = PadLayout.Normal
+            HelpLinks.ud(oFindResults.aur, Me.TreeView1, PadLayout.Normal)
+            ' This reads the node that the call above selected. It must come after that call.
+            _selectedTopicCode = Me.TreeView1.SelectedNode.Tag
+            Dim strDocument, strDocumentPath As String
+            Dim bolDocumentOption As Boolean
+            Me.NodePath = HelpLinks.ud(HelpLinks.bkv(_selectedTopicCode), Me.Editor, Me.BrowserHost, Me, strDocument, bolDocumentOption, strDocumentPath, -1)
+            ' The note was just loaded, so there are no unsaved edits.
+            _isDirty = False
+            If strDocument <> "" Then
+                ' The file path is kept only when one was returned. An empty path leaves the
+                ' previous value.
+                If strDocumentPath <> "" Then _currentFilePath = strDocumentPath
+                AppShutdown.ci(strDocument, Me.BrowserHost, bolDocumentOption)
+                _viewMode = PadLayout.Normal
+            End If
+        End If
+
+        oFindResults = Nothing
+
+        Me.ToolCoolbar.Bands(3).Buttons(5).Text = strText
+        LanguageComboBox.Enabled = True
+
+
+    End Sub
+    ''' <summary>
+    ''' The menu item's Checked flag is the source of truth. The band's visibility copies it, and
+    ''' the same applies to bands 1 to 3 below.
+    ''' </summary>
+    Private Sub ToggleBand0Visible(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertImageMenuItem.Click
+        Me.InsertImageMenuItem.Checked = Not Me.InsertImageMenuItem.Checked
+        Me.ToolCoolbar.Bands(0).Visible = Me.InsertImageMenuItem.Checked
+        Me.ToolCoolbar.Invalidate()
+    End Sub
+
+    Private Sub ToggleBand1Visible(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertTableMenuItem.Click
+        Me.InsertTableMenuItem.Checked = Not Me.InsertTableMenuItem.Checked
+        Me.ToolCoolbar.Bands(1).Visible = Me.InsertTableMenuItem.Checked
+        Me.ToolCoolbar.Invalidate()
+    End Sub
+
+    Private Sub ToggleBand2Visible(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertLinkMenuItem.Click
+        Me.InsertLinkMenuItem.Checked = Not Me.InsertLinkMenuItem.Checked
+        Me.ToolCoolbar.Bands(2).Visible = Me.InsertLinkMenuItem.Checked
+        Me.ToolCoolbar.Invalidate()
+    End Sub
+
+    Private Sub ToggleBand3Visible(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertHorizontalRuleMenuItem.Click
+        Me.InsertHorizontalRuleMenuItem.Checked = Not Me.InsertHorizontalRuleMenuItem.Checked
+        Me.ToolCoolbar.Bands(3).Visible = Me.InsertHorizontalRuleMenuItem.Checked
+
+        Me.ToolCoolbar.Invalidate()
+    End Sub
+    Private Sub ResetBandLayout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles aka.Click
+        Me.ToolCoolbar.ResetBandPositions()
+        Me.ToolCoolbar.Invalidate()
+    End Sub
+    ''' <summary>
+    ''' Formatting items are enabled only when the editor is visible and the pad is in Normal
+    ''' layout. The same rule is used for the Insert and View menus.
+    ''' </summary>
+    Private Sub UpdateEditCommands(ByVal sender As Object, ByVal e As System.EventArgs) Handles akv.Popup
+        Dim bln As Boolean = True
+        Dim bln1 As Boolean
+        If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then bln1 = True Else bln1 = False
+        Me.FormatFont.Enabled = bln1
+        Me.FormatBackground.Enabled = bln1
+        Me.FormatChangeCase.Enabled = bln1
+        Me.FormatChangeCaseUpper.Enabled = bln1
+        Me.FormatChangeCaseLower.Enabled = bln1
+        Me.FormatChangeCaseProper.Enabled = bln1
+    End Sub
+    Private Sub UpdateFormatCommands(ByVal sender As Object, ByVal e As System.EventArgs) Handles akq.Popup
+        Dim bln As Boolean = True
+        Dim bln1 As Boolean
+        If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then bln1 = True Else bln1 = False
+
+        Me.InsertDateTime.Enabled = bln1
+        Me.InsertSymbol.Enabled = bln1
+        Me.InsertBullets.Enabled = bln1
+        Me.InsertGraphics.Enabled = bln1
+        Me.InsertLinkToFile.Enabled = bln1
+        Me.InsertHyperlink.Enabled = bln1
+        Me.InsertQuickLink.Enabled = bln1
+    End Sub
+    Private Sub UpdateViewMenu(ByVal sender As Object, ByVal e As System.EventArgs) Handles apj.Popup
+        Dim bln As Boolean = True
+        ' CloseMenuItem carries the word-wrap check state. Its click is handled by ToggleWordWrap.
+        Me.CloseMenuItem.Checked = _documentWordWrap
+        Me.ViewAlwaysOnTop.Checked = Me._alwaysOnTop
+
+        Dim bln1 As Boolean
+        If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then bln1 = True Else bln1 = False
+        Me.CloseMenuItem.Enabled = bln1
+    End Sub
+    ''' <summary>
+    ''' This is also called from the toolbar, which does not use the menu's enabled state, so the
+    ''' same visibility and layout check is repeated here.
+    ''' </summary>
+    Private Sub ToggleWordWrap(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseMenuItem.Click
+        Dim bln As Boolean = True
+        If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then
+            If _documentWordWrap = bln Then _documentWordWrap = False Else _documentWordWrap = True
+            SetWordWrap(Me.Editor, _documentWordWrap)
+        End If
+    End Sub
+    Private Sub ToggleAlwaysOnTop(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewAlwaysOnTop.Click
+        _alwaysOnTop = Not _alwaysOnTop
+        WinOnly.WinOnly.AlwaysOnTop(Me, _alwaysOnTop)
+    End Sub
+
+    Private Sub InsertDateAndTime(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertDateTime.Click
+        Application.DoEvents()
+        Dim oDateTime As New RTFStand.DateAndTime
+        oDateTime.Owner = Me
+        oDateTime.ShowDialog()
+        If oDateTime.ReturnDate <> "" Then Me.Editor.SelectedText = oDateTime.ReturnDate
+    End Sub
+
+    Private Sub InsertSymbol2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertSymbol.Click
+        Application.DoEvents()
+        Dim oSymbol As New RTFStand.Symbol
+        oSymbol.Owner = Me
+        oSymbol.ShowDialog()
+        If oSymbol.ReturnChar <> "" Then
+            ' The symbol's font is set before the character is inserted so the character takes
+            ' that font. It keeps the current size, and the style is forced to Regular.
+            Me.Editor.SelectionFont = New Font(oSymbol.ReturnFont, Me.Editor.SelectionFont.Size, FontStyle.Regular)
+            Me.Editor.SelectedText = oSymbol.ReturnChar
+        End If
+    End Sub
+
+    Private Sub ToggleBullets(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertBullets.Click
+        Dim bln As Boolean = True
+        If Me.Editor.SelectionBullet = bln Then Me.Editor.SelectionBullet = False Else Me.Editor.SelectionBullet = True
+    End Sub
+    Private Sub InsertGraphic(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertGraphics.Click
+        AddDebugComment("frmPad.mnuInsertGraphics_Click")
+
+        Application.DoEvents()
+        Dim strFileName As String
+        With New OpenFileDialog
+            .Filter = LangText.GetString("Pad_GraphicFilter")
+            .ShowDialog()
+            strFileName = .FileName
+        End With
+
+        ' An empty file name means the dialog was cancelled.
+        If strFileName = "" Then Exit Sub
+
+        Try
+
+            ' The busy cursor is cleared on both the success path and the failure path.
+            Me.SetBusyCursor(Me, True)
+            Dim filStream As New FileStream(strFileName, FileMode.Open, FileAccess.Read)
+            Dim PicToPaste As New Bitmap(filStream)
+            filStream.Close()
+            Me.Editor.InsertImage(PicToPaste, Me.ProgressIndicator)
+            Me.SetBusyCursor(Me, False)
+        Catch
+            Me.SetBusyCursor(Me, False)
+            ' Any failure while opening, decoding or inserting the picture ends here. "[CR2]" in
+            ' the resource text becomes a blank line.
+            MessageBox.Show(LangText.GetString("Pad_ImageError").Replace("[CR2]", System.Environment.NewLine & System.Environment.NewLine), AppCaption.ut(""), MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+
+        UpdateToolbarState()
+    End Sub
+
+    Private Sub InsertLinkToFile2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertLinkToFile.Click
+        Application.DoEvents()
+        Dim oLinkToFile As New RTFStand.LinkToFile
+        oLinkToFile.Owner = Me
+        oLinkToFile.ShowDialog()
+        If oLinkToFile.ReturnFile <> "" Then Me.Editor.SelectedText = oLinkToFile.ReturnFile
+    End Sub
+
+    Private Sub InsertUrlLink(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertHyperlink.Click
+        Application.DoEvents()
+        Dim oInsertURL As New RTFStand.InsertUrl
+        oInsertURL.Owner = Me
+        oInsertURL.ShowDialog()
+        If oInsertURL.ReturnURL <> "" Then Me.Editor.SelectedText = oInsertURL.ReturnURL
+    End Sub
+
+    Private Sub InsertTextItem(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertQuickLink.Click
+        Application.DoEvents()
+        Dim oInsertText As New InsertTextDialog
+        oInsertText.Owner = Me
+        oInsertText.ShowDialog()
+        If oInsertText.ath <> "" Then Me.Editor.SelectedText = oInsertText.ath
+    End Sub
+
+    Private Sub OpenFontStyle(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormatFont.Click
+        OnRtfFontClick(Nothing, Nothing)
+    End Sub
+
+    Private Sub ChangePageColour(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormatBackground.Click
+        Application.DoEvents()
+        Dim ColorStartBackColor As Color
+        With ColorPickerDialog
+            ColorStartBackColor = Me.Editor.BackColor
+            .Color = Me.Editor.BackColor
+            Application.DoEvents()
+            .ShowDialog()
+            Me.Editor.BackColor = .Color
+            ' The note is marked dirty only when the colour differs from the colour before the
+            ' dialog opened.
+            If .Color <> ColorStartBackColor Then
+                Me._isDirty = True
+            End If
+        End With
+    End Sub
+    Private Sub ApplyUpperCase(ByVal sender As Object, ByVal e As System.EventArgs) Handles FormatChangeCaseUpper.Click
+        Application.DoEvents()
+        GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.Uppercase, NoteEditor)
+    End Sub
+
+    Private Sub ApplyLowerCase(ByVal sender As Object, ByVal e As System.EventArgs) Handles FormatChangeCaseLower.Click
+        Application.DoEvents()
+        GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.Lowercase, NoteEditor)
+    End Sub
+
+    Private Sub ApplyTitleCase(ByVal sender As Object, ByVal e As System.EventArgs) Handles FormatChangeCaseProper.Click
+        Application.DoEvents()
+        GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.Capitalise, NoteEditor)
+    End Sub
+
+    Private Sub ApplySentenceCase(ByVal sender As Object, ByVal e As System.EventArgs) Handles apc.Click
+        Application.DoEvents()
+        GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.SentenceCase, NoteEditor)
+    End Sub
+
+    Private Sub ExportText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles api.Click
+        AddDebugComment("frmPad.mnuFileExportTXT_Click")
+
+        ' The current note is saved first so the export includes the latest edits.
+        SaveCurrentRtf()
+        Application.DoEvents()
+        Dim oSelectivePrint As New SelectivePrint
+        oSelectivePrint.ahq = SelectivePrint.h.PrintCurrentSection
+        oSelectivePrint.ahk = SelectivePrint.g.Export
+        oSelectivePrint.Owner = Me
+        oSelectivePrint.ShowDialog()
+    End Sub
+
+    Private Sub ImportText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles apo.Click
+        AddDebugComment("frmPad.mnuFileImportTXT_Click")
+
+        Me.SetBusyCursor(Me, True)
+        ' The selected node's path is passed along, so a node must be selected.
+        GeneralRTFUI.LoadFileToRtb(RichTextBoxStreamType.PlainText, Me.Editor, AppCaption.ut(""), Me.StatusBarControl, TreeView1.SelectedNode.FullPath)
+        Me.SetBusyCursor(Me, False)
+    End Sub
+
+
+    Private Sub SearchKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles LanguageComboBox.KeyDown
+        ' The placeholder text is cleared on the first key press so it is never searched as a
+        ' query.
+        If LanguageComboBox.Text = _searchBox.DefaultText Then LanguageComboBox.Text = ""
+
+        If e.KeyCode = Keys.Enter Then PerformSearch()
+    End Sub
+
+    Private Sub RefreshLayout(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        Me.Invalidate()
+        ' A read-only pad skips the toolbar repaint, and only the form is invalidated.
+        If _isReadOnly Then Exit Sub
+        Me.ToolCoolbar.Invalidate()
+        Me.ToolCoolbar.Bands(0).Invalidate()
+        Me.ToolCoolbar.Bands(1).Invalidate()
+        Me.ToolCoolbar.Bands(2).Invalidate()
+        Me.ToolCoolbar.Bands(3).Invalidate()
+    End Sub
+
+    Private Sub TreeKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TreeView1.KeyDown
+        ' Enter loads the node only while a file is being viewed and refresh is not suppressed.
+        If e.KeyCode = Keys.Enter AndAlso (_viewMode = PadLayout.ViewingFile And Not _suppressRefresh) Then
+            Me.SetBusyCursor(Me, True)
+            Try
+                _selectedTopicCode = TreeView1.SelectedNode.Tag
+                ' The key is marked handled so the tree does not also act on Enter.
+                e.Handled = True
+                LoadSelectedNode()
+            Catch
+            End Try
+            ' The busy cursor is reset even when loading fails, because the empty Catch above
+            ' swallows any error.
+            Me.SetBusyCursor(Me, False)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Loads the topic in _selectedTopicCode into the editor or the browser host. Afterwards the
+    ''' editor is editable and the pad is in Normal layout.
+    ''' </summary>
+    Private Sub LoadSelectedNode()
+        Dim bolDocumentOption As Boolean
+        Dim strDocumentPath, strDocument As String
+        Me.NodePath = HelpLinks.ud(HelpLinks.bkv(_selectedTopicCode), Me.Editor, Me.BrowserHost, Me, strDocument, bolDocumentOption, strDocumentPath, -1)
+        _isDirty = False
+        If strDocument <> "" Then
+            ' The file path is kept only when one was returned. An empty path leaves the previous
+            ' value.
+            If strDocumentPath <> "" Then _currentFilePath = strDocumentPath
+            AppShutdown.ci(strDocument, Me.BrowserHost, bolDocumentOption)
+        End If
+        With Me.Editor
+            .ReadOnly = False
+            ' The form's word-wrap setting is applied again to the loaded note.
+            SetWordWrap(Me.Editor, _documentWordWrap)
+            .ScrollBars = RichTextBoxScrollBars.Both
+        End With
+        ' If the status text cannot be built, for example when no node is selected, it is skipped
+        ' and loading still finishes.
+        Try
+            Me.StatusBarControl.Panels(0).Text = LangText.GetString("Pad_Viewing") & " - " & TreeView1.SelectedNode.FullPath
+        Catch
+        End Try
+        _viewMode = PadLayout.Normal
+    End Sub
+
+    ''' <summary>
+    ''' Layout modes. The menu and toolbar handlers above act on the editor only in Normal.
+    ''' </summary>
+    Friend Enum PadLayout As Integer
+        Normal = 0
+        Searching = 1
+        ViewingFile = 2
+        Busy = 3
+    End Enum
+    Friend Enum FontToolbarButton As Integer
+        Text2 = 0
+        Image = 1
+        Font = 2
+        Link = 3
+    End Enum
+End Class

@@ -1,0 +1,687 @@
+Imports RTFStand
+Imports AppBasic
+Imports IPTemplates
+Imports WinOnly
+Imports IPIconsPack
+Imports AppBasic.strman
+Imports AppBasic.apphealth
+Imports RTFStand.GeneralRTFUI
+
+Partial Friend Class PadForm
+
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Doubles single quotes so a value can sit inside a quoted SQL literal. For example, it's
+    ''' becomes it''s. A null value gives an empty string.
+    ''' </summary>
+    Private Shared Function SqlText(ByVal value As Object) As String
+        Return Convert.ToString(value).Replace("'", "''")
+    End Function
+#Region " Menu event handler "
+    'For the file maintenance screen
+    Private Sub ShowBranchProperties(ByVal sender As Object, ByVal e As System.EventArgs) Handles ano.Click
+        ProbHand.BugFuncs.AddDebugComment("frmPad.mnuItemProperties_Click")
+        Dim x As String
+        Dim frmProps As branchprops
+
+        Try
+            ' Reading Tag with no node selected throws. That is caught and treated as nothing to
+            ' show.
+            x = TreeView1.SelectedNode.Tag
+        Catch
+            'do nothing, it handled the error
+            Exit Sub
+        End Try
+
+        'Refresh the Properties form
+        frmProps = New branchprops(_iconResource.ilTreeIcons)
+        ' The topic code is captured in x before the dialog, so the same topic can be reselected
+        ' after the tree is reloaded.
+        frmProps.axh = TreeView1.SelectedNode.Tag
+        frmProps.axk = TreeView1.SelectedNode.Text
+        frmProps.axn = TreeView1.SelectedNode.ImageIndex
+        frmProps.Owner = Me
+        Application.DoEvents()
+        frmProps.ShowDialog()
+        Application.DoEvents()
+
+        If frmProps.DialogResult = Windows.Forms.DialogResult.OK Then
+            'This screen has to show all of the Branches - even those children that are hidden.
+            SetBusyCursor(Me, True)
+            _suppressRefresh = True
+            HelpLinks.ud(TreeView1, _topicRecords, False, gstrSortOrder)
+            _suppressRefresh = False
+            SetBusyCursor(Me, False)
+
+            'Now that we have the full tree back up, reselect the node after the modification
+            HelpLinks.ud(x, TreeView1, _viewMode)  'uses the topic code to select the node
+            TreeView1.SelectedNode.Expand()
+        End If
+    End Sub
+    Private Sub RefreshTree(ByVal sender As Object, ByVal e As System.EventArgs) Handles ant.Click
+        ProbHand.BugFuncs.AddDebugComment("frmPad.mnuToolsRefresh_Click")
+
+        SetBusyCursor(Me, True)
+
+        'this event handler will clear, and refresh the treeview
+        SaveCurrentRtf()
+
+        ' Clearing the selection first stops the old node from staying selected across the reload.
+        TreeView1.SelectedNode = Nothing
+
+        'This functionality was put in a global for re-usability
+        HelpLinks.ud(TreeView1, _topicRecords, False, gstrSortOrder)
+        ' An empty value in the first record means the database holds no topics.
+        If _topicRecords(0).Value <> "" Then
+            TreeView1.SelectedNode = TreeView1.Nodes(0)
+            _selectedTopicCode = TreeView1.SelectedNode.Tag
+        Else
+            'there is an empty tree
+            _selectedTopicCode = ""
+            NodePath = ""
+        End If
+        SetBusyCursor(Me, False)
+    End Sub
+    Private Sub CopyBranchHere(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem35.Click
+        ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDCopyBranchHere_Click")
+        Dim y As Long
+        Dim newNode As New TreeNode
+        'check that we have targets
+        If DropTargetNode Is Nothing Then
+            Exit Sub
+        Else
+            ' Dropping a node on itself is ignored.
+            If Not DropTargetNode.Equals(DraggedNode) Then
+                SetBusyCursor(Me, True)
+                'first we add the child to the selected node - $ newNode
+                glngLastTopicNum = HelpLinks.blb() + 1
+                'new branch parent = selected branch
+                'new branch level = parent level +1
+                _newTopicCode = HelpLinks.ud() & "T" & strman.FormatNumberGet(glngLastTopicNum, "0000000")
+                _parentTopicCode = DropTargetNode.Tag
+                'now add the new rows
+                newNode.Text = DraggedNode.Text
+                newNode.Tag = _newTopicCode
+                newNode.ImageIndex = DraggedNode.ImageIndex
+                newNode.SelectedImageIndex = DraggedNode.SelectedImageIndex
+                DropTargetNode.Nodes.Add(newNode)
+                DropTargetNode.Expand()
+                '**********************************************************************
+                y = HelpLinks.ud(DropTargetNode) + 1
+                ' Writes the database row after the tree node is added. The new node carries the
+                ' new code, not the dragged node's tag.
+                HelpLinks.ud(y, DraggedNode.Text, _newTopicCode, _parentTopicCode, DraggedNode.Tag, DraggedNode.ImageIndex, "", NodePath, 0, "Default")
+                SetBusyCursor(Me, False)
+            End If
+        End If
+    End Sub
+    Private Sub LinkBranchHere(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem36.Click
+        ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDLinkBranchHere_Click")
+        Dim dbTopicPaste As New ADODB.Connection
+        Dim strSQLq As String
+        Dim y As Long
+        Dim newNode As New TreeNode
+        'check that we have targets
+        If DropTargetNode Is Nothing Then
+            Exit Sub
+        Else
+            If Not DropTargetNode.Equals(DraggedNode) Then
+                SetBusyCursor(Me, True)
+                _suppressRefresh = True
+                '******************************************************************************************
+                dbTopicPaste = New ADODB.Connection
+                dbTopicPaste.Open(gstrConnectionString)
+
+                'first we add the child to the selected node - $ newNode
+                glngLastTopicNum = HelpLinks.blb() + 1
+                'new branch parent = selected branch
+                'new branch level = parent level +1
+                _parentTopicCode = DropTargetNode.Tag
+                ' The new row's [Level] is one more than the value returned for the drop target.
+                y = HelpLinks.ud(DropTargetNode) + 1
+                TopicSuffix = HelpLinks.bkv(DraggedNode.Tag)
+                ' The new code keeps the dragged topic's suffix and takes a new prefix.
+                _newTopicCode = HelpLinks.ud() & TopicSuffix
+                newNode.Text = DraggedNode.Text
+                newNode.Tag = _newTopicCode
+                DropTargetNode.Nodes.Add(newNode)
+                DropTargetNode.Expand()
+
+                '**********************************************************************
+                '***** now we start with the INSERT INTO ... SELECT FROM style of queries
+                '**********************************************************************
+                strSQLq = "INSERT INTO Topics ( [Level], Title, TopicCode, ParentTopicCode, SeqNum, InUse, ImgIdx ) " _
+                    & "SELECT " & y & " AS Expr1, Title, '" & SqlText(_newTopicCode) & "' AS Expr3, '" _
+                    & SqlText(_parentTopicCode) & "' AS Expr4, SeqNum, InUse, ImgIdx FROM Topics WHERE TopicCode='" & SqlText(DraggedNode.Tag) & "';"
+
+                dbTopicPaste.Execute(strSQLq)
+
+                dbTopicPaste.Close()
+                _suppressRefresh = False
+                SetBusyCursor(Me, False)
+            End If
+        End If
+    End Sub
+    Private Sub DeleteBranches(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem37.Click
+        ProbHand.BugFuncs.AddDebugComment("frmPad.mnuItemDeleteBranches_Click")
+        Dim iNumOfBranchesToDelete As Integer
+        Dim iCounter As Integer
+        Dim strSQLq As String
+        Dim dbCon As New ADODB.Connection
+        Dim TstObj As TreeNode
+        Dim tstArray() As TreeNode
+
+        'check for the trivial case...that no nodes are selected
+        If TreeView1.SelectedNode Is Nothing Then
+            System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_MustSelectABranch"), AppCaption.ut(""), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
+            Exit Sub
+        End If
+
+        'may not always want to allow this
+        If TreeView1.SelectedNode.GetNodeCount(True) = 0 Then
+            System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_MustUseDelBranch"), AppCaption.ut(""), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
+            Exit Sub
+        End If
+        If System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_ConfirmDelBranches"), AppCaption.ut(""), Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question) <> System.Windows.Forms.DialogResult.Yes Then
+            Exit Sub
+        End If
+
+        SetBusyCursor(Me, True)
+        _suppressRefresh = True
+        '******************************************************************************************
+        dbCon = New ADODB.Connection
+        dbCon.Open(gstrConnectionString)
+
+        '***************************************************************************************
+        iCounter = -1
+        'choose the selected node
+        'and let the user know how many branches will be deleted
+        iNumOfBranchesToDelete = TreeView1.SelectedNode.GetNodeCount(True)
+        ' One step per collected descendant. The selected node itself adds no step.
+        ProgressIndicator.Maximum = iNumOfBranchesToDelete
+        ProgressIndicator.Minimum = 0
+        ProgressIndicator.Value = 0
+        ' ReDim gives indexes 0 to the descendant count, one slot more than needed. iCounter
+        ' starts at -1 and goes into the call below.
+        ReDim tstArray(iNumOfBranchesToDelete)
+        'get array of trees that will be deleted
+        HelpLinks.ud(TreeView1.SelectedNode.Nodes(0), tstArray, iCounter, False)
+
+        'first delete the selected node
+        strSQLq = "Delete * from Topics where TopicCode = '" & SqlText(TreeView1.SelectedNode.Tag) & "';"
+        dbCon.Execute(strSQLq)
+        iNumOfBranchesToDelete = HelpLinks.bky(TreeView1.SelectedNode.Tag)
+        If iNumOfBranchesToDelete = 1 Then
+            ' TopicDetail is keyed by the value derived from the tag, not by the tag itself. It is
+            ' removed only when the call above returns 1.
+            strSQLq = "Delete * from TopicDetail where TopicCode = '" & SqlText(HelpLinks.bkv(TreeView1.SelectedNode.Tag)) & "';"
+            dbCon.Execute(strSQLq)
+        End If
+        ' Trims the array to indexes 0..iCounter. If iCounter is still -1, the array is empty and
+        ' the loop does nothing.
+        ReDim Preserve tstArray(iCounter)
+        For Each TstObj In tstArray
+            strSQLq = "Delete * from Topics where TopicCode = '" & SqlText(TstObj.Tag) & "';"
+            dbCon.Execute(strSQLq)
+            iNumOfBranchesToDelete = HelpLinks.bky(TstObj.Tag)
+            If iNumOfBranchesToDelete = 1 Then
+                strSQLq = "Delete * from TopicDetail where TopicCode = '" & SqlText(HelpLinks.bkv(TstObj.Tag)) & "';"
+                dbCon.Execute(strSQLq)
+            End If
+            ProgressIndicator.Increment(1)
+        Next
+        'and close the database connection
+        dbCon.Close()
+
+        strman.Sleep(1) 'ensure no race condition
+        HelpLinks.ud(TreeView1, _topicRecords, False, gstrSortOrder)
+        _suppressRefresh = False
+        ' An empty first record means the whole tree is gone, so the startup document is shown
+        ' instead of selecting a node.
+        If _topicRecords(0).Value = "" Then
+            'at this point we have a new tree so lets put the initial node letters in there
+            ShowStartupDocument(Nothing, Nothing)
+        Else
+            TreeView1.SelectedNode = TreeView1.Nodes(0)
+        End If
+        ProgressIndicator.Value = 0
+        SetBusyCursor(Me, False)
+        '******************************************************************************************
+    End Sub
+#End Region
+#Region " Event handler procedures "
+    Private Sub HandleLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles Editor.LinkClicked
+        ProbHand.BugFuncs.AddDebugComment("frmPad.RichTextBox1_LinkClicked")
+        Const coshttp As String = "http://"
+        Dim strMsg As String = (coshttp & _baseHost & ":").ToUpper()
+        If InStrGet(e.LinkText.ToUpper(), strMsg) > 0 Then
+            _newTopicCode = e.LinkText.ToUpper().Replace(strMsg, "")
+            _newTopicCode = _newTopicCode.Trim
+            ' Saves the current document before jumping so edits aren't lost.
+            SaveCurrentRtf()
+            HelpLinks.ud(_newTopicCode, TreeView1, _viewMode)
+
+        Else
+            ' Every other link is URL-decoded before it is opened.
+            LinkOpener.aba(System.Web.HttpUtility.UrlDecode(e.LinkText), Me)
+        End If
+
+    End Sub
+    ''' <summary>
+    ''' show a tip of the day form
+    ''' </summary>
+    Private Sub ShowTipOfTheDay(Optional ByVal e As Boolean = False)
+        ' Create and display the Tip of the Day
+        Dim objToDiplay As TipOfTheDay = New TipOfTheDay
+        With objToDiplay
+            objToDiplay.Owner = Me
+            .FormIcon = Me.Icon
+            ' The stored last tip number is read with a default of "0". It is written back after
+            ' Display so the next run carries on from it.
+            objToDiplay.LastTipNum = CInt(AppBasic.apphealth.GetSetting("Last Tip of the Day", "0"))
+            .OverideStartup = e
+            .Display()
+            AppBasic.apphealth.SaveSetting("Last Tip of the Day", CStr(objToDiplay.LastTipNum))
+        End With
+        objToDiplay = Nothing
+        Me.Focus()
+    End Sub
+    Private Sub UpdateBranchMenuEnabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddGroupContextMenu.Popup
+        ProbHand.BugFuncs.AddDebugComment("frmPad.mnuMainEditTabCall")
+        Dim bolmnuEditTabItemDis As Boolean = True
+        Dim intCtr As Integer
+        Dim x As MenuItem
+        Dim hasChildBranches As Boolean = False
+
+        '**** Test to see if any branch is selected. If not, disable everything.
+        If TreeView1.SelectedNode Is Nothing Then
+            For intCtr = 0 To Me.AddGroupContextMenu.MenuItems.Count - 1
+                Me.AddGroupContextMenu.MenuItems.Item(intCtr).Enabled = False
+            Next
+            Exit Sub
+        Else
+            '***** Test to see if there are any children below it
+            If TreeView1.SelectedNode.GetNodeCount(True) > 0 Then
+                hasChildBranches = True
+            End If
+            For intCtr = 0 To Me.AddGroupContextMenu.MenuItems.Count - 1
+                x = Me.AddGroupContextMenu.MenuItems.Item(intCtr)
+
+                ' bolmnuEditTabItemDis is always True, so these tests read "has children". With
+                ' children, item 11 is disabled and 37 enabled. Without children, the reverse.
+                ' Every other item is enabled. Items are matched by caption text.
+                If x.Text = ClickMenuItem11.Text And hasChildBranches = bolmnuEditTabItemDis Then
+                    x.Enabled = False
+                ElseIf x.Text = ClickMenuItem37.Text And hasChildBranches = bolmnuEditTabItemDis Then
+                    x.Enabled = True
+                ElseIf x.Text = ClickMenuItem11.Text And hasChildBranches = False Then
+                    x.Enabled = True
+                ElseIf x.Text = ClickMenuItem37.Text And hasChildBranches = False Then
+                    x.Enabled = False
+                Else
+                    x.Enabled = True
+                End If
+                x = Nothing
+            Next
+        End If
+    End Sub
+    Private Sub UpdateDragMenuState(ByVal sender As Object, ByVal e As System.EventArgs) Handles ame.Popup
+        Dim bolNDoptionDis As Boolean = True
+        ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNodeDrag_Popup")
+        'based on the child nodes one is allowed to copy only
+
+        If DraggedNode.GetNodeCount(True) > 0 Then
+            ClickMenuItem35.Enabled = True
+            ClickMenuItem36.Enabled = True
+            ClickMenuItem30.Enabled = True
+            ClickMenuItem31.Enabled = True
+
+            If DropTargetNode IsNot Nothing Then
+                ' Item 31 is turned off when either test below returns True for the drop target.
+                If HelpLinks.ud(DropTargetNode, TreeView1.SelectedNode.Tag) = bolNDoptionDis Then
+                    'if the target is a child of the select node
+                    ClickMenuItem31.Enabled = False
+                ElseIf HelpLinks.ud(DropTargetNode, DraggedNode.Tag) = bolNDoptionDis Then
+                    ClickMenuItem31.Enabled = False
+                End If
+            End If
+            ClickMenuItem32.Enabled = True
+
+            ClickMenuItem39.Enabled = False
+        Else
+            ClickMenuItem35.Enabled = True
+            ClickMenuItem36.Enabled = True
+            ClickMenuItem30.Enabled = False
+            ClickMenuItem31.Enabled = False
+            ClickMenuItem32.Enabled = False
+            ClickMenuItem39.Enabled = True
+        End If
+    End Sub
+    Private Sub ShowPageSetup(ByVal sender As Object, ByVal e As System.EventArgs) Handles aoz.Click
+        Application.DoEvents()
+        Dim oPageSetupDlg As PageSetupDialog
+        'set the page's setting to the defaults that are already setup
+        Try
+            oPageSetupDlg = New PageSetupDialog
+            ' The same PageSettings object is handed over, so changes made in the dialog land in
+            ' m_PageSettings.
+            oPageSetupDlg.PageSettings = m_PageSettings
+            oPageSetupDlg.ShowDialog()
+        Catch exGen As Exception
+            MessageBox.Show(exGen.Message, AppCaption.ut(""), MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+#End Region
+
+    Private Sub RememberMouseLocation(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseMove
+        'this procedure takes the coordinates of the mouse, and populates a point coordinate
+        'this will then help define the discreet location of the mouse
+        With e
+            ' Kept in tree client coordinates for later use in locating the node under the
+            ' pointer.
+            _lastMouseLocation.Y = .Y
+            _lastMouseLocation.X = .X
+        End With
+    End Sub
+    Private Sub MoveBranchHere(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem39.Click
+        ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDMoveBranchHere_Click")
+        Dim dbTopicMove As New ADODB.Connection
+        Dim m_sql As String
+        Dim y As Long
+        'check that we have targets
+        If DropTargetNode Is Nothing Then
+            Exit Sub
+        Else
+            If Not DropTargetNode.Equals(DraggedNode) Then
+                SetBusyCursor(Me, True)
+                'a node that has a parent cannot be added to another parent, so add a clone and remove the existing node later.
+                DropTargetNode.Nodes.Add(CType(DraggedNode.Clone(), TreeNode))
+                DropTargetNode.Expand()
+                dbTopicMove = New ADODB.Connection
+                dbTopicMove.Open(gstrConnectionString)
+
+                'first we need to get the proper parent data
+                y = HelpLinks.ud(DropTargetNode) + 1
+                'now update this record in the database
+                m_sql = "UPDATE Topics SET ParentTopicCode = '" & SqlText(DropTargetNode.Tag) & "', [Level] = " & y & " WHERE TopicCode='" & SqlText(DraggedNode.Tag) & "';"
+                dbTopicMove.Execute(m_sql)
+                dbTopicMove.Close()
+                DraggedNode.Remove()
+                SetBusyCursor(Me, False)
+            End If
+        End If
+    End Sub
+    Private Sub SaveSettingsOnClose(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' Saves the open document before settings are written and the form closes.
+        SaveCurrentRtf()
+
+        AppShutdown.ci()
+        AppBasic.apphealth.SaveSetting("Tree Width", CStr(Me.TreeView1.Width))
+        AppBasic.apphealth.SaveSetting("Document Word Wrap", CStr(_documentWordWrap))
+        AppBasic.apphealth.SaveSetting("Browser Font Size", CStr(BrowserHost.GetFontSize()))
+        ' Stored as a signed ARGB integer. Opaque red is saved as -65536.
+        AppBasic.apphealth.SaveSetting("RTF Highlight Colour", _highlightColor.ToArgb().ToString)
+        AppBasic.apphealth.SaveSetting("AlwaysOnTop", CStr(_alwaysOnTop))
+
+        'save the search history
+        _searchBox.SaveSearchHistory()
+        Application.DoEvents()
+        ' The trial reminder is skipped when a restart is pending. It is shown only if the caption
+        ' contains "TRIAL" in any case, and all settings are saved before it.
+        If gbooNeedToRestartProgAfterCFU = False Then
+            'remind the user when this is a trial version
+            If InStrGet(AppCaption.ut("").ToUpper, "TRIAL") > 0 Then
+                Dim objTrialRemind As New frmRemind
+                objTrialRemind.aio = False
+                objTrialRemind.Owner = Me
+                objTrialRemind.ShowDialog()
+                Application.DoEvents()
+            End If
+        End If
+    End Sub
+    Private Sub ExpandAllBranches(ByVal sender As Object, ByVal e As System.EventArgs) Handles apl.Click
+        ProbHand.BugFuncs.AddDebugComment("frmPad.mnuToolsExpandAll_Click")
+        Dim MyNode As TreeNode = New TreeNode
+        SetBusyCursor(Me, True)
+
+        SaveCurrentRtf()
+
+        '***** save the selected node and clear it while expanding (otherwise the selected node is shown)
+        MyNode = TreeView1.SelectedNode
+        TreeView1.SelectedNode = Nothing
+        TreeView1.BeginUpdate()
+        TreeView1.ExpandAll()
+        ' Restoring the saved node here overrides whichever node the AfterExpand handler selected
+        ' while the selection was empty during ExpandAll.
+        TreeView1.SelectedNode = MyNode
+        TreeView1.EndUpdate()
+        SetBusyCursor(Me, False)
+    End Sub
+    Private Sub CollapseAllBranches(ByVal sender As Object, ByVal e As System.EventArgs) Handles apr.Click
+        ProbHand.BugFuncs.AddDebugComment("frmPad.mnuToolsCollapseAll_Click")
+        Dim MyNode As TreeNode = New TreeNode
+        SetBusyCursor(Me, True)
+
+        SaveCurrentRtf()
+
+        '***** save the selected node and clear it while collapsing (otherwise the selected node is shown)
+        MyNode = TreeView1.SelectedNode
+        TreeView1.SelectedNode = Nothing
+        TreeView1.BeginUpdate()
+        TreeView1.CollapseAll()
+        ' Restoring the saved node here overrides whichever node the AfterCollapse handler
+        ' selected while the selection was empty during CollapseAll.
+        TreeView1.SelectedNode = MyNode
+        TreeView1.EndUpdate()
+        SetBusyCursor(Me, False)
+    End Sub
+    Private Sub SelectFallbackNode(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterExpand
+        'If the selected node is null, update the selected
+        If TreeView1.SelectedNode Is Nothing Then
+            TreeView1.SelectedNode = e.Node
+        End If
+    End Sub
+    Private Sub SelectFallbackNodeOnDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterCollapse
+        'If the selected node is null, update the selected
+        If TreeView1.SelectedNode Is Nothing Then
+            TreeView1.SelectedNode = e.Node
+        End If
+    End Sub
+    ''' <summary>
+    ''' find and replace
+    ''' </summary>
+    Private Sub ShowFindReplace(ByVal sender As Object, ByVal e As System.EventArgs) Handles apx.Click
+        ProbHand.BugFuncs.AddDebugComment("frmPad.mnuEditFindReplace_Click")
+        Dim x As ReplaceDialog
+
+        'put up the search form
+        x = New ReplaceDialog(Editor, LangText.GetString("Pad_mnuEditFindReplace").Replace("&", ""))
+        With x
+            .Owner = Me
+            ' Shown modeless, so the editor stays usable while the dialog is open.
+            .Show()
+        End With
+    End Sub
+    Private Sub RebuildBookmarksMenu()
+        ProbHand.BugFuncs.AddDebugComment("frmPad.RefreshBookMarksMenu")
+        Dim o As New InitalXMLConfig(InitalXMLConfig.XmlConfigType.LocalUserGroup, lstrDBID, "")
+        Dim x As Boolean = False
+        Dim y As Boolean = True
+        Dim z As Integer
+        Dim i As Integer
+        Dim tmpMenuItems() As MenuItem
+        Dim strModified As String
+        Dim strImgIdx As String
+        Dim h As EventHandler
+
+        '***** local variables
+        Dim xintImgIdx As Long
+        Dim xlngImgNum As Long
+        Dim m_sImgIdx As Integer
+
+        With o
+
+            h = New EventHandler(AddressOf Me.OpenBookmark)
+
+            ' The menu is rebuilt from scratch, keeping only the add item, the remove item and the
+            ' separator.
+            Me.PlainMenuItem18.MenuItems.Clear()
+            Me.PlainMenuItem18.MenuItems.AddRange(New MenuItem() {Me.ClickMenuItem43, Me.NewPageMenuItem, Me.FileSeparatorMenuItem})
+            Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem43, -1)
+            Me.ToolbarMenu.SetImageIndex(Me.NewPageMenuItem, -1)
+            Me.ToolbarMenu.SetImageIndex(Me.FileSeparatorMenuItem, -1)
+
+            xintImgIdx = strman.Val(.GetValue("ItemCount", ""))
+
+            ' The upper bound is inclusive, so ItemCount plus one indexes are read. Entries with
+            ' an empty name are skipped, which leaves gaps harmless.
+            For z = 0 To CInt(xintImgIdx)
+                strImgIdx = .GetValue("BookmarkName" & "-" & z, "")
+                strModified = .GetValue("BookmarkImgIdx" & "-" & z, "")
+                If strImgIdx <> "" Then
+                    x = True
+                    ReDim Preserve tmpMenuItems(i)
+                    tmpMenuItems(i) = New MenuItem
+                    AddHandler tmpMenuItems(i).Click, h
+                    Try
+                        ' A missing or non-numeric image index falls back to 0.
+                        xlngImgNum = CLng(strModified)
+                    Catch
+                        xlngImgNum = 0
+                    End Try
+
+                    'offset the index so that it does not collide with the lower indexed imagelist icons
+                    m_sImgIdx = IPIconsPack.ResFuncs.GetImgIdx(CInt(xlngImgNum))
+                    tmpMenuItems(i) = New MenuItem(strImgIdx, h, Shortcut.None)
+                    ' Bookmark icons are placed 1000 above the other image list icons. For
+                    ' example, image 3 maps to 1003.
+                    Me.ToolbarMenu.SetImageIndex(tmpMenuItems(i), m_sImgIdx + 1000)
+                    i = i + 1
+                End If
+            Next
+            ' x turns True only when at least one bookmark was found. Without it, tmpMenuItems
+            ' would still be Nothing here.
+            If x = y Then
+                Me.PlainMenuItem18.MenuItems.AddRange(tmpMenuItems)
+            End If
+        End With
+        o = Nothing
+    End Sub
+    Private Sub OpenBookmark(ByVal sender As Object, ByVal e As EventArgs)
+        '***** Set the msgMsg whenever any of the menu items is clicked
+        'treats them all as one event handler
+        ProbHand.BugFuncs.AddDebugComment("frmPad.MenuItemClick")
+        Dim ctrImgIdx As AppBasic.InitalXMLConfig
+        Dim lc As String
+        Dim em As String
+        Dim x As Long
+        Dim y As String
+        Dim z As Integer
+        ctrImgIdx = New AppBasic.InitalXMLConfig(AppBasic.InitalXMLConfig.XmlConfigType.LocalUserGroup, lstrDBID, "")
+
+        With ctrImgIdx
+            _lastBookmarkItem = CType(sender, MenuItem)
+            x = strman.Val(.GetValue("ItemCount", ""))
+            ' Bookmarks are matched by menu caption. When two share a name, the lowest index wins.
+            ' With no match, lc stays unset.
+            For z = 0 To CInt(x)
+                em = .GetValue("BookmarkName" & "-" & z, "")
+                If em <> "" Then
+                    y = Me._lastBookmarkItem.Text
+                    If y = em Then
+                        lc = .GetValue("Bookmarks" & "-" & z, "")
+                        Exit For
+                    End If
+                End If
+            Next z
+        End With   'ctrImgIdx
+        ctrImgIdx = Nothing
+
+
+        '***** go do the refresh of things
+        HelpLinks.ud((lc), TreeView1, _viewMode)
+    End Sub
+    Private Sub AddBookmark(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem43.Click
+        ProbHand.BugFuncs.AddDebugComment("frmPad.mnuBookmarksAdd_Click")
+        Dim frmBM As RTFStand.AddBookmark
+
+        ' A bookmark needs a selected topic. Its code and text seed the dialog.
+        If TreeView1.SelectedNode Is Nothing Then
+            System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_MustSelBranchBook"), AppCaption.ut(""), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
+            Exit Sub
+        End If
+        'at this point have a selected node that we need to proceed to bookmark
+        _selectedTopicCode = TreeView1.SelectedNode.Tag
+
+        frmBM = New RTFStand.AddBookmark(lstrDBID, _selectedTopicCode, _iconResource.ilTreeIcons)
+        With frmBM
+            .Owner = Me
+            .Caption = AppCaption.ut("")
+            .AddText = TreeView1.SelectedNode.Text
+            .HelpFile = HelpLinks.bla()
+            .HelpTopic = HelpLinks.ud(HelpLinks.HelpTopic._Add_Topic_Bookmark)
+            Application.DoEvents()
+            .ShowDialog()
+        End With
+        ' Rebuilt whatever the dialog result, so the menu always matches the stored bookmarks.
+        RebuildBookmarksMenu()
+    End Sub
+    ''' <summary>
+    ''' remove a bookmark
+    ''' </summary>
+    Private Sub RemoveBookmark(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewPageMenuItem.Click
+        ProbHand.BugFuncs.AddDebugComment("frmPad.mnuBookmarksRemove_Click")
+        Dim frmRBM As RTFStand.GenBookMarkMaint
+        frmRBM = New RTFStand.GenBookMarkMaint(Me._iconResource.ilTreeIcons, lstrDBID)
+        With frmRBM
+            .Owner = Me
+            .Caption = AppCaption.ut("")
+            .BookmarkType = GenBookMarkMaint.BookmarkTypes.GenTopic
+            .HelpFile = HelpLinks.bla()
+            .HelpTopic = HelpLinks.ud(HelpLinks.HelpTopic._Remove_Topic_Bookmark)
+            Application.DoEvents()
+            .ShowDialog()
+        End With
+        ''refresh the menu
+        RebuildBookmarksMenu()
+    End Sub
+    Private Sub ImportRtfFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles akn.Click
+        ProbHand.BugFuncs.AddDebugComment("frmPad.mnuFileImportRTF_Click")
+
+        SetBusyCursor(Me, True)
+
+        ' Expects a selected node. Its full path is passed along with the file load.
+        LoadFileToRtb(RichTextBoxStreamType.RichText, Editor, AppCaption.ut(""), StatusBarControl, TreeView1.SelectedNode.FullPath)
+
+        SetBusyCursor(Me, False)
+    End Sub
+    Private Sub OnAddBookmarkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles akx.Click
+        ' Reuses the bookmark handler with no sender, so both entry points behave the same.
+        AddBookmark(Nothing, Nothing)
+    End Sub
+    Private Sub OnImportRtfClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ali.Click
+        ImportRtfFile(Nothing, Nothing)
+    End Sub
+    Private Sub InitStatusBar()
+        'Setup and control the Progress Bar
+        ProgressIndicator = New AppBasic.ProgressPanel
+        EncodingPanel = New StatusBarPanel
+        'add the panels to the status bar
+        Me.StatusBarControl.Panels.AddRange(New AppBasic.ProgressPanel() {ProgressIndicator})
+        Me.StatusBarControl.Panels.AddRange(New StatusBarPanel() {EncodingPanel})
+        With ProgressIndicator
+            .ForeColor = System.Drawing.SystemColors.Desktop
+            .Maximum = 100
+            .Minimum = 1
+            .MinWidth = 100
+            ' The progress panel uses OwnerDraw so it can draw its own bar.
+            .Style = StatusBarPanelStyle.OwnerDraw
+            .Text = ""
+            .Value = 0
+        End With
+        EncodingPanel.MinWidth = 100
+        StatusBarControl.SizingGrip = True
+    End Sub
+
+End Class
