@@ -59,7 +59,7 @@ Friend Module DataStore
                                 ByVal strPBBText As String, _
                                 Optional ByRef strSP() As String = Nothing)
 
-        Dim cipher As New w
+        Dim cipher As New CipherHolder
         Dim intBlocks As Integer
         Dim lngBlockIncrementer As Long
         Dim lstrAlGr As String
@@ -85,15 +85,15 @@ Friend Module DataStore
 
         ' Today's date plus seconds since midnight, so two saves of the same text give different
         ' key lines.
-        lstrExtra = DeriveKey(System.DateTime.Today & Timer)
+        lstrExtra = DeriveKey(System.DateTime.Today & Microsoft.VisualBasic.DateAndTime.Timer)
         ' The key line is written first and read back whole as the decryption key.
         lstrAlGr = "33" & lstrExtra & DeriveKey(lstrExtra & strPBBText)
 
-        cipher.auq = lstrAlGr 'Algorithm
+        cipher.Key = lstrAlGr 'Algorithm
         cipher.Text = lstrPBBText ' String
-        ' LoadEncodedData undoes this with bmj then bmh, so both pairs must change together.
-        cipher.bmh() ' Encrypt
-        cipher.bmi()
+        ' LoadEncodedData undoes this with Decrypt then RotateLetters, so both pairs must change together.
+        cipher.RotateLetters() ' Encrypt
+        cipher.Encrypt()
         lstrPBBText = cipher.Text
 
         '//New code to create a new VL
@@ -139,7 +139,7 @@ Friend Module DataStore
                                 ByVal strSOT As DataSource, _
                                 Optional ByRef strSP() As String = Nothing) As String
 
-        Dim cipher As New w
+        Dim cipher As New CipherHolder
         Dim intBlocks As Integer
         Dim lstrPBB As String
         Dim lstrPBBText As String
@@ -182,10 +182,10 @@ Friend Module DataStore
 
         End Select
 
-        cipher.auq = lstrPBB ' Algo
+        cipher.Key = lstrPBB ' Algo
         cipher.Text = lstrPBBText 'String
-        cipher.bmj()  ' Decrypt
-        cipher.bmh()
+        cipher.Decrypt()  ' Decrypt
+        cipher.RotateLetters()
         lstrPBBText = cipher.Text
         '// Test to remover the data structure
         Select Case strSOT
@@ -206,15 +206,15 @@ Friend Module DataStore
     ''' Two encrypt passes: the input keyed by itself, then a fixed text keyed by the first result.
     ''' </summary>
     Private Function DeriveKey(ByVal strPB As String) As String
-        Dim cipher As New w
-        cipher.auq = strPB & "123456"
+        Dim cipher As New CipherHolder
+        cipher.Key = strPB & "123456"
         cipher.Text = strPB & "123456"
-        cipher.bmh()            ' Encrypt
-        cipher.bmi()
-        cipher.auq = cipher.Text
+        cipher.RotateLetters()            ' Encrypt
+        cipher.Encrypt()
+        cipher.Key = cipher.Text
         cipher.Text = "123456"
-        cipher.bmh()
-        cipher.bmi()
+        cipher.RotateLetters()
+        cipher.Encrypt()
         Return cipher.Text
     End Function
 

@@ -16,7 +16,7 @@ Partial Friend Class PadForm
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub FindTemplateTopic(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEditFindTemplateTopic.Click
+    Private Sub FindTemplateTopic(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RedoMenuItem.Click
 
         BugFuncs.AddDebugComment("frmPad.mnuEditFindTemplateTopic_Click")
 
@@ -33,7 +33,7 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub ImportWizard(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileImportWizard.Click
+    Private Sub ImportWizard(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PasteMenuItem.Click
 
         BugFuncs.AddDebugComment("frmPad.mnuFileImportWizard_Click")
 
@@ -77,7 +77,7 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub ExportTempData(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileExportTempData.Click
+    Private Sub ExportTempData(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DeleteMenuItem.Click
 
 
         BugFuncs.AddDebugComment("frmPad.mnuFileExportTempData_Click")
@@ -98,7 +98,7 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub ExportTempDataXml(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileExportTempDataXML.Click
+    Private Sub ExportTempDataXml(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FileExportTempDataXml.Click
 
 
         BugFuncs.AddDebugComment("frmPad.mnuFileExportTempDataXML_Click")
@@ -114,7 +114,7 @@ Partial Friend Class PadForm
         End With
 
     End Sub
-    Private Sub ExportWizard(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileExportWizard.Click
+    Private Sub ExportWizard(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SelectAllMenuItem.Click
 
         BugFuncs.AddDebugComment("frmPad.mnuFileExportWizard_Click")
 
@@ -130,15 +130,15 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub ViewSource(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuvCode.Click
+    Private Sub ViewSource(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimeDateMenuItem.Click
         Me.BrowserHost.ViewSource()
     End Sub
 
-    Private Sub InvokeBetHandler(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePrint.Click
+    Private Sub InvokeBetHandler(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomMenuItem.Click
         OnFilePrintClick(Nothing, Nothing)
     End Sub
 
-    Private Sub ViewSourceButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuvSource.Click
+    Private Sub ViewSourceButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TemplateViewSource.Click
         Me.BrowserHost.ViewSource()
     End Sub
 
@@ -307,7 +307,7 @@ Partial Friend Class PadForm
         Loop
     End Sub
 
-    Private Sub UpdateEditMenuState(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ctxBarMenu.Popup
+    Private Sub UpdateEditMenuState(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PopupMenuItem01.Popup
         ' Saving and text import are offered only while the rich-text editor is visible.
         If Me.Editor.Visible = True Then
             SaveMenuItem.Enabled = True
@@ -318,7 +318,7 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Private Sub OrganiseTemplates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTemplatesOrganise.Click
+    Private Sub OrganiseTemplates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FontSizeMenuItem.Click
 
         BugFuncs.AddDebugComment("frmPad.mnuTemplatesOrganise_Click")
 

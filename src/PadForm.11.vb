@@ -191,7 +191,7 @@ Partial Friend Class PadForm
 
 #Region " Miscellaneous Menu Subs "
 
-    Private Sub OnSetStartupTopicClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetStartupTopic.Click
+    Private Sub OnSetStartupTopicClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportMenuItem.Click
         SaveSetting("Show Startup Page", "FALSE", AppBasic.InitalXMLConfig.XmlConfigType.Standard, "", "")
         ' A node must be selected, or SelectedNode is Nothing and this throws. The node's Tag
         ' holds its topic ID. The startup page is turned off first so that this topic is the
@@ -209,11 +209,11 @@ Partial Friend Class PadForm
         End Try
     End Sub
 
-    Private Sub OnHelpContentsClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpHelp.Click
+    Private Sub OnHelpContentsClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportMenuItem.Click
         Help.ShowHelp(Me, GetThisHelpFilePath(), HelpNavigator.TableOfContents)
     End Sub
 
-    Private Sub OnExportRtfClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileExportRTF.Click
+    Private Sub OnExportRtfClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles PreferencesMenuItem.Click
         AddDebugComment("frmPad.mnuFileExportRTF_Click")
         ' The current page is saved first so the export includes unsaved edits to it.
         SaveCurrentRtf()
@@ -227,7 +227,7 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub OnExportXmlClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFileExportTempNRtfData.Click
+    Private Sub OnExportXmlClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles FileExportTempRtfData.Click
         AddDebugComment("frmPad.mnuFileExportTempNRtfData_Clickk")
         SaveCurrentRtf()
         Application.DoEvents()
@@ -239,7 +239,7 @@ Partial Friend Class PadForm
         sprtfr.ShowDialog()
     End Sub
 
-    Private Sub OnRapidEntryClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRapidDefault.Click
+    Private Sub OnRapidEntryClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadOnlyMenuItem.Click
         DoRapidEntry("")
     End Sub
 
@@ -279,7 +279,7 @@ Partial Friend Class PadForm
         RefreshTree(Nothing, Nothing)
     End Sub
 
-    Private Sub OnSubscribeClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpSubscribe.Click
+    Private Sub OnSubscribeClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LineNumbersMenuItem.Click
         AddDebugComment("frmPad.mnuHelpSubscribe_Click")
         ' The resource text is a mailto URL, with "[Program]" replaced by the program name.
         Dim MailToURL As String = LangText.GetString("Pad_NewsBody").Replace("[Program]", Base.gProgName)
@@ -296,7 +296,7 @@ Partial Friend Class PadForm
         End Try
     End Sub
 
-    Private Sub OnEnterCodeClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpEnterCode.Click
+    Private Sub OnEnterCodeClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StatusBarMenuItem.Click
         ' This names the True result of EnterAndValidadeCodes for readability. It is never
         ' changed.
         Dim Unlocked As Boolean = True
@@ -309,7 +309,7 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Private Sub OnRichTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AxRichText1.TextChanged
+    Private Sub OnRichTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Editor.TextChanged
         AddDebugComment("frmPad.RichTextBox1_TextChanged")
         ' Every text change marks the page dirty, including changes made by code, not only
         ' typing.
@@ -336,22 +336,22 @@ Partial Friend Class PadForm
 #End Region
 
 #Region " Font Size Change Subs "
-    Private Sub OnIncreaseFontClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIncreaseFont.Click
+    Private Sub OnIncreaseFontClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomInMenuItem.Click
         BrowserHost.IncreaseFontSize()
     End Sub
 
-    Private Sub OnDecreaseFontClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDecreaseFont.Click
+    Private Sub OnDecreaseFontClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomOutMenuItem.Click
         BrowserHost.DecreaseFontSize()
     End Sub
 
 #End Region
-    Private Sub OnPrimaryActionClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInsertGraphic.Click
+    Private Sub OnPrimaryActionClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BoldMenuItem.Click
         ' Passes Nothing for sender and e, so InsertGraphic must not rely on either.
         InsertGraphic(Nothing, Nothing)
     End Sub
 
 
-    Private Sub OnSecondaryActionClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuBullets.Click
+    Private Sub OnSecondaryActionClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ItalicMenuItem.Click
         ' Passes Nothing for sender and e, so ToggleBullets must not rely on either.
         ToggleBullets(Nothing, Nothing)
     End Sub

@@ -2,6 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports System.ComponentModel
+Imports AppBasic
 Imports AppBasic.apphealth
 Imports AppBasic.strman
 Imports AppBasic.UpdateFuncs

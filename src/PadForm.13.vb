@@ -18,7 +18,7 @@ Imports ProbHand
 Partial Friend Class PadForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnMoveToRootClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles anb.Click
+    Private Sub OnMoveToRootClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AlignLeftMenuItem.Click
         Dim intResultOfDlg As System.Windows.Forms.DialogResult = MessageBox.Show(LangText.GetString("Pad_mnuItemMoveToRoot").Replace("&", "") & ": '" & TreeView1.SelectedNode.Text & "'", "", MessageBoxButtons.YesNo)
         If intResultOfDlg <> System.Windows.Forms.DialogResult.Yes Then Exit Sub
         AddDebugComment("frmPad.mnuItemMoveToRoot_Click")
@@ -41,7 +41,7 @@ Partial Friend Class PadForm
         ' The code is kept because the tree is rebuilt below and the node is then found again by
         ' this code.
         _selectedTopicCode = TreeView1.SelectedNode.Tag
-        AddDebugComment("frmPad.mnuItemMoveToRoot_Click - " & CStr(iLevel) & " " & HelpLinks.ud(TreeView1.SelectedNode) & " " & _selectedTopicCode)
+        AddDebugComment("frmPad.mnuItemMoveToRoot_Click - " & CStr(iLevel) & " " & HelpLinks.GetMaxNodeNum(TreeView1.SelectedNode) & " " & _selectedTopicCode)
         cnSelect.Execute(SQLString)
         Dim ResultsOfCopy As Integer
         ResultsOfCopy = -1
@@ -50,8 +50,8 @@ Partial Friend Class PadForm
         ' the tree is rebuilt at once.
         If CNodes = 0 Then
             cnSelect.Close()
-            HelpLinks.ud(TreeView1, _topicRecords, False, gstrSortOrder)
-            HelpLinks.ud(_selectedTopicCode, TreeView1, _viewMode)
+            HelpLinks.PopulateTree(TreeView1, _topicRecords, False, gstrSortOrder)
+            HelpLinks.SelectTopicNode(_selectedTopicCode, TreeView1, _viewMode)
             Try
                 ' If no node is selected after the rebuild, FullPath throws and the status text is
                 ' left unchanged.
@@ -67,12 +67,12 @@ Partial Friend Class PadForm
         ProgressIndicator.Value = 0
         ' An upper bound of CNodes gives CNodes + 1 slots, which leaves room for every descendant.
         Dim NewNodeArray(CNodes) As TreeNode
-        HelpLinks.ud(TreeView1.SelectedNode.Nodes(0), NewNodeArray, ResultsOfCopy, False)
+        HelpLinks.CollectSubtreeNodes(TreeView1.SelectedNode.Nodes(0), NewNodeArray, ResultsOfCopy, False)
         ' This trims the array to the last index left in ResultsOfCopy, which starts at -1.
         ReDim Preserve NewNodeArray(ResultsOfCopy)
         Dim objThisNode As TreeNode
         For Each objThisNode In NewNodeArray
-            iLevel = HelpLinks.ud(objThisNode)
+            iLevel = HelpLinks.GetMaxNodeNum(objThisNode)
             SQLString = "Update Topics set [Level] = " & CStr(iLevel) & " WHERE TopicCode='" & Replace(CStr(objThisNode.Tag), "'", "''") & "';"
             AddDebugComment("frmPad.mnuItemMoveToRoot_Click - " & iLevel & " " & _selectedTopicCode)
             cnSelect.Execute(SQLString)
@@ -88,9 +88,9 @@ Partial Friend Class PadForm
         cnSelect.Close()
         AddDebugComment("frmPad.mnuItemMoveToRoot_Click - B4 populate")
         ProgressIndicator.Value = 0
-        HelpLinks.ud(TreeView1, _topicRecords, False, gstrSortOrder)
+        HelpLinks.PopulateTree(TreeView1, _topicRecords, False, gstrSortOrder)
         AddDebugComment("frmPad.mnuItemMoveToRoot_Click - AF populate")
-        HelpLinks.ud(_selectedTopicCode, TreeView1, _viewMode)
+        HelpLinks.SelectTopicNode(_selectedTopicCode, TreeView1, _viewMode)
         Try
             StatusBarControl.Panels(0).Text = LangText.GetString("Pad_Viewing") & " - " & TreeView1.SelectedNode.FullPath
         Catch
@@ -122,7 +122,7 @@ Partial Friend Class PadForm
                 Case _clockPanel Is CaretPositionPanel
                 Case _clockPanel Is EncodingPanel
                     objIPBox = New AppBasic.InputBox
-                    HelpLinks.blc()
+                    HelpLinks.AddPadDetailsToDebugLog()
                     Application.DoEvents()
                     Bug_Reporting = New BugReport
                     With Bug_Reporting
@@ -140,7 +140,7 @@ Partial Friend Class PadForm
         _isHighlighted = True
     End Sub
 
-    Private Sub OnHighlightPopup(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles anh.Popup
+    Private Sub OnHighlightPopup(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles TrayContextMenu.Popup
         AddDebugComment("frmPad.ctmHighlight_Popup")
         Dim intReturnCode As System.Windows.Forms.DialogResult
         With ColorPickerDialog
@@ -185,7 +185,7 @@ Partial Friend Class PadForm
     End Function
 
     Private Sub OnFontNameChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FontFamilyComboBox.SelectedIndexChanged
-        If HelpLinks.ud((Me), LangText.GetString("Pad_mnuEditFindReplace").Replace("&", "")) = True Then Exit Sub
+        If HelpLinks.IsDialogOpen((Me), LangText.GetString("Pad_mnuEditFindReplace").Replace("&", "")) = True Then Exit Sub
         AddDebugComment("frmPad.cboFontName_SelectedIndexChanged")
         Try
             Dim strFontName As String
@@ -207,7 +207,7 @@ Partial Friend Class PadForm
     End Sub
 
     Private Sub OnFontSizeChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FontSizeComboBox.SelectedIndexChanged
-        If HelpLinks.ud((Me), LangText.GetString("Pad_mnuEditFindReplace").Replace("&", "")) = True Then Exit Sub
+        If HelpLinks.IsDialogOpen((Me), LangText.GetString("Pad_mnuEditFindReplace").Replace("&", "")) = True Then Exit Sub
         AddDebugComment("frmPad.cboFontSize_SelectedIndexChanged")
         Try
 
@@ -239,14 +239,14 @@ Partial Friend Class PadForm
         Editor.Focus()
     End Sub
 
-    Private Sub OnMoveBranchDownClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles anr.Click
+    Private Sub OnMoveBranchDownClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles GoToLineMenuItem.Click
         ' Sequence moves only make sense under SEQNUM order, and a refusal here leaves the tree
         ' untouched.
         If ConfirmSortOrderChange() = False Then Exit Sub
         ChangeTopicSeqNum((TreeView1.SelectedNode.Tag), gintMoveBranchIncr, True)
     End Sub
 
-    Private Sub OnMoveBranchUpClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles anm.Click
+    Private Sub OnMoveBranchUpClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ReplaceMenuItem.Click
         If ConfirmSortOrderChange() = False Then Exit Sub
         ChangeTopicSeqNum((TreeView1.SelectedNode.Tag), gintMoveBranchIncr, False)
     End Sub
@@ -333,21 +333,21 @@ Partial Friend Class PadForm
         ' The flag is raised only while the tree is rebuilt from the new SeqNum values.
         _suppressRefresh = True
         ' The topic is flagged as changing so that it can be refreshed again
-        HelpLinks.ud(TreeView1, _topicRecords, False, gstrSortOrder)
+        HelpLinks.PopulateTree(TreeView1, _topicRecords, False, gstrSortOrder)
         _suppressRefresh = False
         SetBusyCursor((Me), False)
 
         ' Re-select the topic in the redisplayed tree
-        HelpLinks.ud(strTopicCode, TreeView1, _viewMode)
+        HelpLinks.SelectTopicNode(strTopicCode, TreeView1, _viewMode)
 
     End Sub
 
-    Private Sub OnMoveTopicToTopClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles aob.Click
+    Private Sub OnMoveTopicToTopClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles InsertDateMenuItem.Click
         If ConfirmSortOrderChange() = False Then Exit Sub
         SetTopicSeqAtEnd((TreeView1.SelectedNode.Tag), True)
     End Sub
 
-    Private Sub OnMoveTopicToBottomClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles aog.Click
+    Private Sub OnMoveTopicToBottomClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DocumentStatsMenuItem.Click
         If ConfirmSortOrderChange() = False Then Exit Sub
         SetTopicSeqAtEnd((TreeView1.SelectedNode.Tag), False)
     End Sub
@@ -398,11 +398,11 @@ Partial Friend Class PadForm
 
         SetBusyCursor((Me), True)
         _suppressRefresh = True
-        HelpLinks.ud(TreeView1, _topicRecords, False, gstrSortOrder)
+        HelpLinks.PopulateTree(TreeView1, _topicRecords, False, gstrSortOrder)
         _suppressRefresh = False
         SetBusyCursor((Me), False)
 
-        HelpLinks.ud(strTopicCode, TreeView1, _viewMode)
+        HelpLinks.SelectTopicNode(strTopicCode, TreeView1, _viewMode)
     End Sub
 
     Private Function ConfirmSortOrderChange() As Boolean

@@ -147,7 +147,7 @@ Partial Friend Class PadForm
         Busy(Me, False)
 
         oFindResults.Owner = Me
-        oFindResults.aut = Me.TreeView1
+        oFindResults.MainTree = Me.TreeView1
         ' Pending window messages are handled so the form repaints before the modal results dialog
         ' opens.
         Application.DoEvents()
@@ -155,21 +155,21 @@ Partial Friend Class PadForm
 
         ' A non-empty value means a result was chosen. The main tree is then moved to that topic
         ' and the topic is loaded.
-        If oFindResults.aur <> "" Then
+        If oFindResults.SelectedTopicCode <> "" Then
             _viewMode = PadLayout.Normal
-            HelpLinks.ud(oFindResults.aur, Me.TreeView1, PadLayout.Normal)
+            HelpLinks.SelectTopicNode(oFindResults.SelectedTopicCode, Me.TreeView1, PadLayout.Normal)
             ' This reads the node that the call above selected. It must come after that call.
             _selectedTopicCode = Me.TreeView1.SelectedNode.Tag
             Dim strDocument, strDocumentPath As String
             Dim bolDocumentOption As Boolean
-            Me.NodePath = HelpLinks.ud(HelpLinks.bkv(_selectedTopicCode), Me.Editor, Me.BrowserHost, Me, strDocument, bolDocumentOption, strDocumentPath, -1)
+            Me.NodePath = HelpLinks.UpdateDBToRTFB(HelpLinks.GetLinkCode(_selectedTopicCode), Me.Editor, Me.BrowserHost, Me, strDocument, bolDocumentOption, strDocumentPath, -1)
             ' The note was just loaded, so there are no unsaved edits.
             _isDirty = False
             If strDocument <> "" Then
                 ' The file path is kept only when one was returned. An empty path leaves the
                 ' previous value.
                 If strDocumentPath <> "" Then _currentFilePath = strDocumentPath
-                AppShutdown.ci(strDocument, Me.BrowserHost, bolDocumentOption)
+                AppShutdown.ShowInBrowserWindow(strDocument, Me.BrowserHost, bolDocumentOption)
                 _viewMode = PadLayout.Normal
             End If
         End If
@@ -209,7 +209,7 @@ Partial Friend Class PadForm
 
         Me.ToolCoolbar.Invalidate()
     End Sub
-    Private Sub ResetBandLayout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles aka.Click
+    Private Sub ResetBandLayout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpellCheckMenuItem.Click
         Me.ToolCoolbar.ResetBandPositions()
         Me.ToolCoolbar.Invalidate()
     End Sub
@@ -217,7 +217,7 @@ Partial Friend Class PadForm
     ''' Formatting items are enabled only when the editor is visible and the pad is in Normal
     ''' layout. The same rule is used for the Insert and View menus.
     ''' </summary>
-    Private Sub UpdateEditCommands(ByVal sender As Object, ByVal e As System.EventArgs) Handles akv.Popup
+    Private Sub UpdateEditCommands(ByVal sender As Object, ByVal e As System.EventArgs) Handles LayoutMenu.Popup
         Dim bln As Boolean = True
         Dim bln1 As Boolean
         If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then bln1 = True Else bln1 = False
@@ -228,7 +228,7 @@ Partial Friend Class PadForm
         Me.FormatChangeCaseLower.Enabled = bln1
         Me.FormatChangeCaseProper.Enabled = bln1
     End Sub
-    Private Sub UpdateFormatCommands(ByVal sender As Object, ByVal e As System.EventArgs) Handles akq.Popup
+    Private Sub UpdateFormatCommands(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReopenMenu.Popup
         Dim bln As Boolean = True
         Dim bln1 As Boolean
         If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then bln1 = True Else bln1 = False
@@ -241,7 +241,7 @@ Partial Friend Class PadForm
         Me.InsertHyperlink.Enabled = bln1
         Me.InsertQuickLink.Enabled = bln1
     End Sub
-    Private Sub UpdateViewMenu(ByVal sender As Object, ByVal e As System.EventArgs) Handles apj.Popup
+    Private Sub UpdateViewMenu(ByVal sender As Object, ByVal e As System.EventArgs) Handles TemplatesMenu.Popup
         Dim bln As Boolean = True
         ' CloseMenuItem carries the word-wrap check state. Its click is handled by ToggleWordWrap.
         Me.CloseMenuItem.Checked = _documentWordWrap
@@ -319,7 +319,7 @@ Partial Friend Class PadForm
             Me.SetBusyCursor(Me, False)
             ' Any failure while opening, decoding or inserting the picture ends here. "[CR2]" in
             ' the resource text becomes a blank line.
-            MessageBox.Show(LangText.GetString("Pad_ImageError").Replace("[CR2]", System.Environment.NewLine & System.Environment.NewLine), AppCaption.ut(""), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(LangText.GetString("Pad_ImageError").Replace("[CR2]", System.Environment.NewLine & System.Environment.NewLine), AppCaption.GetCaption(""), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         UpdateToolbarState()
@@ -346,7 +346,7 @@ Partial Friend Class PadForm
         Dim oInsertText As New InsertTextDialog
         oInsertText.Owner = Me
         oInsertText.ShowDialog()
-        If oInsertText.ath <> "" Then Me.Editor.SelectedText = oInsertText.ath
+        If oInsertText.ReturnText <> "" Then Me.Editor.SelectedText = oInsertText.ReturnText
     End Sub
 
     Private Sub OpenFontStyle(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormatFont.Click
@@ -384,30 +384,30 @@ Partial Friend Class PadForm
         GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.Capitalise, NoteEditor)
     End Sub
 
-    Private Sub ApplySentenceCase(ByVal sender As Object, ByVal e As System.EventArgs) Handles apc.Click
+    Private Sub ApplySentenceCase(ByVal sender As Object, ByVal e As System.EventArgs) Handles FormatChangeCaseToggle.Click
         Application.DoEvents()
         GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.SentenceCase, NoteEditor)
     End Sub
 
-    Private Sub ExportText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles api.Click
+    Private Sub ExportText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileExportTxt.Click
         AddDebugComment("frmPad.mnuFileExportTXT_Click")
 
         ' The current note is saved first so the export includes the latest edits.
         SaveCurrentRtf()
         Application.DoEvents()
         Dim oSelectivePrint As New SelectivePrint
-        oSelectivePrint.ahq = SelectivePrint.h.PrintCurrentSection
-        oSelectivePrint.ahk = SelectivePrint.g.Export
+        oSelectivePrint.Scope = SelectivePrint.PrintScope.PrintCurrentSection
+        oSelectivePrint.SPMode = SelectivePrint.PrintMode.Export
         oSelectivePrint.Owner = Me
         oSelectivePrint.ShowDialog()
     End Sub
 
-    Private Sub ImportText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles apo.Click
+    Private Sub ImportText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileImportTxt.Click
         AddDebugComment("frmPad.mnuFileImportTXT_Click")
 
         Me.SetBusyCursor(Me, True)
         ' The selected node's path is passed along, so a node must be selected.
-        GeneralRTFUI.LoadFileToRtb(RichTextBoxStreamType.PlainText, Me.Editor, AppCaption.ut(""), Me.StatusBarControl, TreeView1.SelectedNode.FullPath)
+        GeneralRTFUI.LoadFileToRtb(RichTextBoxStreamType.PlainText, Me.Editor, AppCaption.GetCaption(""), Me.StatusBarControl, TreeView1.SelectedNode.FullPath)
         Me.SetBusyCursor(Me, False)
     End Sub
 
@@ -455,13 +455,13 @@ Partial Friend Class PadForm
     Private Sub LoadSelectedNode()
         Dim bolDocumentOption As Boolean
         Dim strDocumentPath, strDocument As String
-        Me.NodePath = HelpLinks.ud(HelpLinks.bkv(_selectedTopicCode), Me.Editor, Me.BrowserHost, Me, strDocument, bolDocumentOption, strDocumentPath, -1)
+        Me.NodePath = HelpLinks.UpdateDBToRTFB(HelpLinks.GetLinkCode(_selectedTopicCode), Me.Editor, Me.BrowserHost, Me, strDocument, bolDocumentOption, strDocumentPath, -1)
         _isDirty = False
         If strDocument <> "" Then
             ' The file path is kept only when one was returned. An empty path leaves the previous
             ' value.
             If strDocumentPath <> "" Then _currentFilePath = strDocumentPath
-            AppShutdown.ci(strDocument, Me.BrowserHost, bolDocumentOption)
+            AppShutdown.ShowInBrowserWindow(strDocument, Me.BrowserHost, bolDocumentOption)
         End If
         With Me.Editor
             .ReadOnly = False
@@ -486,11 +486,21 @@ Partial Friend Class PadForm
         Searching = 1
         ViewingFile = 2
         Busy = 3
+        PAD = 0
+        NotDragging = 0
+        PADCONTENT = 0
+        HELP = 4
+        LICENSE = 5
+        STARTUP = 6
     End Enum
     Friend Enum FontToolbarButton As Integer
         Text2 = 0
         Image = 1
         Font = 2
         Link = 3
+        Standard = 0
+        Tree = 1
+        Search = 3
+        None = 0
     End Enum
 End Class

@@ -422,7 +422,7 @@ Partial Friend Class PadForm
 
 #Region " Popup Menu Events "
 
-    Private Sub OnAddBranchClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddBranchMenuItem.Click
+    Private Sub OnAddBranchClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddItemMenu.Click
         AddBranch("")
     End Sub
 
@@ -507,7 +507,7 @@ Partial Friend Class PadForm
         AddBranch = True
     End Function
 
-    Private Sub OnRenameBranchClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles RenameBranchMenuItem.Click
+    Private Sub OnRenameBranchClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem01.Click
         BugFuncs.AddDebugComment("frmPad.mnuItemRename_Click")
 
         Dim lstrNewTopicName As String

@@ -6,19 +6,19 @@ Imports ProbHand
 Partial Friend Class PadForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub SelectivePrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ajo.Click
+    Private Sub SelectivePrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem02.Click
         BugFuncs.AddDebugComment("frmPad.mnuFileSelectivePrint_Click")
         'Force the current RichTextBox clean before printing
         SaveCurrentRtf()
         ' Lets pending window messages finish before the modal dialog opens.
         Application.DoEvents()
         Dim doSP As New SelectivePrint
-        doSP.SPMode = SelectivePrint.g.Print
+        doSP.SPMode = SelectivePrint.PrintMode.Print
         doSP.Owner = Me
         doSP.ShowDialog()
     End Sub
 
-    Private Sub CutSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles akj.Click
+    Private Sub CutSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem04.Click
         If Editor.Visible = True Then
             With Editor
                 .Cut()
@@ -29,7 +29,7 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Private Sub CopySelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles akp.Click
+    Private Sub CopySelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem05.Click
         BugFuncs.AddDebugComment("frmPad.mnuEditCopy_Click")
         If Editor.Visible = True Then
             With Editor
@@ -41,7 +41,7 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Private Sub PasteSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles aku.Click
+    Private Sub PasteSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem06.Click
         Dim img As Bitmap
         Dim idat As System.Windows.Forms.IDataObject
         Dim pastefmt As String
@@ -74,7 +74,7 @@ Partial Friend Class PadForm
         UpdateToolbarState()
     End Sub
 
-    Private Sub SelectAllText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles alp.Click
+    Private Sub SelectAllText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem08.Click
         If Editor.Visible = True Then
             With Editor
                 .SelectAll()
@@ -85,7 +85,7 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Private Sub RedoEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles alu.Click
+    Private Sub RedoEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem09.Click
         With Editor
             .Redo()
             .Focus()
@@ -93,7 +93,7 @@ Partial Friend Class PadForm
         UpdateToolbarState()
     End Sub
 
-    Private Sub UndoEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ama.Click
+    Private Sub UndoEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem10.Click
         With Editor
             .Undo()
             .Focus()
@@ -101,7 +101,7 @@ Partial Friend Class PadForm
         UpdateToolbarState()
     End Sub
 
-    Private Sub RefreshMenuState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ake.Select
+    Private Sub RefreshMenuState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectMenuItem01.Select
         UpdateToolbarState()
     End Sub
 
@@ -120,7 +120,7 @@ Partial Friend Class PadForm
         UpdateToolbarState()
     End Sub
 
-    Private Sub ExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ajz.Click
+    Private Sub ExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem03.Click
         'Do nothing but save if necessary
         BugFuncs.AddDebugComment("frmPad.mnuFileExit_Click")
         Close()
@@ -135,7 +135,7 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Private Sub DeleteBranch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles amp.Click
+    Private Sub DeleteBranch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem11.Click
         Dim NewCode As String
         Dim iDoContinue As Integer
         Dim strSQL As String
@@ -208,27 +208,27 @@ Partial Friend Class PadForm
         cmd.Execute()
     End Sub
 
-    Private Sub CutClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles anp.Click
+    Private Sub CutClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem13.Click
         CutSelection(Nothing, Nothing)
     End Sub
 
-    Private Sub UndoClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles anf.Click
+    Private Sub UndoClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem12.Click
         UndoEdit(Nothing, Nothing)
     End Sub
 
-    Private Sub CopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles anu.Click
+    Private Sub CopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem14.Click
         CopySelection(Nothing, Nothing)
     End Sub
 
-    Private Sub PasteClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles anz.Click
+    Private Sub PasteClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem15.Click
         PasteSelection(Nothing, Nothing)
     End Sub
 
-    Private Sub SelectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles aoe.Click
+    Private Sub SelectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem16.Click
         SelectAllText(Nothing, Nothing)
     End Sub
 
-    Private Sub ClearSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles aoo.Click
+    Private Sub ClearSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem17.Click
         If Editor.Visible = True Then
             With Editor
                 .SelectedText = ""
@@ -237,11 +237,11 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Private Sub ShowHelpContents(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles aou.Click
+    Private Sub ShowHelpContents(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem18.Click
         System.Windows.Forms.Help.ShowHelp(Me, HelpLinks.HelpFileName(), HelpLinks.GetHelpIndex(HelpLinks.HelpTopic.Contents))
     End Sub
 
-    Private Sub ShowAbout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles alf.Click
+    Private Sub ShowAbout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem07.Click
         BugFuncs.AddDebugComment("frmPad.mnuHelpAbout_Click")
         Application.DoEvents()
         Dim dosplash As New frmAbout
@@ -251,7 +251,7 @@ Partial Friend Class PadForm
         End With
     End Sub
 
-    Private Sub AddRootBranch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles apa.Click
+    Private Sub AddRootBranch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem19.Click
         AddNewRootBranch(System.String.Empty)
     End Sub
 
@@ -397,11 +397,11 @@ Partial Friend Class PadForm
         cmd.Execute()
     End Sub
 
-    Private Sub ShowHelpIndex(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles apm.Click
+    Private Sub ShowHelpIndex(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem20.Click
         System.Windows.Forms.Help.ShowHelp(Me, HelpLinks.HelpFileName(), HelpLinks.GetHelpIndex(HelpLinks.HelpTopic.Index))
     End Sub
 
-    Private Sub ShowStartupDocument(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles aps.Click
+    Private Sub ShowStartupDocument(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem21.Click
 
         BugFuncs.AddDebugComment("frmPad.mnuHelpStartup_Click")
 
@@ -482,7 +482,7 @@ Partial Friend Class PadForm
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub ShowLicense(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles apy.Click
+    Private Sub ShowLicense(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem22.Click
         BugFuncs.AddDebugComment("frmPad.mnuHelpLicense_Click")
         Dim dolic As New AppBasic.LicenceBox
         With dolic
@@ -507,18 +507,18 @@ Partial Friend Class PadForm
         End With
     End Sub
 
-    Private Sub ShowHelpFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ajy.Click
+    Private Sub ShowHelpFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem23.Click
         System.Windows.Forms.Help.ShowHelp(Me, HelpLinks.HelpFileName(), HelpLinks.GetHelpIndex(HelpLinks.HelpTopic.FindNodes))
     End Sub
 
-    Private Sub UpdateEditState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles alx.Tick
+    Private Sub UpdateEditState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoSaveTimer.Tick
         ' The timer refreshes the toolbar only in pad view with the browser showing.
         If _viewMode = PadLayout.PAD And BrowserHost.Visible = True Then
             UpdateToolbarState()
         End If
     End Sub
 
-    Private Sub CheckForUpdates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles aki.Click
+    Private Sub CheckForUpdates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem24.Click
         'check for multiple instances
         BugFuncs.AddDebugComment("frmPad.mnuHelpCFU_Click")
         Application.DoEvents()
@@ -574,13 +574,13 @@ Partial Friend Class PadForm
         UpdateToolbarState()
     End Sub
 
-    Private Sub ShowTipOfDay(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles akt.Click
+    Private Sub ShowTipOfDay(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem25.Click
         BugFuncs.AddDebugComment("frmPad.mnuHelpTipDay_Click")
         Application.DoEvents()
         ShowTipOfTheDay(True)
     End Sub
 
-    Private Sub ShowOptions(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ale.Click
+    Private Sub ShowOptions(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem26.Click
         BugFuncs.AddDebugComment("frmPad.mnuToolsOptions_Click")
         ' Takes the code from the tree, but only in pad view.
         If _viewMode = PadLayout.PAD AndAlso TreeView1.SelectedNode IsNot Nothing Then

@@ -131,13 +131,13 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub OnFontSettingsChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles alo.Click
+    Private Sub OnFontSettingsChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem27.Click
 
         ApplyFonts("")
 
     End Sub
 
-    Private Sub OnRtfFontClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles alt.Click
+    Private Sub OnRtfFontClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem28.Click
 
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuRTFFont_Click")
 
@@ -164,7 +164,7 @@ Partial Friend Class PadForm
     ''' printtemplate.html, which must sit beside the executable, or a copy of the editor RTF
     ''' through the print setup dialog.
     ''' </summary>
-    Private Sub OnFilePrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles alz.Click
+    Private Sub OnFilePrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem29.Click
 
         Dim dlgResult As DialogResult
         Dim strFileName As String
@@ -179,7 +179,7 @@ Partial Friend Class PadForm
 
             strFileName = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location) & "\printtemplate.html"
             If Not System.IO.File.Exists(strFileName) Then
-                MessageBox.Show(LangText.GetString("Pad_PrintTmpMissing"), AppCaption.ut(""), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                MessageBox.Show(LangText.GetString("Pad_PrintTmpMissing"), AppCaption.GetCaption(""), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 ' The busy cursor set above has to be reset on this early exit.
                 SetBusyCursor(Me, False)
                 Exit Sub
@@ -195,7 +195,7 @@ Partial Friend Class PadForm
             Me.NoteEditor.SelectedRtf = ""
             Me.NoteEditor.Rtf = ""
             Me.NoteEditor.SelectedRtf = Me.Editor.Rtf
-            AppCaption.ut(Me.NoteEditor)
+            AppCaption.StampTrialNotice(Me.NoteEditor)
 
             Me.PrintDocument = New WinOnly.RichTextPrintDocument(Me.NoteEditor, False)
             Me.PrintDocument.DefaultPageSettings = Base.m_PageSettings
@@ -325,10 +325,10 @@ Partial Friend Class PadForm
     ''' <summary>
     ''' Reparents the dragged topic under the drop target. It adds a clone under the target, updates
     ''' the dragged topic's parent and Level, rewrites Level for the nodes collected from the
-    ''' target's first child, and only then removes the original node. If either HelpLinks.ud check
+    ''' target's first child, and only then removes the original node. If either HelpLinks.IsDescendantOfTopic check
     ''' returns True, nothing changes.
     ''' </summary>
-    Private Sub OnMoveHereClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles amo.Click
+    Private Sub OnMoveHereClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem31.Click
 
         Dim dbConnection As ADODB.Connection
         Dim lngNewIndentLevel As Long
@@ -340,10 +340,10 @@ Partial Friend Class PadForm
 
         If DropTargetNode Is Nothing Then Exit Sub
 
-        If HelpLinks.ud(DropTargetNode, CStr(TreeView1.SelectedNode.Tag)) = True Then
+        If HelpLinks.IsDescendantOfTopic(DropTargetNode, CStr(TreeView1.SelectedNode.Tag)) = True Then
             Exit Sub
         End If
-        If HelpLinks.ud(DropTargetNode, CStr(DraggedNode.Tag)) = True Then
+        If HelpLinks.IsDescendantOfTopic(DropTargetNode, CStr(DraggedNode.Tag)) = True Then
             Exit Sub
         End If
 
@@ -361,7 +361,7 @@ Partial Friend Class PadForm
             dbConnection.Open(Base.gstrConnectionString)
 
             ' One deeper than the value for the target. For example, a target at 2 gives 3.
-            lngNewIndentLevel = HelpLinks.ud(DropTargetNode) + 1
+            lngNewIndentLevel = HelpLinks.GetMaxNodeNum(DropTargetNode) + 1
 
             strSQLStatement = "UPDATE Topics SET ParentTopicCode = '" & SqlQuote(DropTargetNode.Tag) & "'" & ", [Level] = " & lngNewIndentLevel & " WHERE TopicCode='" & SqlQuote(DraggedNode.Tag) & "';"
             dbConnection.Execute(strSQLStatement)
@@ -379,10 +379,10 @@ Partial Friend Class PadForm
             Me.ProgressIndicator.Value = 0
 
             Dim til(iTop) As TreeNode
-            Call HelpLinks.ud(DropTargetNode.Nodes(0), til, iArrayCounter, False)
+            Call HelpLinks.CollectSubtreeNodes(DropTargetNode.Nodes(0), til, iArrayCounter, False)
             ReDim Preserve til(iArrayCounter)
             For Each tn2 As TreeNode In til
-                lngNewIndentLevel = HelpLinks.ud(tn2)
+                lngNewIndentLevel = HelpLinks.GetMaxNodeNum(tn2)
                 strSQLStatement = "Update Topics set [Level] = " & lngNewIndentLevel & " WHERE TopicCode='" & SqlQuote(tn2.Tag) & "';"
                 ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDMoveHere_Click - " & CType(lngNewIndentLevel, String) & " " & tn2.Tag)
                 dbConnection.Execute(strSQLStatement)
@@ -414,7 +414,7 @@ Partial Friend Class PadForm
     ''' Copies each topic in the cloned subtree into a new record with a new code, then retags the
     ''' tree node with that code.
     ''' </summary>
-    Private Sub OnCopyHereClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles amj.Click
+    Private Sub OnCopyHereClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem30.Click
 
         Dim lngNewIndentLevel As Long
         Dim blnDuplicateNode As Boolean
@@ -445,7 +445,7 @@ Partial Friend Class PadForm
 
             Dim cNodes(iTop) As TreeNode
             ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDCopyHere_Click - " & iTop)
-            Call HelpLinks.ud(DropTargetNode.Nodes(1), cNodes, iArrayCounter, False)
+            Call HelpLinks.CollectSubtreeNodes(DropTargetNode.Nodes(1), cNodes, iArrayCounter, False)
 
             ReDim Preserve cNodes(iArrayCounter)
 
@@ -465,12 +465,12 @@ Partial Friend Class PadForm
                     ReDim Preserve astrNodeTags(astrNodeTags.GetUpperBound(0) + 1)
                     astrNodeTags(astrNodeTags.GetUpperBound(0)) = t2.Tag
 
-                    Base.glngLastTopicNum = HelpLinks.blb() + 1
+                    Base.glngLastTopicNum = HelpLinks.GetLastTopicNum() + 1
                     _newTopicCode = "T" & AppBasic.strman.FormatNumberGet(Base.glngLastTopicNum, "0000000")
 
-                    lngNewTopic = HelpLinks.ud()
+                    lngNewTopic = HelpLinks.GetClientRelease()
 
-                    ' When HelpLinks.ud() returns the same value again, the counter moves on
+                    ' When HelpLinks.GetClientRelease() returns the same value again, the counter moves on
                     ' instead. For example, 5 then 5 gives prefixes 5 and 6, so each copy in this
                     ' loop gets a distinct prefix.
                     If lngNewTopic = lngNewTopicCounter Then
@@ -484,9 +484,9 @@ Partial Friend Class PadForm
                     _newTopicCode = lngNewTopicCounter & "T" & AppBasic.strman.FormatNumberGet(Base.glngLastTopicNum, "0000000")
 
                     _parentTopicCode = t2.Parent.Tag
-                    lngNewIndentLevel = HelpLinks.ud(t2)
+                    lngNewIndentLevel = HelpLinks.GetMaxNodeNum(t2)
                     ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDCopyHere_Click - " & lngNewIndentLevel & " " & _newTopicCode & " " & _parentTopicCode & " " & t2.Tag & " " & t2.ImageIndex)
-                    HelpLinks.ud(lngNewIndentLevel, t2.Text, _newTopicCode, _parentTopicCode, CStr(t2.Tag), t2.ImageIndex, "", NodePath, 0, "Default")
+                    HelpLinks.AddNewTopic(lngNewIndentLevel, t2.Text, _newTopicCode, _parentTopicCode, CStr(t2.Tag), t2.ImageIndex, "", NodePath, 0, "Default")
 
                     'Pointer is now against the new topic
                     t2.Tag = _newTopicCode
@@ -515,7 +515,7 @@ Partial Friend Class PadForm
     ''' … SELECT copies Title, SeqNum, InUse and ImgIdx from the source row and writes a new Level,
     ''' code and parent.
     ''' </summary>
-    Private Sub OnLinkHereClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles amt.Click
+    Private Sub OnLinkHereClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem32.Click
 
         Dim lngNewIndentLevel As Long
         Dim lngNewNodeCount As Integer
@@ -545,14 +545,14 @@ Partial Friend Class PadForm
             dbConnection = New ADODB.Connection
             dbConnection.Open(Base.gstrConnectionString)
 
-            Base.glngLastTopicNum = HelpLinks.blb() + 1
+            Base.glngLastTopicNum = HelpLinks.GetLastTopicNum() + 1
 
             _parentTopicCode = DropTargetNode.Tag
-            lngNewIndentLevel = HelpLinks.ud(DropTargetNode) + 1
-            TopicSuffix = HelpLinks.bkv(CStr(DraggedNode.Tag))
-            lngTopicPrefix = HelpLinks.ud()
+            lngNewIndentLevel = HelpLinks.GetMaxNodeNum(DropTargetNode) + 1
+            TopicSuffix = HelpLinks.GetLinkCode(CStr(DraggedNode.Tag))
+            lngTopicPrefix = HelpLinks.GetClientRelease()
             ' The new code is the prefix followed by the suffix. For example, prefix 4 gives "4"
-            ' plus whatever suffix HelpLinks.bkv returned.
+            ' plus whatever suffix HelpLinks.GetLinkCode returned.
             _newTopicCode = lngTopicPrefix & TopicSuffix
 
             strSQLStatement = "INSERT INTO Topics ( [Level], Title, TopicCode, ParentTopicCode, SeqNum, InUse, ImgIdx )" & " SELECT " & lngNewIndentLevel & " AS Expr1, Title, '" & SqlQuote(_newTopicCode) & "' AS Expr3, '" & SqlQuote(_parentTopicCode) & "' AS Expr4, SeqNum, InUse, ImgIdx FROM Topics" & " WHERE TopicCode='" & SqlQuote(DraggedNode.Tag) & "';"
@@ -567,17 +567,17 @@ Partial Friend Class PadForm
             Me.ProgressIndicator.Value = 0
 
             Dim til(lngNewNodeCount) As TreeNode
-            Call HelpLinks.ud(DropTargetNode.Nodes(0), til, iArrayCounter, False)
+            Call HelpLinks.CollectSubtreeNodes(DropTargetNode.Nodes(0), til, iArrayCounter, False)
             ReDim Preserve til(iArrayCounter)
             For Each tn2 As TreeNode In til
-                Base.glngLastTopicNum = HelpLinks.blb() + 1
+                Base.glngLastTopicNum = HelpLinks.GetLastTopicNum() + 1
 
                 _parentTopicCode = tn2.Parent.Tag
-                ' One deeper than the value HelpLinks.ud returns for the node.
-                lngNewIndentLevel = HelpLinks.ud(tn2) + 1
-                TopicSuffix = HelpLinks.bkv(CStr(tn2.Tag))
-                lngLatestPrefix = HelpLinks.ud()
-                ' The prefix goes up by one only when HelpLinks.ud() returns the prefix already in
+                ' One deeper than the value HelpLinks.GetMaxNodeNum returns for the node.
+                lngNewIndentLevel = HelpLinks.GetMaxNodeNum(tn2) + 1
+                TopicSuffix = HelpLinks.GetLinkCode(CStr(tn2.Tag))
+                lngLatestPrefix = HelpLinks.GetClientRelease()
+                ' The prefix goes up by one only when HelpLinks.GetClientRelease() returns the prefix already in
                 ' use. For example, prefix 4 with a returned 4 gives 5 for this row.
                 If lngLatestPrefix = lngTopicPrefix Then
                     lngTopicPrefix = lngTopicPrefix + 1

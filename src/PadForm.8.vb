@@ -20,7 +20,7 @@ Partial Friend Class PadForm
     End Function
 #Region " Menu event handler "
     'For the file maintenance screen
-    Private Sub ShowBranchProperties(ByVal sender As Object, ByVal e As System.EventArgs) Handles ano.Click
+    Private Sub ShowBranchProperties(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem33.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuItemProperties_Click")
         Dim x As String
         Dim frmProps As branchprops
@@ -38,9 +38,9 @@ Partial Friend Class PadForm
         frmProps = New branchprops(_iconResource.ilTreeIcons)
         ' The topic code is captured in x before the dialog, so the same topic can be reselected
         ' after the tree is reloaded.
-        frmProps.axh = TreeView1.SelectedNode.Tag
-        frmProps.axk = TreeView1.SelectedNode.Text
-        frmProps.axn = TreeView1.SelectedNode.ImageIndex
+        frmProps.TopicCode = TreeView1.SelectedNode.Tag
+        frmProps.BranchTitle = TreeView1.SelectedNode.Text
+        frmProps.IconIndex = TreeView1.SelectedNode.ImageIndex
         frmProps.Owner = Me
         Application.DoEvents()
         frmProps.ShowDialog()
@@ -50,16 +50,16 @@ Partial Friend Class PadForm
             'This screen has to show all of the Branches - even those children that are hidden.
             SetBusyCursor(Me, True)
             _suppressRefresh = True
-            HelpLinks.ud(TreeView1, _topicRecords, False, gstrSortOrder)
+            HelpLinks.PopulateTree(TreeView1, _topicRecords, False, gstrSortOrder)
             _suppressRefresh = False
             SetBusyCursor(Me, False)
 
             'Now that we have the full tree back up, reselect the node after the modification
-            HelpLinks.ud(x, TreeView1, _viewMode)  'uses the topic code to select the node
+            HelpLinks.SelectTopicNode(x, TreeView1, _viewMode)  'uses the topic code to select the node
             TreeView1.SelectedNode.Expand()
         End If
     End Sub
-    Private Sub RefreshTree(ByVal sender As Object, ByVal e As System.EventArgs) Handles ant.Click
+    Private Sub RefreshTree(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem34.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuToolsRefresh_Click")
 
         SetBusyCursor(Me, True)
@@ -71,7 +71,7 @@ Partial Friend Class PadForm
         TreeView1.SelectedNode = Nothing
 
         'This functionality was put in a global for re-usability
-        HelpLinks.ud(TreeView1, _topicRecords, False, gstrSortOrder)
+        HelpLinks.PopulateTree(TreeView1, _topicRecords, False, gstrSortOrder)
         ' An empty value in the first record means the database holds no topics.
         If _topicRecords(0).Value <> "" Then
             TreeView1.SelectedNode = TreeView1.Nodes(0)
@@ -95,10 +95,10 @@ Partial Friend Class PadForm
             If Not DropTargetNode.Equals(DraggedNode) Then
                 SetBusyCursor(Me, True)
                 'first we add the child to the selected node - $ newNode
-                glngLastTopicNum = HelpLinks.blb() + 1
+                glngLastTopicNum = HelpLinks.GetLastTopicNum() + 1
                 'new branch parent = selected branch
                 'new branch level = parent level +1
-                _newTopicCode = HelpLinks.ud() & "T" & strman.FormatNumberGet(glngLastTopicNum, "0000000")
+                _newTopicCode = HelpLinks.GetClientRelease() & "T" & strman.FormatNumberGet(glngLastTopicNum, "0000000")
                 _parentTopicCode = DropTargetNode.Tag
                 'now add the new rows
                 newNode.Text = DraggedNode.Text
@@ -108,10 +108,10 @@ Partial Friend Class PadForm
                 DropTargetNode.Nodes.Add(newNode)
                 DropTargetNode.Expand()
                 '**********************************************************************
-                y = HelpLinks.ud(DropTargetNode) + 1
+                y = HelpLinks.GetMaxNodeNum(DropTargetNode) + 1
                 ' Writes the database row after the tree node is added. The new node carries the
                 ' new code, not the dragged node's tag.
-                HelpLinks.ud(y, DraggedNode.Text, _newTopicCode, _parentTopicCode, DraggedNode.Tag, DraggedNode.ImageIndex, "", NodePath, 0, "Default")
+                HelpLinks.AddNewTopic(y, DraggedNode.Text, _newTopicCode, _parentTopicCode, DraggedNode.Tag, DraggedNode.ImageIndex, "", NodePath, 0, "Default")
                 SetBusyCursor(Me, False)
             End If
         End If
@@ -134,15 +134,15 @@ Partial Friend Class PadForm
                 dbTopicPaste.Open(gstrConnectionString)
 
                 'first we add the child to the selected node - $ newNode
-                glngLastTopicNum = HelpLinks.blb() + 1
+                glngLastTopicNum = HelpLinks.GetLastTopicNum() + 1
                 'new branch parent = selected branch
                 'new branch level = parent level +1
                 _parentTopicCode = DropTargetNode.Tag
                 ' The new row's [Level] is one more than the value returned for the drop target.
-                y = HelpLinks.ud(DropTargetNode) + 1
-                TopicSuffix = HelpLinks.bkv(DraggedNode.Tag)
+                y = HelpLinks.GetMaxNodeNum(DropTargetNode) + 1
+                TopicSuffix = HelpLinks.GetLinkCode(DraggedNode.Tag)
                 ' The new code keeps the dragged topic's suffix and takes a new prefix.
-                _newTopicCode = HelpLinks.ud() & TopicSuffix
+                _newTopicCode = HelpLinks.GetClientRelease() & TopicSuffix
                 newNode.Text = DraggedNode.Text
                 newNode.Tag = _newTopicCode
                 DropTargetNode.Nodes.Add(newNode)
@@ -174,16 +174,16 @@ Partial Friend Class PadForm
 
         'check for the trivial case...that no nodes are selected
         If TreeView1.SelectedNode Is Nothing Then
-            System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_MustSelectABranch"), AppCaption.ut(""), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
+            System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_MustSelectABranch"), AppCaption.GetCaption(""), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
             Exit Sub
         End If
 
         'may not always want to allow this
         If TreeView1.SelectedNode.GetNodeCount(True) = 0 Then
-            System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_MustUseDelBranch"), AppCaption.ut(""), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
+            System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_MustUseDelBranch"), AppCaption.GetCaption(""), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
             Exit Sub
         End If
-        If System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_ConfirmDelBranches"), AppCaption.ut(""), Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question) <> System.Windows.Forms.DialogResult.Yes Then
+        If System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_ConfirmDelBranches"), AppCaption.GetCaption(""), Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question) <> System.Windows.Forms.DialogResult.Yes Then
             Exit Sub
         End If
 
@@ -206,16 +206,16 @@ Partial Friend Class PadForm
         ' starts at -1 and goes into the call below.
         ReDim tstArray(iNumOfBranchesToDelete)
         'get array of trees that will be deleted
-        HelpLinks.ud(TreeView1.SelectedNode.Nodes(0), tstArray, iCounter, False)
+        HelpLinks.CollectSubtreeNodes(TreeView1.SelectedNode.Nodes(0), tstArray, iCounter, False)
 
         'first delete the selected node
         strSQLq = "Delete * from Topics where TopicCode = '" & SqlText(TreeView1.SelectedNode.Tag) & "';"
         dbCon.Execute(strSQLq)
-        iNumOfBranchesToDelete = HelpLinks.bky(TreeView1.SelectedNode.Tag)
+        iNumOfBranchesToDelete = HelpLinks.countparents(TreeView1.SelectedNode.Tag)
         If iNumOfBranchesToDelete = 1 Then
             ' TopicDetail is keyed by the value derived from the tag, not by the tag itself. It is
             ' removed only when the call above returns 1.
-            strSQLq = "Delete * from TopicDetail where TopicCode = '" & SqlText(HelpLinks.bkv(TreeView1.SelectedNode.Tag)) & "';"
+            strSQLq = "Delete * from TopicDetail where TopicCode = '" & SqlText(HelpLinks.GetLinkCode(TreeView1.SelectedNode.Tag)) & "';"
             dbCon.Execute(strSQLq)
         End If
         ' Trims the array to indexes 0..iCounter. If iCounter is still -1, the array is empty and
@@ -224,9 +224,9 @@ Partial Friend Class PadForm
         For Each TstObj In tstArray
             strSQLq = "Delete * from Topics where TopicCode = '" & SqlText(TstObj.Tag) & "';"
             dbCon.Execute(strSQLq)
-            iNumOfBranchesToDelete = HelpLinks.bky(TstObj.Tag)
+            iNumOfBranchesToDelete = HelpLinks.countparents(TstObj.Tag)
             If iNumOfBranchesToDelete = 1 Then
-                strSQLq = "Delete * from TopicDetail where TopicCode = '" & SqlText(HelpLinks.bkv(TstObj.Tag)) & "';"
+                strSQLq = "Delete * from TopicDetail where TopicCode = '" & SqlText(HelpLinks.GetLinkCode(TstObj.Tag)) & "';"
                 dbCon.Execute(strSQLq)
             End If
             ProgressIndicator.Increment(1)
@@ -235,7 +235,7 @@ Partial Friend Class PadForm
         dbCon.Close()
 
         strman.Sleep(1) 'ensure no race condition
-        HelpLinks.ud(TreeView1, _topicRecords, False, gstrSortOrder)
+        HelpLinks.PopulateTree(TreeView1, _topicRecords, False, gstrSortOrder)
         _suppressRefresh = False
         ' An empty first record means the whole tree is gone, so the startup document is shown
         ' instead of selecting a node.
@@ -260,11 +260,11 @@ Partial Friend Class PadForm
             _newTopicCode = _newTopicCode.Trim
             ' Saves the current document before jumping so edits aren't lost.
             SaveCurrentRtf()
-            HelpLinks.ud(_newTopicCode, TreeView1, _viewMode)
+            HelpLinks.SelectTopicNode(_newTopicCode, TreeView1, _viewMode)
 
         Else
             ' Every other link is URL-decoded before it is opened.
-            LinkOpener.aba(System.Web.HttpUtility.UrlDecode(e.LinkText), Me)
+            LinkOpener.OpenLink(System.Web.HttpUtility.UrlDecode(e.LinkText), Me)
         End If
 
     End Sub
@@ -326,7 +326,7 @@ Partial Friend Class PadForm
             Next
         End If
     End Sub
-    Private Sub UpdateDragMenuState(ByVal sender As Object, ByVal e As System.EventArgs) Handles ame.Popup
+    Private Sub UpdateDragMenuState(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupContextMenu.Popup
         Dim bolNDoptionDis As Boolean = True
         ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNodeDrag_Popup")
         'based on the child nodes one is allowed to copy only
@@ -339,10 +339,10 @@ Partial Friend Class PadForm
 
             If DropTargetNode IsNot Nothing Then
                 ' Item 31 is turned off when either test below returns True for the drop target.
-                If HelpLinks.ud(DropTargetNode, TreeView1.SelectedNode.Tag) = bolNDoptionDis Then
+                If HelpLinks.IsDescendantOfTopic(DropTargetNode, TreeView1.SelectedNode.Tag) = bolNDoptionDis Then
                     'if the target is a child of the select node
                     ClickMenuItem31.Enabled = False
-                ElseIf HelpLinks.ud(DropTargetNode, DraggedNode.Tag) = bolNDoptionDis Then
+                ElseIf HelpLinks.IsDescendantOfTopic(DropTargetNode, DraggedNode.Tag) = bolNDoptionDis Then
                     ClickMenuItem31.Enabled = False
                 End If
             End If
@@ -358,7 +358,7 @@ Partial Friend Class PadForm
             ClickMenuItem39.Enabled = True
         End If
     End Sub
-    Private Sub ShowPageSetup(ByVal sender As Object, ByVal e As System.EventArgs) Handles aoz.Click
+    Private Sub ShowPageSetup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem38.Click
         Application.DoEvents()
         Dim oPageSetupDlg As PageSetupDialog
         'set the page's setting to the defaults that are already setup
@@ -369,7 +369,7 @@ Partial Friend Class PadForm
             oPageSetupDlg.PageSettings = m_PageSettings
             oPageSetupDlg.ShowDialog()
         Catch exGen As Exception
-            MessageBox.Show(exGen.Message, AppCaption.ut(""), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exGen.Message, AppCaption.GetCaption(""), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 #End Region
@@ -402,7 +402,7 @@ Partial Friend Class PadForm
                 dbTopicMove.Open(gstrConnectionString)
 
                 'first we need to get the proper parent data
-                y = HelpLinks.ud(DropTargetNode) + 1
+                y = HelpLinks.GetMaxNodeNum(DropTargetNode) + 1
                 'now update this record in the database
                 m_sql = "UPDATE Topics SET ParentTopicCode = '" & SqlText(DropTargetNode.Tag) & "', [Level] = " & y & " WHERE TopicCode='" & SqlText(DraggedNode.Tag) & "';"
                 dbTopicMove.Execute(m_sql)
@@ -416,7 +416,7 @@ Partial Friend Class PadForm
         ' Saves the open document before settings are written and the form closes.
         SaveCurrentRtf()
 
-        AppShutdown.ci()
+        AppShutdown.RemoveTemporaryFiles()
         AppBasic.apphealth.SaveSetting("Tree Width", CStr(Me.TreeView1.Width))
         AppBasic.apphealth.SaveSetting("Document Word Wrap", CStr(_documentWordWrap))
         AppBasic.apphealth.SaveSetting("Browser Font Size", CStr(BrowserHost.GetFontSize()))
@@ -431,16 +431,16 @@ Partial Friend Class PadForm
         ' contains "TRIAL" in any case, and all settings are saved before it.
         If gbooNeedToRestartProgAfterCFU = False Then
             'remind the user when this is a trial version
-            If InStrGet(AppCaption.ut("").ToUpper, "TRIAL") > 0 Then
+            If InStrGet(AppCaption.GetCaption("").ToUpper, "TRIAL") > 0 Then
                 Dim objTrialRemind As New frmRemind
-                objTrialRemind.aio = False
+                objTrialRemind.TrialExpired = False
                 objTrialRemind.Owner = Me
                 objTrialRemind.ShowDialog()
                 Application.DoEvents()
             End If
         End If
     End Sub
-    Private Sub ExpandAllBranches(ByVal sender As Object, ByVal e As System.EventArgs) Handles apl.Click
+    Private Sub ExpandAllBranches(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem40.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuToolsExpandAll_Click")
         Dim MyNode As TreeNode = New TreeNode
         SetBusyCursor(Me, True)
@@ -458,7 +458,7 @@ Partial Friend Class PadForm
         TreeView1.EndUpdate()
         SetBusyCursor(Me, False)
     End Sub
-    Private Sub CollapseAllBranches(ByVal sender As Object, ByVal e As System.EventArgs) Handles apr.Click
+    Private Sub CollapseAllBranches(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem41.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuToolsCollapseAll_Click")
         Dim MyNode As TreeNode = New TreeNode
         SetBusyCursor(Me, True)
@@ -491,7 +491,7 @@ Partial Friend Class PadForm
     ''' <summary>
     ''' find and replace
     ''' </summary>
-    Private Sub ShowFindReplace(ByVal sender As Object, ByVal e As System.EventArgs) Handles apx.Click
+    Private Sub ShowFindReplace(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem42.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuEditFindReplace_Click")
         Dim x As ReplaceDialog
 
@@ -600,7 +600,7 @@ Partial Friend Class PadForm
 
 
         '***** go do the refresh of things
-        HelpLinks.ud((lc), TreeView1, _viewMode)
+        HelpLinks.SelectTopicNode((lc), TreeView1, _viewMode)
     End Sub
     Private Sub AddBookmark(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem43.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuBookmarksAdd_Click")
@@ -608,7 +608,7 @@ Partial Friend Class PadForm
 
         ' A bookmark needs a selected topic. Its code and text seed the dialog.
         If TreeView1.SelectedNode Is Nothing Then
-            System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_MustSelBranchBook"), AppCaption.ut(""), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
+            System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_MustSelBranchBook"), AppCaption.GetCaption(""), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
             Exit Sub
         End If
         'at this point have a selected node that we need to proceed to bookmark
@@ -617,10 +617,10 @@ Partial Friend Class PadForm
         frmBM = New RTFStand.AddBookmark(lstrDBID, _selectedTopicCode, _iconResource.ilTreeIcons)
         With frmBM
             .Owner = Me
-            .Caption = AppCaption.ut("")
+            .Caption = AppCaption.GetCaption("")
             .AddText = TreeView1.SelectedNode.Text
-            .HelpFile = HelpLinks.bla()
-            .HelpTopic = HelpLinks.ud(HelpLinks.HelpTopic._Add_Topic_Bookmark)
+            .HelpFile = HelpLinks.HelpFilePath()
+            .HelpTopic = HelpLinks.HelpContext(HelpLinks.HelpTopic._Add_Topic_Bookmark)
             Application.DoEvents()
             .ShowDialog()
         End With
@@ -636,31 +636,31 @@ Partial Friend Class PadForm
         frmRBM = New RTFStand.GenBookMarkMaint(Me._iconResource.ilTreeIcons, lstrDBID)
         With frmRBM
             .Owner = Me
-            .Caption = AppCaption.ut("")
+            .Caption = AppCaption.GetCaption("")
             .BookmarkType = GenBookMarkMaint.BookmarkTypes.GenTopic
-            .HelpFile = HelpLinks.bla()
-            .HelpTopic = HelpLinks.ud(HelpLinks.HelpTopic._Remove_Topic_Bookmark)
+            .HelpFile = HelpLinks.HelpFilePath()
+            .HelpTopic = HelpLinks.HelpContext(HelpLinks.HelpTopic._Remove_Topic_Bookmark)
             Application.DoEvents()
             .ShowDialog()
         End With
         ''refresh the menu
         RebuildBookmarksMenu()
     End Sub
-    Private Sub ImportRtfFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles akn.Click
+    Private Sub ImportRtfFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveMenuItem.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuFileImportRTF_Click")
 
         SetBusyCursor(Me, True)
 
         ' Expects a selected node. Its full path is passed along with the file load.
-        LoadFileToRtb(RichTextBoxStreamType.RichText, Editor, AppCaption.ut(""), StatusBarControl, TreeView1.SelectedNode.FullPath)
+        LoadFileToRtb(RichTextBoxStreamType.RichText, Editor, AppCaption.GetCaption(""), StatusBarControl, TreeView1.SelectedNode.FullPath)
 
         SetBusyCursor(Me, False)
     End Sub
-    Private Sub OnAddBookmarkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles akx.Click
+    Private Sub OnAddBookmarkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintMenuItem.Click
         ' Reuses the bookmark handler with no sender, so both entry points behave the same.
         AddBookmark(Nothing, Nothing)
     End Sub
-    Private Sub OnImportRtfClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ali.Click
+    Private Sub OnImportRtfClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles FindMenuItem.Click
         ImportRtfFile(Nothing, Nothing)
     End Sub
     Private Sub InitStatusBar()

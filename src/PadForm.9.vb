@@ -200,7 +200,7 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub OnSpellingClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpellingMenuItem.Click
+    Private Sub OnSpellingClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WordWrapMenuItem.Click
         AddDebugComment("frmPad.mnuToolsSpelling_Click")
         If Editor.Visible = True Then
             'Opens the spell checker

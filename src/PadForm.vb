@@ -142,7 +142,6 @@ Partial Friend Class PadForm
     Friend WithEvents _enhancedMenu As WinOnly.EnhancedMenu
     Friend WithEvents _coolbar As AppBasic.Coolbar
     Friend WithEvents _fontNameComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents _fontSizeComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents _menuView As System.Windows.Forms.MenuItem
     Friend WithEvents _menuViewToolbars As System.Windows.Forms.MenuItem
     Friend WithEvents _menuViewToolbar1 As System.Windows.Forms.MenuItem

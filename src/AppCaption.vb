@@ -1,0 +1,29 @@
+''' <summary>
+''' The captions the program shows: its name, with the pad or dialog it is about. A class of shared
+''' functions, because a module's gProgName would clash with Base.gProgName.
+''' </summary>
+Friend Class AppCaption
+
+    ''' <summary>"Detail - Ideaspad", or the program name alone for an empty detail.</summary>
+    Friend Shared Function GetCaption(ByVal strDetail As String) As String
+        If (strDetail & "").Trim = "" Then Return Base.gProgName
+        Return strDetail & " - " & Base.gProgName
+    End Function
+
+    ''' <summary>The program name, with the detail after it when one is given.</summary>
+    Friend Shared Function gProgName(ByVal strDetail As String) As String
+        If (strDetail & "").Trim = "" Then Return Base.gProgName
+        Return Base.gProgName & " - " & strDetail
+    End Function
+
+    ''' <summary>
+    ''' Marks a copy made for printing: a trial build (its caption says "Trial") adds a last line
+    ''' naming the program the text was printed with. Other builds leave the copy as it is.
+    ''' </summary>
+    Friend Shared Sub StampTrialNotice(ByVal rtb As RichTextBox)
+        If Not GetCaption("").ToUpper.Contains("TRIAL") Then Exit Sub
+        rtb.Select(rtb.TextLength, 0)
+        rtb.SelectedText = Environment.NewLine & "Printed with " & GetCaption("")
+    End Sub
+
+End Class
