@@ -4,10 +4,15 @@
 ''' </summary>
 Friend Class AppCaption
 
-    ''' <summary>"Detail - Ideaspad", or the program name alone for an empty detail.</summary>
+    ''' <summary>
+    ''' "Detail - Ideaspad", or the program name alone for an empty detail; a trial build (its
+    ''' product version says "Trial") is named "Ideaspad Trial".
+    ''' </summary>
     Friend Shared Function GetCaption(ByVal strDetail As String) As String
-        If (strDetail & "").Trim = "" Then Return Base.gProgName
-        Return strDetail & " - " & Base.gProgName
+        Dim lstrName As String = Base.gProgName
+        If FileVersionInfo.GetVersionInfo(GetType(AppCaption).Assembly.Location).ProductVersion.ToUpper.Contains("TRIAL") Then lstrName &= " Trial"
+        If (strDetail & "").Trim = "" Then Return lstrName
+        Return strDetail & " - " & lstrName
     End Function
 
     ''' <summary>The program name, with the detail after it when one is given.</summary>

@@ -190,7 +190,8 @@ Friend Module HelpLinks
 
     ''' <summary>The topic number of a code, e.g. 42 for "3T0000042".</summary>
     Private Function GetTopicNumber(ByVal strTopicCode As String) As Long
-        Return CLng(Val(GetLinkCode(strTopicCode).Substring(Math.Min(1, GetLinkCode(strTopicCode).Length))))
+        Dim lstrLinkCode As String = GetLinkCode(strTopicCode)
+        Return CLng(Val(lstrLinkCode.Substring(Math.Min(1, lstrLinkCode.Length))))
     End Function
 
     ''' <summary>The numeric prefix of a code, e.g. 3 for "3T0000042"; 0 when there is none.</summary>
@@ -425,7 +426,7 @@ Friend Module HelpLinks
         Try
             ExecuteWithValues(lcnDB, "INSERT INTO Topics ( [Level], Title, TopicCode, ParentTopicCode, SeqNum, InUse, ImgIdx ) Values(?, ?, ?, ?, ?, True, ?);", _
                               lngLevel, strTitle, strNewCode, strParentCode & "", intSeqNum, intImgIdx)
-            ' The copy of a topic keeps its content when the code is new; a link shares the content there is.
+            ' A new link code gets content (a copy of strSourceCode's, or new); content already stored is kept.
             If Not ReadTopicDetail(lstrLinkCode).Found Then
                 If lSource.Found Then
                     ExecuteWithValues(lcnDB, "INSERT INTO TopicDetail ( TopicCode, Detail, TemplateID, LockingFlag, ByteLen, Options ) Values(?, ?, ?, ?, ?, ?);", _

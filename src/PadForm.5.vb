@@ -352,6 +352,17 @@ Partial Friend Class PadForm
         Me.Editor.AutoWordSelection = False
 
         _baseHost = LangText.GetString("InternalLink_Tag")
+
+        ' Fills the tree and the Bookmarks and Templates menus, then shows the startup page, or
+        ' the startup topic when the page is off.
+        RefreshTree(Nothing, Nothing)
+        RebuildBookmarksMenu()
+        RefreshTemplatesMenu()
+        If _isAutoSaveOn Then
+            ShowStartupDocument(Nothing, Nothing)
+        ElseIf _searchPhrase <> "" Then
+            HelpLinks.LooptoNode(_searchPhrase, TreeView1, _viewMode)
+        End If
     End Sub
 #End Region
 
@@ -422,7 +433,7 @@ Partial Friend Class PadForm
 
 #Region " Popup Menu Events "
 
-    Private Sub OnAddBranchClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddItemMenu.Click
+    Private Sub OnAddBranchClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddItemMenu.Click, ClickMenuItem27.Click
         AddBranch("")
     End Sub
 

@@ -131,7 +131,7 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub OnFontSettingsChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem27.Click
+    Private Sub OnFontSettingsChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         ApplyFonts("")
 

@@ -68,6 +68,7 @@ Public Class LicenceBox
         Dim lstrLicence As String = GetText("Licence_Text").Replace("[Product]", ProdName).Replace("[CR]", vbCrLf)
         If LicenseSectionSkip <> "" Then lstrLicence = lstrLicence.Replace(LicenseSectionSkip, "")
         mLicence.Text = lstrLicence
+        mLicence.Select(0, 0)
     End Sub
 
     Private Sub OnPageSetupClick(ByVal sender As Object, ByVal e As EventArgs)

@@ -28,9 +28,9 @@ Public Module UpdateFuncs
         Return lobjNeeded.Major = lobjRunning.Major AndAlso lobjNeeded <= lobjRunning
     End Function
 
-    ''' <summary>The version of the running program.</summary>
+    ''' <summary>The version of the running program (of this library where no program assembly is known, as in a test host's app domain).</summary>
     Friend Function ProgramVersion() As Version
-        Return Reflection.Assembly.GetEntryAssembly().GetName().Version
+        Return If(Reflection.Assembly.GetEntryAssembly(), GetType(UpdateFuncs).Assembly).GetName().Version
     End Function
 
 End Module

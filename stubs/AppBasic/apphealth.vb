@@ -17,7 +17,6 @@ Public Module apphealth
     ''' <summary>Shows the wait cursor over the window while busy, the normal one after.</summary>
     Public Sub Busy(ByVal window As Control, ByVal isBusy As Boolean)
         window.Cursor = If(isBusy, Cursors.WaitCursor, Cursors.Default)
-        Application.DoEvents()
     End Sub
 
     ''' <summary>

@@ -52,14 +52,15 @@ Public Class AddBookmark
     ' Stores the bookmark in the first entry with a blank name, or after the last one.
     Public Sub Save(ByVal name As String, ByVal icon As Integer)
         Const type As GenBookMarkMaint.BookmarkTypes = GenBookMarkMaint.BookmarkTypes.GenTopic
-        Dim count As Integer = GenBookMarkMaint.ItemCount(type, mDBID)
+        Dim store As AppBasic.InitalXMLConfig = GenBookMarkMaint.Settings(type, mDBID)
+        Dim count As String = store.GetValue("ItemCount", "")
         Dim z As Integer = 0
-        Do While z <= count AndAlso GenBookMarkMaint.ReadSetting(type, mDBID, GenBookMarkMaint.NameKey(type, z)) <> ""
+        Do While z <= Val(count) AndAlso store.GetValue(GenBookMarkMaint.NameKey(type, z), "") <> ""
             z += 1
         Loop
-        GenBookMarkMaint.SaveSetting(type, mDBID, GenBookMarkMaint.NameKey(type, z), name)
-        GenBookMarkMaint.SaveSetting(type, mDBID, GenBookMarkMaint.ImgKey(type, z), CStr(icon))
-        GenBookMarkMaint.SaveSetting(type, mDBID, "Bookmarks-" & z, mTopicCode)
-        If z > count OrElse GenBookMarkMaint.ReadSetting(type, mDBID, "ItemCount") = "" Then GenBookMarkMaint.SaveSetting(type, mDBID, "ItemCount", CStr(z))
+        store.SetValue(GenBookMarkMaint.NameKey(type, z), name)
+        store.SetValue(GenBookMarkMaint.ImgKey(type, z), CStr(icon))
+        store.SetValue("Bookmarks-" & z, mTopicCode)
+        If z > Val(count) OrElse count = "" Then store.SetValue("ItemCount", CStr(z))
     End Sub
 End Class

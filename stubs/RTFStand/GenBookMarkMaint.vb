@@ -33,23 +33,25 @@ Public Class GenBookMarkMaint
 
     ' One item per stored entry with a name; the item's Tag is the entry number.
     Private Sub FillList()
+        Dim store As AppBasic.InitalXMLConfig = Settings(BookmarkType, mDBID)
         lvwItems.Items.Clear()
-        For z As Integer = 0 To ItemCount(BookmarkType, mDBID)
-            Dim name As String = ReadSetting(BookmarkType, mDBID, NameKey(BookmarkType, z))
+        For z As Integer = 0 To CInt(Val(store.GetValue("ItemCount", "")))
+            Dim name As String = store.GetValue(NameKey(BookmarkType, z), "")
             If name = "" Then Continue For
             Dim item As ListViewItem = lvwItems.Items.Add(name)
             item.Tag = z
-            item.ImageIndex = CInt(Val(ReadSetting(BookmarkType, mDBID, ImgKey(BookmarkType, z))))
+            item.ImageIndex = CInt(Val(store.GetValue(ImgKey(BookmarkType, z), "")))
         Next
     End Sub
 
     ' Blanks the name (and the icon and topic) of every selected entry.
     Public Sub RemoveSelected()
+        Dim store As AppBasic.InitalXMLConfig = Settings(BookmarkType, mDBID)
         For Each item As ListViewItem In lvwItems.SelectedItems
             Dim z As Integer = CInt(item.Tag)
-            SaveSetting(BookmarkType, mDBID, NameKey(BookmarkType, z), "")
-            SaveSetting(BookmarkType, mDBID, ImgKey(BookmarkType, z), "")
-            If BookmarkType = BookmarkTypes.GenTopic Then SaveSetting(BookmarkType, mDBID, "Bookmarks-" & z, "")
+            store.SetValue(NameKey(BookmarkType, z), "")
+            store.SetValue(ImgKey(BookmarkType, z), "")
+            If BookmarkType = BookmarkTypes.GenTopic Then store.SetValue("Bookmarks-" & z, "")
         Next
         FillList()
     End Sub
@@ -63,16 +65,9 @@ Public Class GenBookMarkMaint
         Return If(type = BookmarkTypes.GenTopic, "BookmarkImgIdx-" & z, "ImgIdx" & z)
     End Function
 
-    Friend Shared Function ItemCount(ByVal type As BookmarkTypes, ByVal dbid As String) As Integer
-        Return CInt(Val(ReadSetting(type, dbid, "ItemCount")))
-    End Function
-
     ' Bookmarks are in the pad's LocalUserGroup settings, templates in its LocalUserConfig settings.
-    Friend Shared Function ReadSetting(ByVal type As BookmarkTypes, ByVal dbid As String, ByVal key As String) As String
-        Throw New NotImplementedException()
+    Friend Shared Function Settings(ByVal type As BookmarkTypes, ByVal dbid As String) As AppBasic.InitalXMLConfig
+        Dim configType As AppBasic.InitalXMLConfig.XmlConfigType = If(type = BookmarkTypes.GenTopic, AppBasic.InitalXMLConfig.XmlConfigType.LocalUserGroup, AppBasic.InitalXMLConfig.XmlConfigType.LocalUserConfig)
+        Return New AppBasic.InitalXMLConfig(configType, dbid, "")
     End Function
-
-    Friend Shared Sub SaveSetting(ByVal type As BookmarkTypes, ByVal dbid As String, ByVal key As String, ByVal value As String)
-        Throw New NotImplementedException()
-    End Sub
 End Class

@@ -64,8 +64,8 @@ Public Class spellchecker
             Return mDoing
         End Get
         Set(ByVal value As Boolean)
-            mDoing = value
-            If Not value Then Exit Property
+            mDoing = value AndAlso Not Me.IsDisposed
+            If Not mDoing Then Exit Property
             mWordStart = 0
             mWord = ""
             ' The first word is looked for once messages are pumped, so a caller sees True first.

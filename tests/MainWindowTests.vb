@@ -1,0 +1,141 @@
+Imports Xunit
+
+''' <summary>The main window's jobs: start, open and edit, add, rename, delete and close.</summary>
+Public Class MainWindowTests
+    Private Shared Function Titles(ByVal nodes As TreeNodeCollection) As String
+        Return String.Join(",", nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+    End Function
+
+    Private Shared Sub AddRoot(ByVal frm As PadForm, ByVal strTitle As String)
+        TestPad.Answer(TestPad.Typed(strTitle))
+        frm.ClickMenuItem19.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub StartFillsTheTreeFromThePadSortedWithTheTrialCaption()
+        TestPad.NewPad()
+        Dim lfrm As PadForm = TestPad.OpenWindow()
+        AddRoot(lfrm, "Zeta")
+        AddRoot(lfrm, "Alpha")
+        TestPad.CloseWindow(lfrm)
+
+        lfrm = TestPad.OpenWindow()
+        Assert.Equal("Alpha,Zeta", Titles(lfrm.TreeView1.Nodes))
+        Assert.Contains("Trial", lfrm.Text)
+        Assert.Equal(4, lfrm.ToolCoolbar.Bands.Count)
+        Assert.True(lfrm.ToolCoolbar.Bands(0).Buttons.Count > 0)
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub EditsAreSavedWhenLeavingTheTopicAndKeptAfterARestart()
+        TestPad.NewPad()
+        Dim lfrm As PadForm = TestPad.OpenWindow()
+        AddRoot(lfrm, "First")
+        AddRoot(lfrm, "Second")
+        Dim lnodFirst As TreeNode = lfrm.TreeView1.Nodes(0)
+        lfrm.TreeView1.SelectedNode = lnodFirst
+        lfrm.Editor.Focus()
+        lfrm.Editor.Text = "bold words"
+        lfrm.Editor.SelectAll()
+        lfrm.Editor.SelectionFont = New Font(lfrm.Editor.Font, FontStyle.Bold)
+        lfrm.TreeView1.Focus()
+        lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(1)
+        Assert.Equal("", lfrm.Editor.Text)
+        lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
+        Assert.Equal("bold words", lfrm.Editor.Text)
+        TestPad.CloseWindow(lfrm)
+
+        lfrm = TestPad.OpenWindow()
+        lfrm.TreeView1.SelectedNode = Nothing
+        lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
+        Assert.Equal("bold words", lfrm.Editor.Text.TrimEnd())
+        Assert.Contains("\b", lfrm.Editor.Rtf)
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub NewBranchesRefuseABlankTitleOrATilde()
+        TestPad.NewPad()
+        Dim lfrm As PadForm = TestPad.OpenWindow()
+        AddRoot(lfrm, "   ")
+        Assert.Equal(0, lfrm.TreeView1.Nodes.Count)
+        TestPad.Answer(TestPad.Typed("a~b"), TestPad.Clicked("OK"))
+        lfrm.ClickMenuItem19.PerformClick()
+        Assert.Equal(0, lfrm.TreeView1.Nodes.Count)
+
+        AddRoot(lfrm, "Parent")
+        lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
+        TestPad.Answer(TestPad.Typed("Child"))
+        lfrm.ClickMenuItem27.PerformClick()
+        Dim lnodChild As TreeNode = lfrm.TreeView1.Nodes(0).Nodes(0)
+        Assert.Equal("Child", lnodChild.Text)
+        Assert.Same(lnodChild, lfrm.TreeView1.SelectedNode)
+        Assert.Equal("Parent", TestPad.PadValue("SELECT p.Title FROM Topics c JOIN Topics p ON p.TopicCode = c.ParentTopicCode WHERE c.Title = @v", "Child"))
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub RenameAndDeleteKeepTheTreeAndThePadTogether()
+        TestPad.NewPad()
+        Dim lfrm As PadForm = TestPad.OpenWindow()
+        AddRoot(lfrm, "Parent")
+        lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
+        TestPad.Answer(TestPad.Typed("Child"))
+        lfrm.AddItemMenu.PerformClick()
+
+        TestPad.Answer(TestPad.Typed("Renamed"))
+        lfrm.ClickMenuItem01.PerformClick()
+        Assert.Equal("Renamed", lfrm.TreeView1.SelectedNode.Text)
+        Assert.Equal(1L, TestPad.PadValue("SELECT count(*) FROM Topics WHERE Title = @v", "Renamed"))
+
+        ' A topic with children is refused.
+        lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
+        TestPad.Answer(TestPad.Clicked("OK"))
+        lfrm.ClickMenuItem11.PerformClick()
+        Assert.Equal(1L, TestPad.PadValue("SELECT count(*) FROM Topics WHERE Title = @v", "Parent"))
+
+        lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0).Nodes(0)
+        TestPad.Answer(TestPad.Clicked("Yes"))
+        lfrm.ClickMenuItem11.PerformClick()
+        Assert.Equal(0, lfrm.TreeView1.Nodes(0).Nodes.Count)
+        Assert.Equal(0L, TestPad.PadValue("SELECT count(*) FROM Topics WHERE Title = @v", "Renamed"))
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteBranchesRemovesTheTopicAndAllBelowIt()
+        TestPad.NewPad()
+        Dim lfrm As PadForm = TestPad.OpenWindow()
+        AddRoot(lfrm, "Keep")
+        AddRoot(lfrm, "Top")
+        lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(1)
+        TestPad.Answer(TestPad.Typed("Middle"))
+        lfrm.AddItemMenu.PerformClick()
+        TestPad.Answer(TestPad.Typed("Bottom"))
+        lfrm.AddItemMenu.PerformClick()
+        lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(1)
+        TestPad.Answer(TestPad.Clicked("Yes"))
+        lfrm.ClickMenuItem37.PerformClick()
+        Assert.Equal("Keep", Titles(lfrm.TreeView1.Nodes))
+        Assert.Equal(1L, TestPad.PadValue("SELECT count(*) FROM Topics WHERE Title <> @v", ""))
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingSavesTheSettingsAndRemindsOfTheTrial()
+        TestPad.NewPad()
+        Dim lfrm As PadForm = TestPad.OpenWindow()
+        lfrm.TreeView1.Width = 173
+        Dim lfrmSeen As Form = Nothing
+        TestPad.Answer(Sub(f)
+                           lfrmSeen = f
+                           TestPad.Accept(f)
+                       End Sub)
+        lfrm.Close()
+        Assert.IsType(Of frmRemind)(lfrmSeen)
+        lfrm = TestPad.OpenWindow()
+        Assert.Equal(173, lfrm.TreeView1.Width)
+        TestPad.CloseWindow(lfrm)
+    End Sub
+End Class
