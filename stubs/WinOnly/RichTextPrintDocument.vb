@@ -67,9 +67,11 @@ Public Class RichTextPrintDocument
             Dim lineEnd As Integer = _next
             Dim width As Single = 0
             Dim height As Single = 0
+            Dim baseline As Single = 0
             Do While lineEnd < _pieces.Count
                 Dim piece As KeyValuePair(Of String, Tuple(Of Font, Color)) = _pieces(lineEnd)
                 height = Math.Max(height, piece.Value.Item1.GetHeight(e.Graphics))
+                baseline = Math.Max(baseline, Ascent(piece.Value.Item1, e.Graphics))
                 If piece.Key = vbLf Then
                     lineEnd += 1
                     Exit Do
@@ -85,7 +87,7 @@ Public Class RichTextPrintDocument
                 Dim piece As KeyValuePair(Of String, Tuple(Of Font, Color)) = _pieces(i)
                 If piece.Key <> vbLf Then
                     Using brush As New SolidBrush(piece.Value.Item2)
-                        e.Graphics.DrawString(piece.Key, piece.Value.Item1, brush, x, y, format)
+                        e.Graphics.DrawString(piece.Key, piece.Value.Item1, brush, x, y + baseline - Ascent(piece.Value.Item1, e.Graphics), format)
                     End Using
                     x += e.Graphics.MeasureString(piece.Key, piece.Value.Item1, PointF.Empty, format).Width
                 End If
@@ -95,4 +97,9 @@ Public Class RichTextPrintDocument
         Loop
         e.HasMorePages = _next < _pieces.Count
     End Sub
+
+    ''' <summary>Height of the font above its baseline, so pieces of different sizes share one baseline.</summary>
+    Private Shared Function Ascent(ByVal font As Font, ByVal g As Graphics) As Single
+        Return font.GetHeight(g) * font.FontFamily.GetCellAscent(font.Style) / font.FontFamily.GetLineSpacing(font.Style)
+    End Function
 End Class

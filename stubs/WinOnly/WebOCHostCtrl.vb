@@ -26,12 +26,12 @@ Public Class WebOCHostCtrl
 
     Public Sub New()
         _page = New FlowLayoutPanel
-        _page.AutoSize = True
-        _page.Dock = DockStyle.Top
+        _page.AutoScroll = True
+        _page.Dock = DockStyle.Fill
         _page.Padding = New Padding(6)
         BackColor = SystemColors.Window
-        AutoScroll = True
         Controls.Add(_page)
+        AddHandler _page.Resize, AddressOf OnPageResize
         _document = New mshtml.HTMLDocument("")
     End Sub
 
@@ -108,7 +108,7 @@ Public Class WebOCHostCtrl
                         label.Text = lines(i).Trim
                         label.UseMnemonic = False
                         label.Margin = New Padding(0, 5, 0, 3)
-                        label.MaximumSize = New Size(Math.Max(100, ClientSize.Width - 30), 0)
+                        label.MaximumSize = New Size(TextWidth, 0)
                         _page.Controls.Add(label)
                         lastControl = label
                     End If
@@ -126,6 +126,19 @@ Public Class WebOCHostCtrl
         Next
         ApplyFontSize()
         _page.ResumeLayout()
+    End Sub
+
+    ''' <summary>The width a line of text may take before it wraps.</summary>
+    Private ReadOnly Property TextWidth() As Integer
+        Get
+            Return Math.Max(100, _page.ClientSize.Width - 40)
+        End Get
+    End Property
+
+    Private Sub OnPageResize(ByVal sender As Object, ByVal e As EventArgs)
+        For Each label As Label In _page.Controls.OfType(Of Label)()
+            label.MaximumSize = New Size(TextWidth, 0)
+        Next
     End Sub
 
     Private Function CreateFieldBox(ByVal field As mshtml.HTMLInputElement) As Control
