@@ -13,7 +13,10 @@ Friend Class Finding
         AddGroup(results, group)
     End Sub
 
-    ''' <summary>The progress panel counts through the topics and is reset to 0 at the end.</summary>
+    ''' <summary>
+    ''' The progress panel counts through the topics and is reset to 0 at the end. The search box's
+    ''' Cancel button (handled during DoEvents) sets gintThreadEnd to 1, which stops the search there.
+    ''' </summary>
     Friend Sub DetailsSearch(ByVal results As TreeView, ByVal progress As AppBasic.ProgressPanel, ByVal searchText As String)
         Dim group As New TreeNode("Notes containing """ & searchText & """")
         Dim topics As List(Of String()) = DialogPadData.ReadRows("SELECT TopicCode, Title FROM Topics ORDER BY Title;", "TopicCode", "Title")
@@ -21,10 +24,12 @@ Friend Class Finding
         progress.Minimum = 0
         progress.Maximum = Math.Max(1, topics.Count)
         progress.Value = 0
+        Base.gintThreadEnd = 0
         For Each row As String() In topics
             If Matches(DialogPadData.PlainText(DialogPadData.DetailOf(details, row(0))), searchText) Then group.Nodes.Add(ResultNode(row(0), row(1)))
             progress.Increment(1)
             Application.DoEvents()
+            If Base.gintThreadEnd = 1 Then Exit For
         Next
         progress.Value = 0
         AddGroup(results, group)

@@ -1,11 +1,59 @@
 Imports Xunit
 
+''' <summary>The pad database: the new pad, its first-run upgrade, the Jet statements and the encoded data.</summary>
 Public Class PadDatabaseTests
     <Fact>
-    Public Sub NewPadHasBlankDBID()
+    Public Sub TheStartCreatesAPadThatDoesNotExist()
+        Dim lstrPad As String = System.IO.Path.Combine(TestPad.NewPad(), "new.pad")
+        Dim lprc As Process = Process.Start("mono", """" & GetType(PadForm).Assembly.Location & """ """ & lstrPad & """")
+        Dim ldatUntil As Date = Date.Now.AddSeconds(30)
+        While Not System.IO.File.Exists(lstrPad) AndAlso Date.Now < ldatUntil
+            Threading.Thread.Sleep(200)
+        End While
+        lprc.Kill()
+        Assert.True(System.IO.File.Exists(lstrPad))
+    End Sub
+
+    <Fact>
+    Public Sub FirstStartUpgradesTheNewPadOnceAndKeepsItsDBID()
         TestPad.NewPad()
-        Assert.True(System.IO.File.Exists(gstrDataFileName))
         Assert.True(DataStore.QueryMatchValue("DBID") = "")
+        TestPad.CloseWindow(TestPad.OpenWindow())
+        Dim lstrDBID As String = DataStore.QueryMatchValue("DBID")
+        Assert.True(Guid.TryParse(lstrDBID, Nothing))
+        Assert.Equal(0L, TestPad.PadValue("SELECT count(ImgIdx) FROM Topics WHERE Title = @v", ""))
+
+        TestPad.CloseWindow(TestPad.OpenWindow())
+        Assert.Equal(lstrDBID, DataStore.QueryMatchValue("DBID"))
+    End Sub
+
+    <Fact>
+    Public Sub JetStatementsRunWithTheirParametersAndAMissingColumnGivesJetsError()
+        TestPad.NewPad()
+        Dim lcnDB As New ADODB.Connection
+        lcnDB.Open(gstrConnectionString)
+        Dim lcmd As New ADODB.Command
+        lcmd.ActiveConnection = lcnDB
+        lcmd.CommandText = "INSERT INTO Topics (Title, TopicCode, ParentTopicCode, InUse) VALUES (?, ?, '', True);"
+        lcmd.Parameters.Append(lcmd.CreateParameter("Title", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 5, "Ideas"))
+        lcmd.Parameters.Append(lcmd.CreateParameter("TopicCode", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 8, "AT000001"))
+        lcmd.Execute()
+
+        Dim lrst As New ADODB.Recordset
+        lrst.Open("SELECT Title & ' & more' AS Joined FROM Topics WHERE InUse = True;", lcnDB, 3, 1)
+        Assert.Equal("Ideas & more", lrst.Fields("Joined").Value)
+        lrst.Close()
+
+        lcmd = New ADODB.Command
+        lcmd.ActiveConnection = lcnDB
+        lcmd.CommandText = "Delete * from Topics where TopicCode = ?;"
+        lcmd.Parameters.Append(lcmd.CreateParameter("TopicCode", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 8, "AT000001"))
+        lcmd.Execute()
+        Assert.Equal(0L, TestPad.PadValue("SELECT count(*) FROM Topics WHERE Title = @v", "Ideas"))
+
+        Dim lex = Assert.Throws(Of System.Runtime.InteropServices.COMException)(Sub() lcnDB.Execute("select count(ImgIdx) as ctr From Topics ;"))
+        Assert.Equal(-2147217904, lex.ErrorCode)
+        lcnDB.Close()
     End Sub
 
     <Fact>
