@@ -123,6 +123,27 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub RefreshReloadsThePadAndExpandAndCollapseAllReachEveryBranch()
+        TestPad.NewPad()
+        Dim lfrm As PadForm = TestPad.OpenWindow()
+        AddRoot(lfrm, "Top")
+        lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
+        TestPad.Answer(TestPad.Typed("Middle"))
+        lfrm.AddItemMenu.PerformClick()
+        TestPad.Answer(TestPad.Typed("Bottom"))
+        lfrm.AddItemMenu.PerformClick()
+        lfrm.TreeView1.Nodes(0).Text = "Changed only on screen"
+        lfrm.ClickMenuItem34.PerformClick()
+        Assert.Equal("Top", lfrm.TreeView1.Nodes(0).Text)
+
+        lfrm.ClickMenuItem41.PerformClick()
+        Assert.False(lfrm.TreeView1.Nodes(0).IsExpanded)
+        lfrm.ClickMenuItem40.PerformClick()
+        Assert.True(lfrm.TreeView1.Nodes(0).Nodes(0).IsExpanded)
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
     Public Sub ClosingSavesTheSettingsAndRemindsOfTheTrial()
         TestPad.NewPad()
         Dim lfrm As PadForm = TestPad.OpenWindow()
