@@ -22,13 +22,17 @@ Friend Class AppCaption
     End Function
 
     ''' <summary>
-    ''' Marks a copy made for printing: a trial build (its caption says "Trial") adds a last line
-    ''' naming the program the text was printed with. Other builds leave the copy as it is.
+    ''' Prepares the pad's copy of its note for printing: a trial build (its caption says "Trial")
+    ''' adds a last line naming the program the text was printed with, and the copy takes the
+    ''' selection of the pad's editor, so that "selection only" prints just that text.
     ''' </summary>
-    Friend Shared Sub StampTrialNotice(ByVal rtb As RichTextBox)
-        If Not GetCaption("").ToUpper.Contains("TRIAL") Then Exit Sub
-        rtb.Select(rtb.TextLength, 0)
-        rtb.SelectedText = Environment.NewLine & "Printed with " & GetCaption("")
+    Friend Shared Sub PrepareForPrint(ByVal rtb As RichTextBox)
+        If GetCaption("").ToUpper.Contains("TRIAL") Then
+            rtb.Select(rtb.TextLength, 0)
+            rtb.SelectedText = Environment.NewLine & "Printed with " & GetCaption("")
+        End If
+        Dim lfrmPad As PadForm = TryCast(rtb.FindForm(), PadForm)
+        If lfrmPad IsNot Nothing Then rtb.Select(lfrmPad.Editor.SelectionStart, lfrmPad.Editor.SelectionLength)
     End Sub
 
 End Class

@@ -43,8 +43,9 @@ Friend Module HelpLinks
     End Structure
 
 #Region " Help file "
+    ''' <summary>The help: plain HTML pages in the Help folder beside the program.</summary>
     Friend Function HelpFilePath() As String
-        Return Path.Combine(Application.StartupPath, Base.gProgName & ".chm")
+        Return Path.Combine(Path.GetDirectoryName(GetType(HelpLinks).Assembly.Location), "Help")
     End Function
 
     Friend Function HelpFileName() As String
@@ -55,9 +56,9 @@ Friend Module HelpLinks
         Return HelpFilePath()
     End Function
 
-    ''' <summary>The page of the help file for a topic, e.g. "html\Create_Template.htm".</summary>
+    ''' <summary>The page of the help for a topic, e.g. "html/Create_Template.htm".</summary>
     Friend Function HelpContext(ByVal eTopic As HelpTopic) As String
-        Return "html\" & eTopic.ToString.Trim("_"c) & ".htm"
+        Return "html/" & eTopic.ToString.Trim("_"c) & ".htm"
     End Function
 
     Friend Function GetHelpIndex(ByVal eTopic As HelpTopic) As String
@@ -488,6 +489,8 @@ Friend Module HelpLinks
 
     ''' <summary>Puts stored text into the editor: RTF as RTF, anything else as plain text.</summary>
     Private Sub SetEditorText(ByVal rtb As RichTextBox, ByVal strDetail As String)
+        ' The caret goes to the start first: a selection left past the new text's end breaks the box.
+        rtb.Select(0, 0)
         If strDetail.TrimStart.StartsWith("{\rtf") Then
             rtb.Rtf = strDetail
         Else
@@ -544,6 +547,8 @@ Friend Module HelpLinks
         If ReadTopicDetail(strLinkCode).TemplateID = "" Then
             lstrDetail = rtb.Rtf
         Else
+            ' A page still loading gets the topic's values only when it completes, so it is waited for.
+            WinOnly.WinOnly.WaitForBrowser(objBrowser)
             lstrDetail = ReadHTMLFields(objBrowser)
             If lstrDetail = "" Then lstrDetail = strLastFieldData & ""
             If lstrDetail = "" Then Exit Sub
@@ -568,7 +573,7 @@ Friend Module HelpLinks
                     Dim lobjField As Object = lobjForm.elements(k)
                     Dim lstrName As String = lobjField.name & ""
                     If lstrName <> "" Then
-                        Dim lstrTag As String = StrReverse(lstrName)
+                        Dim lstrTag As String = AppBasic.strman.Reverse(lstrName)
                         lsbData.Append("<" & lstrTag & ">" & lobjField.value & "" & "</" & lstrTag & ">")
                     End If
                 Next
@@ -586,7 +591,7 @@ Friend Module HelpLinks
     Friend Sub ReplaceHTML(ByVal strFieldData As String, ByVal objBrowser As WinOnly.WebOCHostCtrl)
         Dim lcolValues As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         For Each lobjMatch As Match In Regex.Matches(strFieldData & "", "<([^<>/\s]+)>(.*?)</\1>", RegexOptions.Singleline)
-            lcolValues(StrReverse(lobjMatch.Groups(1).Value)) = lobjMatch.Groups(2).Value
+            lcolValues(AppBasic.strman.Reverse(lobjMatch.Groups(1).Value)) = lobjMatch.Groups(2).Value
         Next
         Try
             Dim lcolForms As Object = objBrowser.HtmlDocument.forms

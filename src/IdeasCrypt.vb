@@ -13,15 +13,3 @@ Friend Module IdeasCrypt
     End Function
 
 End Module
-
-''' <summary>
-''' Stand-in for the licence server that registration codes are checked with. The server cannot be
-''' reached here, so every code is refused.
-''' </summary>
-Friend Module LicenceServer
-
-    Friend Function ValidateCode(ByVal strCode As String) As Boolean
-        Return False
-    End Function
-
-End Module

@@ -297,9 +297,10 @@ Partial Friend Class PadForm
             Busy(Me, False)
             System.Windows.Forms.MessageBox.Show(LangText.GetString("CFU_DownloadIncompatible"), ProductName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Warning)
             Try
-                ' After an incompatible pack, the folder is already gone, so this delete fails and
-                ' the failure is ignored.
-                System.IO.File.Delete(gstrCFUTempDir & "\unzip\addon.dat")
+                ' A broken pack leaves the temp folder behind, so the whole folder is removed. After
+                ' an incompatible pack, the folder is already gone, so this delete fails and the
+                ' failure is ignored.
+                System.IO.Directory.Delete(gstrCFUTempDir, True)
             Catch
             End Try
         End Try

@@ -123,7 +123,7 @@ Partial Friend Class PadForm
     ''' <summary>
     ''' Stops before changing any UI if the search box rejects the click.
     ''' </summary>
-    Private Sub PerformSearch()
+    Private Sub PerformSearch() Handles FontMenuItem.Click
         If _searchBox.ButtonClick(LanguageComboBox) = False Then Exit Sub
 
         ' The caption is saved here so it can be restored after the button has shown the Cancel
@@ -177,6 +177,7 @@ Partial Friend Class PadForm
         oFindResults = Nothing
 
         Me.ToolCoolbar.Bands(3).Buttons(5).Text = strText
+        Me.ToolCoolbar.Bands(3).Buttons(5).Tag = "Search"
         LanguageComboBox.Enabled = True
 
 

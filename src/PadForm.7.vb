@@ -195,7 +195,7 @@ Partial Friend Class PadForm
             Me.NoteEditor.SelectedRtf = ""
             Me.NoteEditor.Rtf = ""
             Me.NoteEditor.SelectedRtf = Me.Editor.Rtf
-            AppCaption.StampTrialNotice(Me.NoteEditor)
+            AppCaption.PrepareForPrint(Me.NoteEditor)
 
             Me.PrintDocument = New WinOnly.RichTextPrintDocument(Me.NoteEditor, False)
             Me.PrintDocument.DefaultPageSettings = Base.m_PageSettings
@@ -438,14 +438,14 @@ Partial Friend Class PadForm
             DropTargetNode.Expand()
 
             iArrayCounter = -1
-            Dim iTop As Integer = DropTargetNode.Nodes(0).GetNodeCount(True) + 1
+            Dim iTop As Integer = DropTargetNode.LastNode.GetNodeCount(True) + 1
             Me.ProgressIndicator.Maximum = iTop
             Me.ProgressIndicator.Minimum = 0
             Me.ProgressIndicator.Value = 0
 
             Dim cNodes(iTop) As TreeNode
             ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDCopyHere_Click - " & iTop)
-            Call HelpLinks.CollectSubtreeNodes(DropTargetNode.Nodes(1), cNodes, iArrayCounter, False)
+            Call HelpLinks.CollectSubtreeNodes(DropTargetNode.LastNode, cNodes, iArrayCounter, False)
 
             ReDim Preserve cNodes(iArrayCounter)
 
@@ -559,7 +559,7 @@ Partial Friend Class PadForm
             ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDLinkHere_Click - " & _newTopicCode & " " & _parentTopicCode)
             dbConnection.Execute(strSQLStatement)
 
-            DropTargetNode.Tag = _newTopicCode
+            DropTargetNode.LastNode.Tag = _newTopicCode
 
             lngNewNodeCount = DropTargetNode.GetNodeCount(True)
             Me.ProgressIndicator.Maximum = lngNewNodeCount
@@ -567,7 +567,7 @@ Partial Friend Class PadForm
             Me.ProgressIndicator.Value = 0
 
             Dim til(lngNewNodeCount) As TreeNode
-            Call HelpLinks.CollectSubtreeNodes(DropTargetNode.Nodes(0), til, iArrayCounter, False)
+            Call HelpLinks.CollectSubtreeNodes(DropTargetNode.LastNode.FirstNode, til, iArrayCounter, False)
             ReDim Preserve til(iArrayCounter)
             For Each tn2 As TreeNode In til
                 Base.glngLastTopicNum = HelpLinks.GetLastTopicNum() + 1

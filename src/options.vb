@@ -15,6 +15,8 @@ Friend Class options
     Private _documentColour As Color
     Private _treeFont As Font
     Private _treeColour As Color
+    Private _documentFontChanged As Boolean = False
+    Private _treeFontChanged As Boolean = False
 
     Friend Sub New()
         Me.Text = "Options"
@@ -109,16 +111,23 @@ Friend Class options
     End Function
 
     Private Sub DocumentFontClick(ByVal sender As Object, ByVal e As EventArgs)
-        If PickFont(_documentFont, _documentColour) Then ShowFonts()
+        If PickFont(_documentFont, _documentColour) Then
+            _documentFontChanged = True
+            ShowFonts()
+        End If
     End Sub
 
     Private Sub TreeFontClick(ByVal sender As Object, ByVal e As EventArgs)
-        If PickFont(_treeFont, _treeColour) Then ShowFonts()
+        If PickFont(_treeFont, _treeColour) Then
+            _treeFontChanged = True
+            ShowFonts()
+        End If
     End Sub
 
     ''' <summary>
     ''' Saves every setting and sets the globals that are otherwise read only at startup (sort order
-    ''' and move step), so the tree rebuilt after the dialog already uses them.
+    ''' and move step), so the tree rebuilt after the dialog already uses them. A font is written only
+    ''' when it was changed here, so a font missing on this machine keeps its stored name.
     ''' </summary>
     Private Sub SaveClick(ByVal sender As Object, ByVal e As EventArgs)
         Base.gstrSortOrder = If(_sortBySequence.Checked, "SEQNUM", "ALPHA")
@@ -126,8 +135,8 @@ Friend Class options
         AppBasic.apphealth.SaveSetting("Tree Sort Order", Base.gstrSortOrder)
         AppBasic.apphealth.SaveSetting("Show Startup Page", CStr(_showStartupPage.Checked).ToUpper)
         AppBasic.apphealth.SaveSetting("Move Branch IncrDecr", CStr(Base.gintMoveBranchIncr))
-        SaveFont("Document", _documentFont, _documentColour)
-        SaveFont("Tree", _treeFont, _treeColour)
+        If _documentFontChanged Then SaveFont("Document", _documentFont, _documentColour)
+        If _treeFontChanged Then SaveFont("Tree", _treeFont, _treeColour)
     End Sub
 
 End Class

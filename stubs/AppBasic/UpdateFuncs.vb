@@ -2,6 +2,9 @@
 ' checking that they suit this version of the program.
 Public Module UpdateFuncs
 
+    ''' <summary>The folder beside the program that a downloaded update or an add-on pack is put in.</summary>
+    Public gstrCFUTempDir As String = ""
+
     ''' <summary>Unpacks every file of the zip file zipFileName into folder, keeping its sub-folders and overwriting older copies.</summary>
     Public Sub Unzip(ByVal zipFileName As String, ByVal folder As String)
         Using lobjZip As IO.Compression.ZipArchive = IO.Compression.ZipFile.OpenRead(zipFileName)
@@ -28,9 +31,20 @@ Public Module UpdateFuncs
         Return lobjNeeded.Major = lobjRunning.Major AndAlso lobjNeeded <= lobjRunning
     End Function
 
-    ''' <summary>The version of the running program (of this library where no program assembly is known, as in a test host's app domain).</summary>
+    ''' <summary>
+    ''' The version of the running program: the leading numbers of its product version, e.g. 1.0.0
+    ''' of "1.0.0 Trial".
+    ''' </summary>
     Friend Function ProgramVersion() As Version
-        Return If(Reflection.Assembly.GetEntryAssembly(), GetType(UpdateFuncs).Assembly).GetName().Version
+        Return Version.Parse(Text.RegularExpressions.Regex.Match(FileVersionInfo.GetVersionInfo(ProgramAssembly().Location).ProductVersion, "^\d+(\.\d+){1,3}").Value)
+    End Function
+
+    ''' <summary>
+    ''' The running program: the entry assembly, or where a host such as a test runner has none, the
+    ''' loaded program that uses this library.
+    ''' </summary>
+    Friend Function ProgramAssembly() As Reflection.Assembly
+        Return If(Reflection.Assembly.GetEntryAssembly(), AppDomain.CurrentDomain.GetAssemblies().First(Function(a) a.EntryPoint IsNot Nothing AndAlso a.GetReferencedAssemblies().Any(Function(r) r.Name = "AppBasic")))
     End Function
 
 End Module

@@ -32,14 +32,16 @@ Public Module apphealth
 
     ''' <summary>
     ''' What a process runs: where /proc is there (a runtime such as mono hosting the program), the
-    ''' file name of the first argument naming an .exe; else the process name. "" for a process that
-    ''' cannot be looked at (gone, or not ours).
+    ''' file names of the command and of the first argument naming an .exe, so a shell that only
+    ''' started the program (xvfb-run) is not a copy of it; else the process name. "" for a process
+    ''' that cannot be looked at (gone, or not ours).
     ''' </summary>
     Private Function ProgramOf(ByVal proc As Process) As String
         Dim lstrCmdLine As String = "/proc/" & proc.Id & "/cmdline"
         Try
             If Not IO.File.Exists(lstrCmdLine) Then Return proc.ProcessName
-            Return IO.Path.GetFileName(IO.File.ReadAllText(lstrCmdLine).Split(ChrW(0)).FirstOrDefault(Function(a) a.EndsWith(".exe", StringComparison.OrdinalIgnoreCase)))
+            Dim lstrArgs() As String = IO.File.ReadAllText(lstrCmdLine).Split(ChrW(0))
+            Return IO.Path.GetFileName(lstrArgs(0)) & " " & IO.Path.GetFileName(lstrArgs.FirstOrDefault(Function(a) a.EndsWith(".exe", StringComparison.OrdinalIgnoreCase)))
         Catch ex As Exception When TypeOf ex Is IO.IOException OrElse TypeOf ex Is UnauthorizedAccessException OrElse TypeOf ex Is InvalidOperationException
             Return ""
         End Try

@@ -1,6 +1,7 @@
 ' Stand-in for AppBasic's frmCFU: the check-for-updates dialog. It reads the update manifest (a
 ' settings file as InitalXMLConfig writes it, with keys AppVersion and Download) from the address in
-' the setting "CFU Manifest Site" and tells whether a newer version is there.
+' the setting "CFU Manifest Site", tells whether a newer version is there, and downloads its pack
+' into a folder beside the program for a restart.
 Public Class frmCFU
     Inherits Form
 
@@ -84,9 +85,25 @@ Public Class frmCFU
         End Try
     End Function
 
-    ''' <summary>Opens the new version's download address in the user's browser.</summary>
+    ''' <summary>
+    ''' Downloads the newer pack into a new folder beside the program (gstrCFUTempDir) and sets
+    ''' gbooNeedToRestartProgAfterCFU, so the program closes to be started again.
+    ''' </summary>
     Private Sub OnDownloadClick(ByVal sender As Object, ByVal e As EventArgs)
-        Process.Start(mDownloadAddress)
+        gstrCFUTempDir = IO.Path.Combine(IO.Path.GetDirectoryName(ProgramAssembly().Location), "Temp-" & Date.Now.ToString("dddd-dd-MMM-yyyy-HH-mm-ss"))
+        IO.Directory.CreateDirectory(gstrCFUTempDir)
+        Try
+            Using lobjWeb As New Net.WebClient
+                lobjWeb.DownloadFile(mDownloadAddress, IO.Path.Combine(gstrCFUTempDir, mDownloadAddress.Substring(mDownloadAddress.LastIndexOfAny({"/"c, "\"c}) + 1)))
+            End Using
+        Catch ex As Net.WebException
+            IO.Directory.Delete(gstrCFUTempDir, True)
+            mStatus.Text = GetText("CFU_DownloadFailed")
+            Exit Sub
+        End Try
+        gbooNeedToRestartProgAfterCFU = True
+        MessageBox.Show(Me, GetText("CFU_UpdateRestart"), Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Close()
     End Sub
 
 End Class

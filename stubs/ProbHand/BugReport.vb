@@ -88,6 +88,7 @@ Public Class BugReport
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
         MyBase.OnLoad(e)
         _details.Text = ReportDetails()
+        ActiveControl = _description
     End Sub
 
     Private Function ReportDetails() As String

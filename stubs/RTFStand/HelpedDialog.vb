@@ -61,6 +61,7 @@ Public MustInherit Class HelpedDialog
     End Sub
 
     Private Sub ShowHelpTopic(ByVal sender As Object, ByVal e As EventArgs)
-        If HelpFile <> "" Then Help.ShowHelp(Me, HelpFile, HelpNavigator.Topic, HelpTopic)
+        ' The topic is passed as a keyword: the HelpNavigator overloads do nothing under Mono.
+        If HelpFile <> "" Then Help.ShowHelp(Me, HelpFile, HelpTopic)
     End Sub
 End Class

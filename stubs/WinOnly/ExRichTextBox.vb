@@ -9,6 +9,68 @@ Public Class ExRichTextBox
     Inherits RichTextBox
 
     Private Shared _canHoldPictures As Boolean?
+    ' Undo history kept as whole-text RTF snapshots (the platform box's own undo loses track of
+    ' RTF inserts). A change made while the box does not have the focus (a topic being loaded)
+    ' starts a fresh history, as loading a document does.
+    Private ReadOnly _undo As New Stack(Of String)
+    Private ReadOnly _redo As New Stack(Of String)
+    Private _shownRtf As String
+    Private _restoring As Boolean
+
+    Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
+        If Not _restoring Then
+            If Focused AndAlso _shownRtf IsNot Nothing Then
+                _undo.Push(_shownRtf)
+            ElseIf Not Focused Then
+                _undo.Clear()
+            End If
+            _redo.Clear()
+            _shownRtf = MyBase.Rtf
+        End If
+        MyBase.OnTextChanged(e)
+    End Sub
+
+    Public Shadows ReadOnly Property CanUndo() As Boolean
+        Get
+            Return _undo.Count > 0
+        End Get
+    End Property
+
+    Public Shadows ReadOnly Property CanRedo() As Boolean
+        Get
+            Return _redo.Count > 0
+        End Get
+    End Property
+
+    Public Shadows Sub Undo()
+        If _undo.Count > 0 Then Restore(_undo.Pop(), _redo)
+    End Sub
+
+    Public Shadows Sub Redo()
+        If _redo.Count > 0 Then Restore(_redo.Pop(), _undo)
+    End Sub
+
+    Public Shadows Sub ClearUndo()
+        _undo.Clear()
+        _redo.Clear()
+        _shownRtf = MyBase.Rtf
+    End Sub
+
+    ' Shows a snapshot, keeping the text it replaces on the other stack; the caret goes to the end.
+    Private Sub Restore(ByVal rtf As String, ByVal other As Stack(Of String))
+        other.Push(MyBase.Rtf)
+        _restoring = True
+        Try
+            Me.Select(0, 0)
+            ' The platform box reads the closing paragraph mark of its own RTF as one more line.
+            Dim lastPar As Integer = rtf.LastIndexOf("\par")
+            MyBase.Rtf = If(lastPar > 0 AndAlso rtf.Substring(lastPar + 4).Trim = "}", rtf.Remove(lastPar, 4), rtf)
+            _shownRtf = MyBase.Rtf
+        Finally
+            _restoring = False
+        End Try
+        Me.Select(TextLength, 0)
+    End Sub
 
     ''' <summary>
     ''' Puts the image into the text at the caret, replacing any selection. The progress panel
@@ -20,6 +82,23 @@ Public Class ExRichTextBox
         SelectedRtf = PictureRtf(image, progress)
         If progress IsNot Nothing Then progress.Value = 0
     End Sub
+
+    ''' <summary>
+    ''' The selected text as RTF. RTF put in place of a selection that does not end a line loses its
+    ''' closing paragraph mark (the platform's box ends every RTF with one), so the line is not broken.
+    ''' </summary>
+    Public Shadows Property SelectedRtf() As String
+        Get
+            Return MyBase.SelectedRtf
+        End Get
+        Set(ByVal value As String)
+            Dim lastPar As Integer = value.LastIndexOf("\par")
+            Dim text As String = Me.Text
+            Dim selEnd As Integer = SelectionStart + SelectionLength
+            If lastPar > 0 AndAlso value.Substring(lastPar + 4).Trim = "}" AndAlso (selEnd = 0 OrElse selEnd > text.Length OrElse text(selEnd - 1) <> vbLf) Then value = value.Remove(lastPar, 4)
+            MyBase.SelectedRtf = value
+        End Set
+    End Property
 
     ''' <summary>Whether a picture put into a rich text box is kept in its RTF (tried once).</summary>
     Private Shared Function CanHoldPictures() As Boolean

@@ -42,7 +42,6 @@ Public Class WebOCHostCtrl
         End Get
     End Property
 
-
     ''' <summary>True from the start of a load until DocumentComplete has been raised.</summary>
     Friend ReadOnly Property Busy() As Boolean
         Get
@@ -86,6 +85,7 @@ Public Class WebOCHostCtrl
 
     Private Sub OnLoaded()
         _busy = False
+        If IsDisposed Then Exit Sub
         RaiseEvent DocumentComplete(Me, EventArgs.Empty)
     End Sub
 
@@ -117,7 +117,6 @@ Public Class WebOCHostCtrl
                 Dim field As mshtml.HTMLInputElement = DirectCast(part, mshtml.HTMLInputElement)
                 Dim box As Control = CreateFieldBox(field)
                 If box IsNot Nothing Then
-                    box.Text = field.value
                     field.Box = box
                     _page.Controls.Add(box)
                     lastControl = box
@@ -260,6 +259,7 @@ Public Class WebOCHostCtrl
         viewer.Text = _url
         viewer.Size = New Size(640, 480)
         viewer.Controls.Add(box)
+        AddHandler viewer.Shown, Sub(sender As Object, e As EventArgs) box.Select(0, 0)
         viewer.Show(FindForm())
     End Sub
 

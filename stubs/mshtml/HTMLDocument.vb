@@ -210,8 +210,7 @@ Public Class HTMLInputElement
     Friend Attributes As String
     Friend Start As Integer
     Friend Length As Integer
-    ''' <summary>The host's edit box showing this field; the value is read from and written to it.</summary>
-    Friend Box As Control
+    Private _box As Control
     ''' <summary>For a select: the option values and their shown texts.</summary>
     Friend OptionValues As New List(Of String)
     Friend OptionTexts As New List(Of String)
@@ -249,14 +248,30 @@ Public Class HTMLInputElement
     Public Property name() As String
     Public Property type() As String
 
+    ''' <summary>For a select, the value of the option shown, or the text typed.</summary>
     Public Property value() As String
         Get
-            If Box IsNot Nothing Then Return Box.Text
-            Return _value
+            If _box Is Nothing Then Return _value
+            Dim i As Integer = OptionTexts.IndexOf(_box.Text)
+            Return If(i >= 0, OptionValues(i), _box.Text)
         End Get
         Set(ByVal v As String)
             _value = If(v, "")
-            If Box IsNot Nothing Then Box.Text = _value
+            If _box Is Nothing Then Exit Property
+            Dim i As Integer = OptionValues.IndexOf(_value)
+            _box.Text = If(i >= 0, OptionTexts(i), _value)
+        End Set
+    End Property
+
+    ''' <summary>The host's edit box showing this field; from then on the value is read from and written to it.</summary>
+    Friend Property Box() As Control
+        Get
+            Return _box
+        End Get
+        Set(ByVal control As Control)
+            Dim v As String = value
+            _box = control
+            value = v
         End Set
     End Property
 
@@ -276,7 +291,7 @@ Public Class HTMLInputElement
             Case "select"
                 Dim sb As New StringBuilder("<select" & Attributes & ">")
                 For i As Integer = 0 To OptionValues.Count - 1
-                    sb.Append("<option value=""" & System.Net.WebUtility.HtmlEncode(OptionValues(i)) & """" & If(OptionValues(i) = value OrElse OptionTexts(i) = value, " selected", "") & ">" & System.Net.WebUtility.HtmlEncode(OptionTexts(i)) & "</option>")
+                    sb.Append("<option value=""" & System.Net.WebUtility.HtmlEncode(OptionValues(i)) & """" & If(OptionValues(i) = value, " selected", "") & ">" & System.Net.WebUtility.HtmlEncode(OptionTexts(i)) & "</option>")
                 Next
                 Return sb.Append("</select>").ToString
             Case Else

@@ -1,0 +1,194 @@
+Imports Xunit
+Imports System.Reflection
+
+''' <summary>Reorganising topics: drag and drop, move to root, up/down, properties, startup topic.</summary>
+Public Class ReorganiseTests
+    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+
+    Private Shared Function Shape(ByVal nodes As TreeNodeCollection) As String
+        Return String.Join(",", nodes.Cast(Of TreeNode)().Select(Function(n) n.Text & If(n.Nodes.Count > 0, "(" & Shape(n.Nodes) & ")", "")))
+    End Function
+
+    Private Shared Function Tree(ByVal frm As PadForm) As String
+        Return Shape(frm.TreeView1.Nodes)
+    End Function
+
+    Private Shared Function Find(ByVal frm As PadForm, ByVal strPath As String) As TreeNode
+        Return All(frm.TreeView1.Nodes).First(Function(n) n.FullPath = strPath)
+    End Function
+
+    Private Shared Function All(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(All(n.Nodes)))
+    End Function
+
+    ''' <summary>Roots A, B and C; A has the children A1 and A2.</summary>
+    Private Shared Function FiveTopics() As PadForm
+        TestPad.NewPad()
+        Dim lfrm As PadForm = TestPad.OpenWindow()
+        For Each lstrTitle As String In {"A", "B", "C", "A1", "A2"}
+            If lstrTitle.Length > 1 Then lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
+            TestPad.Answer(TestPad.Typed(lstrTitle))
+            If lstrTitle.Length > 1 Then lfrm.AddItemMenu.PerformClick() Else lfrm.ClickMenuItem19.PerformClick()
+        Next
+        Return lfrm
+    End Function
+
+    ''' <summary>Drops as OnTreeDragDrop does and clicks the drop menu's item; True when it was enabled.</summary>
+    Private Shared Function Drop(ByVal frm As PadForm, ByVal strDragged As String, ByVal strTarget As String, ByVal item As MenuItem) As Boolean
+        GetType(PadForm).GetField("DraggedNode", Hidden).SetValue(frm, Find(frm, strDragged))
+        frm.TreeView1.SelectedNode = Find(frm, strTarget)
+        GetType(PadForm).GetField("DropTargetNode", Hidden).SetValue(frm, frm.TreeView1.SelectedNode)
+        GetType(ContextMenu).GetMethod("OnPopup", Hidden).Invoke(frm.PopupContextMenu, {EventArgs.Empty})
+        Drop = item.Enabled
+        item.PerformClick()
+    End Function
+
+    Private Shared Sub Write(ByVal frm As PadForm, ByVal strPath As String, ByVal strText As String)
+        frm.TreeView1.SelectedNode = Find(frm, strPath)
+        frm.Editor.Focus()
+        frm.Editor.Text = strText
+        frm.TreeView1.Focus()
+        frm.TreeView1.SelectedNode = frm.TreeView1.Nodes(0)
+    End Sub
+
+    Private Shared Function Read(ByVal frm As PadForm, ByVal strPath As String) As String
+        frm.TreeView1.SelectedNode = Find(frm, strPath)
+        Return frm.Editor.Text.TrimEnd()
+    End Function
+
+    Private Shared Function RootSeqNums() As String
+        Return CStr(TestPad.PadValue("SELECT group_concat(Title || SeqNum) FROM (SELECT * FROM Topics WHERE ParentTopicCode = @v ORDER BY Title)", ""))
+    End Function
+
+    <Fact>
+    Public Sub MoveDropsReparentTheBranchAndSurviveARestart()
+        Dim lfrm As PadForm = FiveTopics()
+        Assert.True(Drop(lfrm, "A", "B", lfrm.ClickMenuItem31))
+        Assert.True(Drop(lfrm, "C", "B\A\A1", lfrm.ClickMenuItem39))
+        Assert.Equal("B(A(A1(C),A2))", Tree(lfrm))
+        TestPad.CloseWindow(lfrm)
+        lfrm = TestPad.OpenWindow()
+        Assert.Equal("B(A(A1(C),A2))", Tree(lfrm))
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub LinkDropsShareTheTextAndCopyDropsGetTheirOwn()
+        Dim lfrm As PadForm = FiveTopics()
+        Write(lfrm, "A\A1", "one")
+        Drop(lfrm, "A", "C", lfrm.ClickMenuItem30)
+        Drop(lfrm, "A", "B", lfrm.ClickMenuItem32)
+        Drop(lfrm, "A\A1", "C", lfrm.ClickMenuItem35)
+        Drop(lfrm, "A\A1", "B", lfrm.ClickMenuItem36)
+        Assert.Equal("A(A1,A2),B(A(A1,A2),A1),C(A(A1,A2),A1)", Tree(lfrm))
+        ' Copies add detail rows (A, A1, A2, A1); links add none.
+        Assert.Equal(9L, TestPad.PadValue("SELECT count(*) FROM TopicDetail WHERE @v = ''", ""))
+        Write(lfrm, "A\A1", "changed")
+        Assert.Equal("changed", Read(lfrm, "B\A\A1"))
+        Assert.Equal("changed", Read(lfrm, "B\A1"))
+        Assert.Equal("one", Read(lfrm, "C\A\A1"))
+        Assert.Equal("one", Read(lfrm, "C\A1"))
+
+        ' Deleting one of the links keeps the text for the others.
+        lfrm.TreeView1.SelectedNode = Find(lfrm, "A\A1")
+        TestPad.Answer(TestPad.Clicked("Yes"))
+        lfrm.ClickMenuItem11.PerformClick()
+        Assert.Equal("changed", Read(lfrm, "B\A1"))
+        TestPad.CloseWindow(lfrm)
+        lfrm = TestPad.OpenWindow()
+        Assert.Equal("A(A2),B(A(A1,A2),A1),C(A(A1,A2),A1)", Tree(lfrm))
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub DroppingATopicOnItselfOrItsOwnDescendantIsRefused()
+        Dim lfrm As PadForm = FiveTopics()
+        Drop(lfrm, "A", "C", lfrm.ClickMenuItem31)
+        Assert.False(Drop(lfrm, "C", "C\A\A1", lfrm.ClickMenuItem31))
+        Drop(lfrm, "C", "C", lfrm.ClickMenuItem31)
+        Assert.Equal("B,C(A(A1,A2))", Tree(lfrm))
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub MoveToRootMakesTheTopicARoot()
+        Dim lfrm As PadForm = FiveTopics()
+        lfrm.TreeView1.SelectedNode = Find(lfrm, "A\A2")
+        TestPad.Answer(TestPad.Clicked("Yes"))
+        lfrm.AlignLeftMenuItem.PerformClick()
+        Assert.Equal("A(A1),A2,B,C", Tree(lfrm))
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub MoveUpDownTopAndBottomReorderBySequence()
+        Dim lfrm As PadForm = FiveTopics()
+        lfrm.TreeView1.SelectedNode = Find(lfrm, "C")
+        TestPad.Answer(TestPad.Clicked("Yes"))
+        Dim lobjBar As ToolBar = lfrm.ToolCoolbar.Bands(1)
+        GetType(ToolBar).GetMethod("OnButtonClick", Hidden).Invoke(lobjBar, {New ToolBarButtonClickEventArgs(lobjBar.Buttons(3))})
+        Assert.Equal("SEQNUM", AppBasic.apphealth.GetSetting("Tree Sort Order", ""))
+        Assert.Equal("A(A1,A2),C,B", Tree(lfrm))
+        lfrm.GoToLineMenuItem.PerformClick()
+        Assert.Equal("C,A(A1,A2),B", Tree(lfrm))
+        lfrm.ReplaceMenuItem.PerformClick()
+        Assert.Equal("A(A1,A2),C,B", Tree(lfrm))
+        lfrm.DocumentStatsMenuItem.PerformClick()
+        Assert.Equal("A(A1,A2),B,C", Tree(lfrm))
+        lfrm.InsertDateMenuItem.PerformClick()
+        Assert.Equal("C,A(A1,A2),B", Tree(lfrm))
+        Assert.Same(Find(lfrm, "C"), lfrm.TreeView1.SelectedNode)
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub SeqNumSwapsStopAtTheEndsAndANoToSequenceOrderMovesNothing()
+        Dim lfrm As PadForm = FiveTopics()
+        lfrm.TreeView1.SelectedNode = Find(lfrm, "C")
+        TestPad.Answer(TestPad.Clicked("No"))
+        lfrm.GoToLineMenuItem.PerformClick()
+        Assert.Equal("A10,B20,C30", RootSeqNums())
+        TestPad.Answer(TestPad.Clicked("Yes"))
+        lfrm.ReplaceMenuItem.PerformClick()
+        lfrm.TreeView1.SelectedNode = Find(lfrm, "A")
+        lfrm.GoToLineMenuItem.PerformClick()
+        Assert.Equal("A10,B20,C30", RootSeqNums())
+        lfrm.ReplaceMenuItem.PerformClick()
+        Assert.Equal("A20,B10,C30", RootSeqNums())
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub BranchPropertiesShowsAndSavesTitleAndIcon()
+        Dim lfrm As PadForm = FiveTopics()
+        lfrm.TreeView1.SelectedNode = Find(lfrm, "B")
+        Dim lstrShown As String = ""
+        TestPad.Answer(Sub(f)
+                           Dim laBox = TestPad.AllControls(f).OfType(Of TextBox)().ToList()
+                           lstrShown = laBox(0).Text & " " & laBox(1).Text
+                           laBox(0).Text = "Bee"
+                           TestPad.AllControls(f).OfType(Of ListView)().First().Items(3).Selected = True
+                           TestPad.Accept(f)
+                       End Sub)
+        lfrm.ClickMenuItem33.PerformClick()
+        Assert.Equal("B " & CStr(Find(lfrm, "Bee").Tag), lstrShown)
+        Assert.Equal("A(A1,A2),Bee,C", Tree(lfrm))
+        Assert.Equal(3, lfrm.TreeView1.SelectedNode.ImageIndex)
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub TheStartupTopicIsShownAtTheNextStart()
+        Dim lfrm As PadForm = FiveTopics()
+        Write(lfrm, "A\A2", "start here")
+        lfrm.TreeView1.SelectedNode = Find(lfrm, "A\A2")
+        TestPad.Answer(TestPad.Clicked("OK"))
+        lfrm.ExportMenuItem.PerformClick()
+        lfrm.TreeView1.SelectedNode = Find(lfrm, "C")
+        TestPad.CloseWindow(lfrm)
+        lfrm = TestPad.OpenWindow()
+        Assert.Equal("A\A2", lfrm.TreeView1.SelectedNode.FullPath)
+        Assert.Equal("start here", lfrm.Editor.Text.TrimEnd())
+        TestPad.CloseWindow(lfrm)
+    End Sub
+End Class
