@@ -1,0 +1,189 @@
+Imports Xunit
+Imports System.Reflection
+Imports Cfg = AppBasic.InitalXMLConfig
+
+''' <summary>Startup page, template topics, the template menus, rapid entry and the browser host.</summary>
+Public Class TemplateTests
+    Private Shared Function Boxes(ByVal frm As PadForm) As List(Of TextBox)
+        Return TestPad.AllControls(frm.BrowserHost).OfType(Of TextBox)().ToList
+    End Function
+
+    Private Shared Sub Raise(ByVal target As Object, ByVal strMethod As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(strMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {e})
+    End Sub
+
+    ''' <summary>Templates > Select: the template, then the option, then the rest.</summary>
+    Private Shared Sub UseTemplate(ByVal frm As PadForm, ByVal strTemplate As String, ByVal strChoice As String, ByVal ParamArray more() As Action(Of Form))
+        Dim lactPick As Action(Of Form) = Sub(f)
+            TestPad.AllControls(f).OfType(Of ListBox)().First().SelectedItem = strTemplate
+            TestPad.Accept(f)
+        End Sub
+        Dim lactOption As Action(Of Form) = Sub(f)
+            TestPad.AllControls(f).OfType(Of RadioButton)().First(Function(r) CStr(r.Tag) = strChoice).Checked = True
+            TestPad.Accept(f)
+        End Sub
+        TestPad.Answer({lactPick, lactOption}.Concat(more).ToArray)
+        frm.AboutMenuItem.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub Fill(ByVal frm As PadForm, ByVal intField As Integer, ByVal strValue As String)
+        Boxes(frm)(intField).Focus()
+        Boxes(frm)(intField).Text = strValue
+    End Sub
+
+    ''' <summary>Clicks the topic in the tree as the mouse does.</summary>
+    Private Shared Sub ClickTopic(ByVal frm As PadForm, ByVal node As TreeNode)
+        frm.TreeView1.Focus()
+        Dim largs As New MouseEventArgs(MouseButtons.Left, 1, node.Bounds.X + 2, node.Bounds.Y + 2, 0)
+        For Each lstrEvent As String In {"OnMouseMove", "OnMouseDown", "OnClick", "OnMouseUp"}
+            Raise(frm.TreeView1, lstrEvent, If(lstrEvent = "OnClick", EventArgs.Empty, largs))
+        Next
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Detail(ByVal strTitle As String) As String
+        Return CStr(TestPad.PadValue("SELECT d.TemplateID || ':' || d.Detail FROM TopicDetail d JOIN Topics t ON t.TopicCode LIKE '%' || d.TopicCode WHERE t.Title = @v", strTitle))
+    End Function
+
+    Private Shared Function NewRoot(ByVal strTitle As String) As PadForm
+        TestPad.NewPad()
+        Dim lfrm As PadForm = TestPad.OpenWindow()
+        TestPad.Answer(TestPad.Typed(strTitle))
+        lfrm.ClickMenuItem19.PerformClick()
+        Return lfrm
+    End Function
+
+    <Fact>
+    Public Sub StartupPageShowsAtStartAndFromTheHelpMenu()
+        TestPad.NewPad()
+        Dim lstrCopy As String = IO.Path.Combine(Application.StartupPath, "task.html")
+        IO.File.Delete(lstrCopy)
+        Dim lfrm As PadForm = TestPad.OpenWindow()
+        Assert.Contains("Welcome", lfrm.BrowserHost.HtmlDocument.body.innerHTML)
+        ' The Templates menu opens on the startup page before any template was used.
+        Raise(lfrm.FileMenu, "OnPopup", EventArgs.Empty)
+        TestPad.Answer(TestPad.Typed("Notes"))
+        lfrm.ClickMenuItem19.PerformClick()
+        lfrm.ClickMenuItem21.PerformClick()
+        Assert.True(lfrm.BrowserHost.Visible)
+        Assert.True(IO.File.Exists(lstrCopy))
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub TemplateTopicKeepsItsReversedFieldsAcrossMovesAndRestart()
+        Dim lfrm As PadForm = NewRoot("Other")
+        UseTemplate(lfrm, "Contact", "ROOT", TestPad.Typed("Bob"))
+        Fill(lfrm, 0, "Bob Smith")
+        Fill(lfrm, 1, "1 High St")
+        ClickTopic(lfrm, lfrm.TreeView1.Nodes(1))
+        Assert.True(lfrm.Editor.Visible)
+        ClickTopic(lfrm, lfrm.TreeView1.Nodes(0))
+        Assert.Equal("1 High St", Boxes(lfrm)(1).Text)
+        Assert.StartsWith("SYSCONTACT:<emaNtcatnoC>Bob Smith</emaNtcatnoC><1sserddAtcatnoC>1 High St</1sserddAtcatnoC>", Detail("Bob"))
+        TestPad.CloseWindow(lfrm)
+
+        lfrm = TestPad.OpenWindow()
+        ClickTopic(lfrm, lfrm.TreeView1.Nodes(0))
+        Assert.Equal("Bob Smith", Boxes(lfrm)(0).Text)
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub MergeKeepsTheFieldsAndOverwriteEmptiesThem()
+        Dim lfrm As PadForm = NewRoot("Bob")
+        UseTemplate(lfrm, "Contact", "OVERWRITE")
+        Fill(lfrm, 0, "Bob Smith")
+        UseTemplate(lfrm, "Contact", "MERGE")
+        Assert.Equal("Bob Smith", Boxes(lfrm)(0).Text)
+        UseTemplate(lfrm, "Contact", "OVERWRITE")
+        Assert.Equal("", Boxes(lfrm)(0).Text)
+        Assert.Equal("SYSCONTACT:<emaNtcatnoC></emaNtcatnoC>", Detail("Bob"))
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub TemplateListsFillBothMenusAndOrganiseRemoves()
+        Dim lfrm As PadForm = NewRoot("Work")
+        ' The user's lists of templates: the Templates menu's and the tree menu's.
+        For Each t As Cfg.XmlConfigType In {Cfg.XmlConfigType.LocalUserConfig, Cfg.XmlConfigType.User_UserPreferences}
+            Dim lcfg As New Cfg(t, Base.lstrDBID)
+            lcfg.SetValue("ItemCount", "1")
+            For j As Integer = 0 To 1
+                lcfg.SetValue("Name" & j, {"Meeting", "Task"}(j))
+                lcfg.SetValue("FileName" & j, {"SYSTEM:meeting.html", "SYSTEM:task.html"}(j))
+                lcfg.SetValue("ID" & j, {"SYSMEETING", "SYSTASK"}(j))
+            Next
+        Next
+        TestPad.Answer(Sub(f)
+                           TestPad.AllControls(f).OfType(Of ListView)().First().Items(0).Selected = True
+                           TestPad.Clicked("Remove")(f)
+                           f.Close()
+                       End Sub)
+        lfrm.FontSizeMenuItem.PerformClick()
+        Dim lmnuTask As MenuItem = lfrm.FileMenu.MenuItems(6)
+        Assert.Equal("&1 Task,-", lmnuTask.Text & "," & lfrm.FileMenu.MenuItems(7).Text)
+
+        lfrm.HelpMenu.PerformSelect()
+        TestPad.Answer(TestPad.Typed("Call"))
+        lfrm.HelpMenu.MenuItems(1).PerformClick()
+        Assert.Equal("Call", lfrm.TreeView1.Nodes(0).Nodes(0).Text)
+        Assert.StartsWith("SYSTASK:", Detail("Call"))
+
+        TestPad.Answer(AddressOf TestPad.Accept, TestPad.Typed("Later"))
+        lmnuTask.PerformClick()
+        Assert.StartsWith("SYSTASK:", Detail("Later"))
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub RapidEntryAddsATopicPerLine()
+        Dim lfrm As PadForm = NewRoot("Jobs")
+        AppBasic.apphealth.SaveSetting("Rapid Entry Template", "SYSTASK")
+        TestPad.Answer(Sub(f)
+                           TestPad.AllControls(f).OfType(Of TextBox)().First().Text = "One" & vbCrLf & "Two" & vbCrLf & "Three"
+                           TestPad.Clicked("Add")(f)
+                       End Sub)
+        lfrm.ReadOnlyMenuItem.PerformClick()
+        Assert.Equal(3, lfrm.TreeView1.Nodes(0).Nodes.Count)
+        Assert.StartsWith("SYSTASK:", Detail("Two"))
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub TemplateToRtfMakesAPlainTopic()
+        Dim lfrm As PadForm = NewRoot("Chore")
+        UseTemplate(lfrm, "Task", "OVERWRITE")
+        TestPad.Answer(TestPad.Clicked("Yes"))
+        lfrm.UndoMenuItem.PerformClick()
+        Assert.True(lfrm.Editor.Visible)
+        Assert.Equal(" : ", Detail("Chore"))
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub BrowserEditCommandsTextSizeAndViewSource()
+        Dim lfrm As PadForm = NewRoot("Chore")
+        UseTemplate(lfrm, "Task", "OVERWRITE")
+        Fill(lfrm, 0, "Dishes")
+        lfrm.ClickMenuItem08.PerformClick()
+        lfrm.SelectMenuItem01.PerformSelect()
+        Assert.True(lfrm.ClickMenuItem04.Enabled)
+        lfrm.ClickMenuItem04.PerformClick()
+        Assert.Equal("", Boxes(lfrm)(0).Text)
+        Boxes(lfrm)(1).Focus()
+        lfrm.ClickMenuItem06.PerformClick()
+        Assert.Equal("Dishes", Boxes(lfrm)(1).Text)
+        Dim lintSize As Integer = lfrm.BrowserHost.GetFontSize()
+        lfrm.ZoomInMenuItem.PerformClick()
+        lfrm.ZoomInMenuItem.PerformClick()
+        lfrm.ZoomOutMenuItem.PerformClick()
+        Assert.Equal(lintSize + 1, lfrm.BrowserHost.GetFontSize())
+        lfrm.FileMenu.MenuItems(lfrm.FileMenu.MenuItems.Count - 1).PerformClick()
+        Dim lfrmSource As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+        Assert.Contains("value=""Dishes""", lfrmSource.Controls(0).Text)
+        lfrmSource.Close()
+        TestPad.CloseWindow(lfrm)
+    End Sub
+End Class
