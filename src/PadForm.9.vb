@@ -64,6 +64,9 @@ Partial Friend Class PadForm
         If fNewFontTypeface > 0 Then
             iType = 2
         End If
+        ' A typeface or size change keeps each character's own style, so the style passed along
+        ' with it (the selection's current one) is not toggled.
+        If iType <> 0 Then FontStyle = FontStyle.Regular
 
         ' The work is done on a scratch copy in NoteEditor and written back in one step at the
         ' end, so Editor changes only once however many characters there are.

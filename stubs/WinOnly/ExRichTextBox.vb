@@ -11,17 +11,24 @@ Public Class ExRichTextBox
     Private Shared _canHoldPictures As Boolean?
     ' Undo history kept as whole-text RTF snapshots (the platform box's own undo loses track of
     ' RTF inserts). A change made while the box does not have the focus (a topic being loaded)
-    ' starts a fresh history, as loading a document does.
+    ' starts a fresh history, as loading a document does, unless it was put in through
+    ' SelectedText or SelectedRtf (an insert made from a dialog or a tool bar).
     Private ReadOnly _undo As New Stack(Of String)
     Private ReadOnly _redo As New Stack(Of String)
     Private _shownRtf As String
     Private _restoring As Boolean
+    Private _editing As Boolean
+
+    Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+        MyBase.OnHandleCreated(e)
+        If _shownRtf Is Nothing Then _shownRtf = MyBase.Rtf
+    End Sub
 
     Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
         If Not _restoring Then
-            If Focused AndAlso _shownRtf IsNot Nothing Then
+            If (Focused OrElse _editing) AndAlso _shownRtf IsNot Nothing Then
                 _undo.Push(_shownRtf)
-            ElseIf Not Focused Then
+            ElseIf Not (Focused OrElse _editing) Then
                 _undo.Clear()
             End If
             _redo.Clear()
@@ -62,15 +69,47 @@ Public Class ExRichTextBox
         _restoring = True
         Try
             Me.Select(0, 0)
-            ' The platform box reads the closing paragraph mark of its own RTF as one more line.
-            Dim lastPar As Integer = rtf.LastIndexOf("\par")
-            MyBase.Rtf = If(lastPar > 0 AndAlso rtf.Substring(lastPar + 4).Trim = "}", rtf.Remove(lastPar, 4), rtf)
+            Me.Rtf = rtf
             _shownRtf = MyBase.Rtf
         Finally
             _restoring = False
         End Try
         Me.Select(TextLength, 0)
     End Sub
+
+    ''' <summary>
+    ''' The text as RTF. RTF put in loses its closing paragraph mark, which the platform's box (unlike
+    ''' the Windows one) reads as one more line.
+    ''' </summary>
+    Public Shadows Property Rtf() As String
+        Get
+            Return MyBase.Rtf
+        End Get
+        Set(ByVal value As String)
+            Dim lastPar As Integer = value.LastIndexOf("\par")
+            MyBase.Rtf = If(lastPar > 0 AndAlso value.Substring(lastPar + 4).Trim = "}", value.Remove(lastPar, 4), value)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The font of the selection. The platform's box reads the last character of its text in the
+    ''' font of the character before it, and finds no font for a run it has split into a tag per
+    ''' character; both are read from a copy of the selection instead (the copy ends with a line).
+    ''' </summary>
+    Public Shadows Property SelectionFont() As Font
+        Get
+            Dim font As Font = MyBase.SelectionFont
+            If SelectionLength = 0 OrElse (font IsNot Nothing AndAlso SelectionStart <> TextLength - 1) Then Return font
+            Using copy As New RichTextBox
+                copy.Rtf = MyBase.SelectedRtf
+                copy.Select(0, copy.Text.TrimEnd(ChrW(10)).Length)
+                Return copy.SelectionFont
+            End Using
+        End Get
+        Set(ByVal value As Font)
+            MyBase.SelectionFont = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Puts the image into the text at the caret, replacing any selection. The progress panel
@@ -92,11 +131,36 @@ Public Class ExRichTextBox
             Return MyBase.SelectedRtf
         End Get
         Set(ByVal value As String)
+            ' Empty RTF just removes the selection (Mono's box fails on it).
+            If value = "" Then
+                SelectedText = ""
+                Exit Property
+            End If
             Dim lastPar As Integer = value.LastIndexOf("\par")
             Dim text As String = Me.Text
             Dim selEnd As Integer = SelectionStart + SelectionLength
             If lastPar > 0 AndAlso value.Substring(lastPar + 4).Trim = "}" AndAlso (selEnd = 0 OrElse selEnd > text.Length OrElse text(selEnd - 1) <> vbLf) Then value = value.Remove(lastPar, 4)
-            MyBase.SelectedRtf = value
+            _editing = True
+            Try
+                MyBase.SelectedRtf = value
+            Finally
+                _editing = False
+            End Try
+        End Set
+    End Property
+
+    ''' <summary>The selected text; text put in is an edit that can be undone.</summary>
+    Public Shadows Property SelectedText() As String
+        Get
+            Return MyBase.SelectedText
+        End Get
+        Set(ByVal value As String)
+            _editing = True
+            Try
+                MyBase.SelectedText = value
+            Finally
+                _editing = False
+            End Try
         End Set
     End Property
 

@@ -299,7 +299,8 @@ Public Class WebOCHostCtrl
             Dim line As String = _printLines.Peek.Trim
             Dim height As Single = e.Graphics.MeasureString(If(line = "", " ", line), font, CInt(area.Width)).Height
             If y + height > area.Bottom AndAlso y > area.Top Then Exit Do
-            e.Graphics.DrawString(line, font, Brushes.Black, New RectangleF(area.Left, y, area.Width, height))
+            ' The box reaches the foot of the page: libgdiplus draws nothing in a box just the line's height.
+            e.Graphics.DrawString(line, font, Brushes.Black, New RectangleF(area.Left, y, area.Width, area.Bottom - y))
             y += height
             _printLines.Dequeue()
         Loop
