@@ -11,22 +11,6 @@ Friend Module DialogPadData
     End Function
 
     ''' <summary>
-    ''' Runs sql with each value bound to the next ? marker in order. Text over 255 characters uses
-    ''' the long type; a Nothing value is bound as an empty string.
-    ''' </summary>
-    Friend Sub ExecuteWithValues(ByVal conn As ADODB.Connection, ByVal sql As String, ByVal ParamArray values() As String)
-        Dim cmd As New ADODB.Command
-        cmd.ActiveConnection = conn
-        cmd.CommandText = sql
-        For Each v As String In values
-            Dim text As String = If(v, "")
-            Dim kind As ADODB.DataTypeEnum = If(text.Length > 255, ADODB.DataTypeEnum.adLongVarWChar, ADODB.DataTypeEnum.adVarWChar)
-            cmd.Parameters.Append(cmd.CreateParameter(, kind, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, text.Length), text))
-        Next
-        cmd.Execute()
-    End Sub
-
-    ''' <summary>
     ''' Reads every row of a fixed query (no values in it) as text, one array per row in the order
     ''' of columns. A Null reads as "".
     ''' </summary>

@@ -94,7 +94,7 @@ Friend Module HelpLinks
 
 #Region " Database helpers "
     ''' <summary>Runs one statement with its ? markers bound, in order, to the values.</summary>
-    Private Sub ExecuteWithValues(ByVal lcnDB As ADODB.Connection, ByVal strSQL As String, ByVal ParamArray values() As Object)
+    Friend Sub ExecuteWithValues(ByVal lcnDB As ADODB.Connection, ByVal strSQL As String, ByVal ParamArray values() As Object)
         Dim lcmd As New ADODB.Command
         lcmd.ActiveConnection = lcnDB
         lcmd.CommandText = strSQL

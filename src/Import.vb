@@ -160,11 +160,11 @@ Friend Class Import
                     lngTopicNum += 1
                     Dim lstrCode As String = lstrPadCode & "T" & AppBasic.strman.FormatNumberGet(lngTopicNum, "0000000")
                     Dim lstrInUse As String = If(t.GetAttribute("InUse") = "0" OrElse t.GetAttribute("InUse").ToUpper = "FALSE", "0", "-1")
-                    DialogPadData.ExecuteWithValues(lcnDB, "INSERT INTO Topics ( [Level], Title, TopicCode, ParentTopicCode, SeqNum, InUse, ImgIdx ) Values(?, ?, ?, ?, ?, ?, ?);", _
+                    HelpLinks.ExecuteWithValues(lcnDB, "INSERT INTO Topics ( [Level], Title, TopicCode, ParentTopicCode, SeqNum, InUse, ImgIdx ) Values(?, ?, ?, ?, ?, ?, ?);", _
                         CStr(lintLevel), t.GetAttribute("Title"), lstrCode, lstrNewParent, CStr(CLng(Val(t.GetAttribute("SeqNum")))), lstrInUse, CStr(CInt(Val(t.GetAttribute("ImgIdx")))))
                     Dim detail As XmlElement = t("Detail")
                     If detail IsNot Nothing Then
-                        DialogPadData.ExecuteWithValues(lcnDB, "INSERT INTO TopicDetail ( TopicCode, Detail, TemplateID, LockingFlag, ByteLen, Options ) Values(?, ?, ?, ?, -1, ?);", _
+                        HelpLinks.ExecuteWithValues(lcnDB, "INSERT INTO TopicDetail ( TopicCode, Detail, TemplateID, LockingFlag, ByteLen, Options ) Values(?, ?, ?, ?, -1, ?);", _
                             HelpLinks.GetLinkCode(lstrCode), detail.InnerText, detail.GetAttribute("TemplateID"), HelpLinks.Unlock(""), If(detail.GetAttribute("Options") = "", "Default", detail.GetAttribute("Options")))
                     End If
                     codeMap(t.GetAttribute("Code")) = lstrCode

@@ -76,7 +76,7 @@ Friend Class branchprops
 
         Dim lcnDB As ADODB.Connection = DialogPadData.OpenPad()
         Try
-            DialogPadData.ExecuteWithValues(lcnDB, "UPDATE Topics SET Title = ?, ImgIdx = ? WHERE TopicCode = ?;", lstrTitle, CStr(lintIcon), TopicCode)
+            HelpLinks.ExecuteWithValues(lcnDB, "UPDATE Topics SET Title = ?, ImgIdx = ? WHERE TopicCode = ?;", lstrTitle, CStr(lintIcon), TopicCode)
         Finally
             lcnDB.Close()
         End Try
