@@ -133,17 +133,37 @@ Friend Module DialogPadData
     ''' topic but missing from the list is named by the ID itself.
     ''' </summary>
     Friend Function TemplateNames(ByVal templateTopics As List(Of String())) As Dictionary(Of String, String)
-        Const listType As AppBasic.InitalXMLConfig.XmlConfigType = AppBasic.InitalXMLConfig.XmlConfigType.User_UserPreferences
+        Dim config As New AppBasic.InitalXMLConfig(AppBasic.InitalXMLConfig.XmlConfigType.User_UserPreferences, Base.lstrDBID)
         Dim names As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-        For j As Integer = 0 To CInt(Val(AppBasic.apphealth.GetSetting("ItemCount", "0", listType, Base.lstrDBID, "")))
-            Dim id As String = AppBasic.apphealth.GetSetting("ID" & j, "", listType, Base.lstrDBID, "").Trim
-            Dim name As String = AppBasic.apphealth.GetSetting("Name" & j, "", listType, Base.lstrDBID, "")
+        For j As Integer = 0 To CInt(Val(config.GetValue("ItemCount", "0")))
+            Dim id As String = config.GetValue("ID" & j, "").Trim
+            Dim name As String = config.GetValue("Name" & j, "")
             If id <> "" AndAlso name <> "" Then names(id) = name
         Next
         For Each t As String() In templateTopics
             If Not names.ContainsKey(t(2)) Then names(t(2)) = t(2)
         Next
         Return names
+    End Function
+
+    ''' <summary>
+    ''' Fills a template list with the names of the templates that at least one topic uses (in the
+    ''' order their topics come), and ids with their template IDs in the same order. Returns the
+    ''' template topics (ReadTemplateTopics). The list's selection is left to the caller.
+    ''' </summary>
+    Friend Function FillTemplateList(ByVal list As ComboBox, ByVal ids As List(Of String)) As List(Of String())
+        Dim topics As List(Of String()) = ReadTemplateTopics()
+        Dim names As Dictionary(Of String, String) = TemplateNames(topics)
+        For Each id As String In topics.Select(Function(t) t(2)).Distinct(StringComparer.OrdinalIgnoreCase)
+            ids.Add(id)
+            list.Items.Add(names(id))
+        Next
+        Return topics
+    End Function
+
+    ''' <summary>The template topics (ReadTemplateTopics) filled in from the template with this ID.</summary>
+    Friend Function TopicsOfTemplate(ByVal topics As List(Of String()), ByVal templateID As String) As IEnumerable(Of String())
+        Return topics.Where(Function(t) String.Equals(t(2), templateID, StringComparison.OrdinalIgnoreCase))
     End Function
 
     ''' <summary>Copies the nodes of a tree (text, code tag, icon, children) into another.</summary>

@@ -140,8 +140,9 @@ Friend Module PadExchange
     Friend ReadOnly TemplateKeys As String() = {"Name", "ImgIdx", "FileName", "ID"}
 
     Friend Sub WriteSettings(ByVal w As XmlWriter, ByVal keys As String())
+        Dim config As New AppBasic.InitalXMLConfig(AppBasic.InitalXMLConfig.XmlConfigType.AppConfig, "")
         For Each key As String In keys
-            Dim value As String = AppBasic.apphealth.GetSetting(key, "")
+            Dim value As String = config.GetValue(key, "")
             If value = "" Then Continue For
             w.WriteStartElement("Setting")
             w.WriteAttributeString("Key", key)
@@ -155,12 +156,13 @@ Friend Module PadExchange
     ''' keys without their number (the first key is the entry's name; blank names are removed ones).
     ''' </summary>
     Friend Sub WriteList(ByVal w As XmlWriter, ByVal elementName As String, ByVal configType As AppBasic.InitalXMLConfig.XmlConfigType, ByVal keys As String())
-        Dim count As Integer = CInt(Val(AppBasic.apphealth.GetSetting("ItemCount", "0", configType, Base.lstrDBID, "")))
+        Dim config As New AppBasic.InitalXMLConfig(configType, Base.lstrDBID)
+        Dim count As Integer = CInt(Val(config.GetValue("ItemCount", "0")))
         For z As Integer = 0 To count
-            If AppBasic.apphealth.GetSetting(keys(0) & z, "", configType, Base.lstrDBID, "") = "" Then Continue For
+            If config.GetValue(keys(0) & z, "") = "" Then Continue For
             w.WriteStartElement(elementName)
             For Each key As String In keys
-                w.WriteAttributeString(key.TrimEnd("-"c), AppBasic.apphealth.GetSetting(key & z, "", configType, Base.lstrDBID, ""))
+                w.WriteAttributeString(key.TrimEnd("-"c), config.GetValue(key & z, ""))
             Next
             w.WriteEndElement()
         Next
@@ -171,21 +173,24 @@ Friend Module PadExchange
     ''' Values of codeKey are topic codes and go through codeMap. Returns how many were added.
     ''' </summary>
     Friend Function ReadList(ByVal parent As XmlElement, ByVal elementName As String, ByVal configType As AppBasic.InitalXMLConfig.XmlConfigType, ByVal keys As String(), ByVal codeKey As String, ByVal codeMap As Dictionary(Of String, String)) As Integer
-        Dim count As Integer = CInt(Val(AppBasic.apphealth.GetSetting("ItemCount", "0", configType, Base.lstrDBID, "")))
+        Dim config As New AppBasic.InitalXMLConfig(configType, Base.lstrDBID)
+        ' No ItemCount (or a blank one) counts as 0 and means the list has no entries yet.
+        Dim itemCount As String = config.GetValue("ItemCount", "")
+        Dim count As Integer = CInt(Val(itemCount))
         Dim names As New List(Of String)
         For z As Integer = 0 To count
-            names.Add(AppBasic.apphealth.GetSetting(keys(0) & z, "", configType, Base.lstrDBID, ""))
+            names.Add(config.GetValue(keys(0) & z, ""))
         Next
-        Dim nextEntry As Integer = If(AppBasic.apphealth.GetSetting("ItemCount", "", configType, Base.lstrDBID, "") = "", 0, count + 1)
+        Dim nextEntry As Integer = If(itemCount = "", 0, count + 1)
         Dim added As Integer = 0
         For Each entry As XmlElement In parent.GetElementsByTagName(elementName)
             If names.Contains(entry.GetAttribute(keys(0).TrimEnd("-"c))) Then Continue For
             For Each key As String In keys
                 Dim value As String = entry.GetAttribute(key.TrimEnd("-"c))
                 If key = codeKey AndAlso codeMap.ContainsKey(value) Then value = codeMap(value)
-                AppBasic.apphealth.SaveSetting(key & nextEntry, value, configType, Base.lstrDBID, "")
+                config.SetValue(key & nextEntry, value)
             Next
-            AppBasic.apphealth.SaveSetting("ItemCount", CStr(nextEntry), configType, Base.lstrDBID, "")
+            config.SetValue("ItemCount", CStr(nextEntry))
             nextEntry += 1
             added += 1
         Next

@@ -107,65 +107,46 @@ Friend Module HelpLinks
     End Sub
 
     Private Function ReadTopicRows() As List(Of TopicRow)
-        Dim lcnDB As New ADODB.Connection
-        Dim lrsTopics As New ADODB.Recordset
         Dim lcolRows As New List(Of TopicRow)
-        lcnDB.Open(gstrConnectionString)
-        Try
-            lrsTopics.Open("SELECT TopicCode, Title, ParentTopicCode, ImgIdx, SeqNum, InUse FROM Topics;", lcnDB, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
-            Do Until lrsTopics.EOF
-                Dim lRow As New TopicRow
-                Dim lstrInUse As String = (lrsTopics.Fields("InUse").Value & "").ToUpper
-                lRow.Code = (lrsTopics.Fields("TopicCode").Value & "").Trim
-                lRow.Title = lrsTopics.Fields("Title").Value & ""
-                lRow.ParentCode = (lrsTopics.Fields("ParentTopicCode").Value & "").Trim
-                lRow.ImgIdx = CInt(Val(lrsTopics.Fields("ImgIdx").Value & ""))
-                lRow.SeqNum = CInt(Val(lrsTopics.Fields("SeqNum").Value & ""))
-                lRow.InUse = lstrInUse <> "0" AndAlso lstrInUse <> "FALSE"
-                lcolRows.Add(lRow)
-                lrsTopics.MoveNext()
-            Loop
-            lrsTopics.Close()
-        Finally
-            lcnDB.Close()
-        End Try
+        For Each laRow As String() In DialogPadData.ReadRows("SELECT TopicCode, Title, ParentTopicCode, ImgIdx, SeqNum, InUse FROM Topics;", _
+                                                             "TopicCode", "Title", "ParentTopicCode", "ImgIdx", "SeqNum", "InUse")
+            Dim lRow As New TopicRow
+            Dim lstrInUse As String = laRow(5).ToUpper
+            lRow.Code = laRow(0).Trim
+            lRow.Title = laRow(1)
+            lRow.ParentCode = laRow(2).Trim
+            lRow.ImgIdx = CInt(Val(laRow(3)))
+            lRow.SeqNum = CInt(Val(laRow(4)))
+            lRow.InUse = lstrInUse <> "0" AndAlso lstrInUse <> "FALSE"
+            lcolRows.Add(lRow)
+        Next
         Return lcolRows
     End Function
 
-    ''' <summary>Reads the stored content of one link code (the recordset cannot take values, so the rows are scanned).</summary>
+    ''' <summary>Reads the stored content of one link code (the recordset cannot take values, so the rows are scanned; the first match counts).</summary>
     Private Function ReadTopicDetail(ByVal strLinkCode As String) As TopicDetailRow
-        Dim lcnDB As New ADODB.Connection
-        Dim lrsDetail As New ADODB.Recordset
         Dim lDetail As New TopicDetailRow
-        lcnDB.Open(gstrConnectionString)
-        Try
-            lrsDetail.Open("SELECT TopicCode, Detail, TemplateID, LockingFlag FROM TopicDetail;", lcnDB, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
-            Do Until lrsDetail.EOF
-                With lrsDetail
-                    If String.Equals((.Fields("TopicCode").Value & "").Trim, strLinkCode, StringComparison.OrdinalIgnoreCase) Then
-                        lDetail.Found = True
-                        lDetail.Detail = .Fields("Detail").Value & ""
-                        lDetail.TemplateID = (.Fields("TemplateID").Value & "").Trim
-                        lDetail.LockingFlag = .Fields("LockingFlag").Value & ""
-                        Exit Do
-                    End If
-                    .MoveNext()
-                End With
-            Loop
-            lrsDetail.Close()
-        Finally
-            lcnDB.Close()
-        End Try
+        For Each laRow As String() In DialogPadData.ReadRows("SELECT TopicCode, Detail, TemplateID, LockingFlag FROM TopicDetail;", "TopicCode", "Detail", "TemplateID", "LockingFlag")
+            If String.Equals(laRow(0).Trim, strLinkCode, StringComparison.OrdinalIgnoreCase) Then
+                lDetail.Found = True
+                lDetail.Detail = laRow(1)
+                lDetail.TemplateID = laRow(2).Trim
+                lDetail.LockingFlag = laRow(3)
+                Exit For
+            End If
+        Next
         Return lDetail
     End Function
 
-    ''' <summary>Writes the content of a link code, adding its TopicDetail row when it has none.</summary>
-    Private Sub WriteTopicDetail(ByVal strLinkCode As String, ByVal strDetail As String, ByVal strLockingFlag As String)
-        Dim lbooFound As Boolean = ReadTopicDetail(strLinkCode).Found
+    ''' <summary>
+    ''' Writes the content of a link code: updates its TopicDetail row when bFound (the caller has
+    ''' just read the row), else adds the row.
+    ''' </summary>
+    Private Sub WriteTopicDetail(ByVal strLinkCode As String, ByVal bFound As Boolean, ByVal strDetail As String, ByVal strLockingFlag As String)
         Dim lcnDB As New ADODB.Connection
         lcnDB.Open(gstrConnectionString)
         Try
-            If lbooFound Then
+            If bFound Then
                 ExecuteWithValues(lcnDB, "UPDATE TopicDetail SET Detail = ?, ByteLen = ?, LockingFlag = ? WHERE TopicCode = ?;", strDetail, Encoding.UTF8.GetByteCount(strDetail), strLockingFlag, strLinkCode)
             Else
                 ExecuteWithValues(lcnDB, "INSERT INTO TopicDetail ( TopicCode, Detail, TemplateID, LockingFlag, ByteLen, Options ) Values(?, ?, '', ?, ?, 'Default');", strLinkCode, strDetail, strLockingFlag, Encoding.UTF8.GetByteCount(strDetail))
@@ -207,19 +188,9 @@ Friend Module HelpLinks
         For Each lRow As TopicRow In ReadTopicRows()
             llngLast = Math.Max(llngLast, GetTopicNumber(lRow.Code))
         Next
-        Dim lcnDB As New ADODB.Connection
-        Dim lrsDetail As New ADODB.Recordset
-        lcnDB.Open(gstrConnectionString)
-        Try
-            lrsDetail.Open("SELECT TopicCode FROM TopicDetail;", lcnDB, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
-            Do Until lrsDetail.EOF
-                llngLast = Math.Max(llngLast, GetTopicNumber(lrsDetail.Fields("TopicCode").Value & ""))
-                lrsDetail.MoveNext()
-            Loop
-            lrsDetail.Close()
-        Finally
-            lcnDB.Close()
-        End Try
+        For Each laRow As String() In DialogPadData.ReadRows("SELECT TopicCode FROM TopicDetail;", "TopicCode")
+            llngLast = Math.Max(llngLast, GetTopicNumber(laRow(0)))
+        Next
         Return llngLast
     End Function
 
@@ -321,7 +292,7 @@ Friend Module HelpLinks
         PopulateTree(tvw, records, bInUseOnly, strSortOrder)
     End Sub
 
-    Private Function CollectAllNodes(ByVal nodes As TreeNodeCollection) As List(Of TreeNode)
+    Friend Function CollectAllNodes(ByVal nodes As TreeNodeCollection) As List(Of TreeNode)
         Dim lcolAll As New List(Of TreeNode)
         For Each lobjNode As TreeNode In nodes
             lcolAll.Add(lobjNode)
@@ -422,13 +393,14 @@ Friend Module HelpLinks
         Dim lstrLinkCode As String = GetLinkCode(strNewCode)
         Dim lSource As TopicDetailRow
         If (strSourceCode & "") <> "" Then lSource = ReadTopicDetail(GetLinkCode(strSourceCode))
+        Dim lExisting As TopicDetailRow = ReadTopicDetail(lstrLinkCode)
         Dim lcnDB As New ADODB.Connection
         lcnDB.Open(gstrConnectionString)
         Try
             ExecuteWithValues(lcnDB, "INSERT INTO Topics ( [Level], Title, TopicCode, ParentTopicCode, SeqNum, InUse, ImgIdx ) Values(?, ?, ?, ?, ?, True, ?);", _
                               lngLevel, strTitle, strNewCode, strParentCode & "", intSeqNum, intImgIdx)
             ' A new link code gets content (a copy of strSourceCode's, or new); content already stored is kept.
-            If Not ReadTopicDetail(lstrLinkCode).Found Then
+            If Not lExisting.Found Then
                 If lSource.Found Then
                     ExecuteWithValues(lcnDB, "INSERT INTO TopicDetail ( TopicCode, Detail, TemplateID, LockingFlag, ByteLen, Options ) Values(?, ?, ?, ?, ?, ?);", _
                                       lstrLinkCode, lSource.Detail, lSource.TemplateID, Unlock(lSource.LockingFlag), Encoding.UTF8.GetByteCount(lSource.Detail), strOptions)
@@ -440,7 +412,8 @@ Friend Module HelpLinks
         Finally
             lcnDB.Close()
         End Try
-        strLockingFlag = GetLockingText(lstrLinkCode)
+        ' Content added here was stored unlocked.
+        strLockingFlag = If(lExisting.Found, LockingText(lExisting.LockingFlag), Unlock(""))
     End Sub
 
     ''' <summary>The LockingFlag value of a topic nobody holds.</summary>
@@ -448,11 +421,16 @@ Friend Module HelpLinks
         Return UnlockedFlag
     End Function
 
-    ''' <summary>The LockingFlag stored for a link code, or the unlocked value when it has none.</summary>
-    Friend Function GetLockingText(ByVal strLinkCode As String) As String
-        Dim lstrFlag As String = ReadTopicDetail(strLinkCode).LockingFlag & ""
+    ''' <summary>A stored LockingFlag as the topic's locking text: a blank one means unlocked.</summary>
+    Private Function LockingText(ByVal strLockingFlag As String) As String
+        Dim lstrFlag As String = strLockingFlag & ""
         If lstrFlag.Trim = "" Then Return Unlock("")
         Return lstrFlag
+    End Function
+
+    ''' <summary>The LockingFlag stored for a link code, or the unlocked value when it has none.</summary>
+    Friend Function GetLockingText(ByVal strLinkCode As String) As String
+        Return LockingText(ReadTopicDetail(strLinkCode).LockingFlag)
     End Function
 
     ''' <summary>The LockingFlag a new topic's content starts with.</summary>
@@ -491,7 +469,7 @@ Friend Module HelpLinks
     Private Sub SetEditorText(ByVal rtb As RichTextBox, ByVal strDetail As String)
         ' The caret goes to the start first: a selection left past the new text's end breaks the box.
         rtb.Select(0, 0)
-        If strDetail.TrimStart.StartsWith("{\rtf") Then
+        If DialogPadData.IsRtf(strDetail) Then
             rtb.Rtf = strDetail
         Else
             rtb.Text = strDetail.Trim
@@ -518,8 +496,7 @@ Friend Module HelpLinks
             SetEditorText(rtb, lDetail.Detail & "")
             frm.ShowRtf()
         End If
-        If (lDetail.LockingFlag & "").Trim = "" Then Return Unlock("")
-        Return lDetail.LockingFlag
+        Return LockingText(lDetail.LockingFlag)
     End Function
 
     ''' <summary>
@@ -532,9 +509,9 @@ Friend Module HelpLinks
         Dim lbooProgram As Boolean
         If strDocument = "" AndAlso lDetail.TemplateID <> "" Then strDocument = LookupTemplateFile(lDetail.TemplateID, lbooProgram)
         ' RTF text has no field values, so nothing is filled in from it.
-        strFieldData = If((lDetail.Detail & "").TrimStart.StartsWith("{\rtf"), "", lDetail.Detail & "")
+        strFieldData = If(DialogPadData.IsRtf(lDetail.Detail & ""), "", lDetail.Detail & "")
         bTopicSaved = lDetail.Found
-        Return GetLockingText(strLinkCode)
+        Return LockingText(lDetail.LockingFlag)
     End Function
 
     ''' <summary>
@@ -543,8 +520,9 @@ Friend Module HelpLinks
     ''' </summary>
     Friend Sub UpdateRTFToDB(ByVal strLinkCode As String, ByVal rtb As RichTextBox, ByVal objBrowser As WinOnly.WebOCHostCtrl, ByVal strLockingFlag As String, ByVal strLastFieldData As String)
         If (strLinkCode & "") = "" Then Exit Sub
+        Dim lDetail As TopicDetailRow = ReadTopicDetail(strLinkCode)
         Dim lstrDetail As String
-        If ReadTopicDetail(strLinkCode).TemplateID = "" Then
+        If lDetail.TemplateID = "" Then
             lstrDetail = rtb.Rtf
         Else
             ' A page still loading gets the topic's values only when it completes, so it is waited for.
@@ -553,8 +531,7 @@ Friend Module HelpLinks
             If lstrDetail = "" Then lstrDetail = strLastFieldData & ""
             If lstrDetail = "" Then Exit Sub
         End If
-        If (strLockingFlag & "").Trim = "" Then strLockingFlag = Unlock("")
-        WriteTopicDetail(strLinkCode, lstrDetail, strLockingFlag)
+        WriteTopicDetail(strLinkCode, lDetail.Found, lstrDetail, LockingText(strLockingFlag))
     End Sub
 #End Region
 

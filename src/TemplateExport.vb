@@ -35,12 +35,7 @@ Friend Class TemplateExport
     ''' <summary>Offers the templates that at least one topic uses.</summary>
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
         MyBase.OnLoad(e)
-        _topics = DialogPadData.ReadTemplateTopics()
-        Dim names As Dictionary(Of String, String) = DialogPadData.TemplateNames(_topics)
-        For Each id As String In _topics.Select(Function(t) t(2)).Distinct(StringComparer.OrdinalIgnoreCase)
-            _templateIDs.Add(id)
-            _templateList.Items.Add(names(id))
-        Next
+        _topics = DialogPadData.FillTemplateList(_templateList, _templateIDs)
         If _templateList.Items.Count > 0 Then _templateList.SelectedIndex = 0
     End Sub
 
@@ -60,7 +55,7 @@ Friend Class TemplateExport
         ' The columns are every field any of the topics has, in the order first met.
         Dim columns As New List(Of TemplateDataTypes.TemplateFields)
         Dim records As New List(Of KeyValuePair(Of String, Dictionary(Of String, String)))
-        For Each t As String() In _topics.Where(Function(x) String.Equals(x(2), lstrID, StringComparison.OrdinalIgnoreCase))
+        For Each t As String() In DialogPadData.TopicsOfTemplate(_topics, lstrID)
             Dim values As New List(Of String)
             Dim fields As List(Of TemplateDataTypes.TemplateFields) = DialogPadData.TemplateFieldsOf(t(3), values)
             Dim record As New Dictionary(Of String, String)

@@ -55,18 +55,14 @@ Friend Class TemplateSearch
 
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
         MyBase.OnLoad(e)
-        _topics = DialogPadData.ReadTemplateTopics()
-        Dim names As Dictionary(Of String, String) = DialogPadData.TemplateNames(_topics)
-        For Each id As String In _topics.Select(Function(t) t(2)).Distinct(StringComparer.OrdinalIgnoreCase)
-            _templateIDs.Add(id)
-            _templateList.Items.Add(names(id))
-        Next
+        _topics = DialogPadData.FillTemplateList(_templateList, _templateIDs)
+        ' Selecting runs TemplateChanged, which reads _topics.
         If _templateList.Items.Count > 0 Then _templateList.SelectedIndex = 0
     End Sub
 
     Private Function SelectedTopics() As IEnumerable(Of String())
         Dim lstrID As String = _templateIDs(_templateList.SelectedIndex)
-        Return _topics.Where(Function(t) String.Equals(t(2), lstrID, StringComparison.OrdinalIgnoreCase))
+        Return DialogPadData.TopicsOfTemplate(_topics, lstrID)
     End Function
 
     ''' <summary>The fields offered are those the template's topics have, after "(any field)".</summary>

@@ -58,23 +58,24 @@ Friend Class options
 
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
         MyBase.OnLoad(e)
-        _sortBySequence.Checked = (AppBasic.apphealth.GetSetting("Tree Sort Order", "ALPHA").ToUpper = "SEQNUM")
-        _showStartupPage.Checked = CBool(AppBasic.apphealth.GetSetting("Show Startup Page", "TRUE"))
-        _moveStep.Value = Math.Min(Math.Max(CInt(Val(AppBasic.apphealth.GetSetting("Move Branch IncrDecr", "10"))), 1), 1000)
-        _documentFont = ReadFont("Document", _documentColour)
-        _treeFont = ReadFont("Tree", _treeColour)
+        Dim config As New AppBasic.InitalXMLConfig(AppBasic.InitalXMLConfig.XmlConfigType.AppConfig, "")
+        _sortBySequence.Checked = (config.GetValue("Tree Sort Order", "ALPHA").ToUpper = "SEQNUM")
+        _showStartupPage.Checked = CBool(config.GetValue("Show Startup Page", "TRUE"))
+        _moveStep.Value = Math.Min(Math.Max(CInt(Val(config.GetValue("Move Branch IncrDecr", "10"))), 1), 1000)
+        _documentFont = ReadFont(config, "Document", _documentColour)
+        _treeFont = ReadFont(config, "Tree", _treeColour)
         ShowFonts()
     End Sub
 
     ''' <summary>Reads the "&lt;prefix&gt; Font …" settings with the same defaults as ApplyFonts.</summary>
-    Private Shared Function ReadFont(ByVal prefix As String, ByRef colour As Color) As Font
+    Private Shared Function ReadFont(ByVal config As AppBasic.InitalXMLConfig, ByVal prefix As String, ByRef colour As Color) As Font
         Dim style As FontStyle = FontStyle.Regular
-        If CBool(AppBasic.apphealth.GetSetting(prefix & " Font Bold", "False")) Then style = style Or FontStyle.Bold
-        If CBool(AppBasic.apphealth.GetSetting(prefix & " Font Underlined", "False")) Then style = style Or FontStyle.Underline
-        If CBool(AppBasic.apphealth.GetSetting(prefix & " Font Italic", "False")) Then style = style Or FontStyle.Italic
-        If CBool(AppBasic.apphealth.GetSetting(prefix & " Font Strikeout", "False")) Then style = style Or FontStyle.Strikeout
-        colour = Color.FromName(AppBasic.apphealth.GetSetting(prefix & " Font Colour", "Black"))
-        Return New Font(AppBasic.apphealth.GetSetting(prefix & " Font Name", "Microsoft Sans Serif"), CSng(Val(AppBasic.apphealth.GetSetting(prefix & " Font Size", "8"))), style)
+        If CBool(config.GetValue(prefix & " Font Bold", "False")) Then style = style Or FontStyle.Bold
+        If CBool(config.GetValue(prefix & " Font Underlined", "False")) Then style = style Or FontStyle.Underline
+        If CBool(config.GetValue(prefix & " Font Italic", "False")) Then style = style Or FontStyle.Italic
+        If CBool(config.GetValue(prefix & " Font Strikeout", "False")) Then style = style Or FontStyle.Strikeout
+        colour = Color.FromName(config.GetValue(prefix & " Font Colour", "Black"))
+        Return New Font(config.GetValue(prefix & " Font Name", "Microsoft Sans Serif"), CSng(Val(config.GetValue(prefix & " Font Size", "8"))), style)
     End Function
 
     ''' <summary>
