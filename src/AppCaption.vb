@@ -4,13 +4,19 @@
 ''' </summary>
 Friend Class AppCaption
 
+    ''' <summary>The program's product version, read once from its file ("1.0.0 Trial" for a trial build).</summary>
+    Friend Shared ReadOnly ProductVersion As String = FileVersionInfo.GetVersionInfo(GetType(AppCaption).Assembly.Location).ProductVersion
+
+    ''' <summary>A trial build: its product version says "Trial".</summary>
+    Private Shared ReadOnly IsTrial As Boolean = ProductVersion.ToUpper.Contains("TRIAL")
+
     ''' <summary>
     ''' "Detail - Ideaspad", or the program name alone for an empty detail; a trial build (its
     ''' product version says "Trial") is named "Ideaspad Trial".
     ''' </summary>
     Friend Shared Function GetCaption(ByVal strDetail As String) As String
         Dim lstrName As String = Base.gProgName
-        If FileVersionInfo.GetVersionInfo(GetType(AppCaption).Assembly.Location).ProductVersion.ToUpper.Contains("TRIAL") Then lstrName &= " Trial"
+        If IsTrial Then lstrName &= " Trial"
         If (strDetail & "").Trim = "" Then Return lstrName
         Return strDetail & " - " & lstrName
     End Function
@@ -22,12 +28,12 @@ Friend Class AppCaption
     End Function
 
     ''' <summary>
-    ''' Prepares the pad's copy of its note for printing: a trial build (its caption says "Trial")
-    ''' adds a last line naming the program the text was printed with, and the copy takes the
-    ''' selection of the pad's editor, so that "selection only" prints just that text.
+    ''' Prepares the pad's copy of its note for printing: a trial build adds a last line naming
+    ''' the program the text was printed with, and the copy takes the selection of the pad's
+    ''' editor, so that "selection only" prints just that text.
     ''' </summary>
     Friend Shared Sub PrepareForPrint(ByVal rtb As RichTextBox)
-        If GetCaption("").ToUpper.Contains("TRIAL") Then
+        If IsTrial Then
             rtb.Select(rtb.TextLength, 0)
             rtb.SelectedText = Environment.NewLine & "Printed with " & GetCaption("")
         End If

@@ -398,7 +398,7 @@ Partial Friend Class PadForm
         Application.DoEvents()
         Dim oSelectivePrint As New SelectivePrint
         oSelectivePrint.Scope = SelectivePrint.PrintScope.PrintCurrentSection
-        oSelectivePrint.SPMode = SelectivePrint.PrintMode.Export
+        oSelectivePrint.SPMode = SelectivePrint.sysprint.Export
         oSelectivePrint.Owner = Me
         oSelectivePrint.ShowDialog()
     End Sub

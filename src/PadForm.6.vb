@@ -13,7 +13,7 @@ Partial Friend Class PadForm
         ' Lets pending window messages finish before the modal dialog opens.
         Application.DoEvents()
         Dim doSP As New SelectivePrint
-        doSP.SPMode = SelectivePrint.PrintMode.Print
+        doSP.SPMode = SelectivePrint.sysprint.Print
         doSP.Owner = Me
         doSP.ShowDialog()
     End Sub

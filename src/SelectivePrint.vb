@@ -17,11 +17,6 @@ Friend Class SelectivePrint
         Export = 1
     End Enum
 
-    Friend Enum PrintMode
-        Print = 0
-        Export = 1
-    End Enum
-
     ''' <summary>Which branches are ticked when the dialog opens.</summary>
     Friend Enum PrintScope
         PrintAll = 0
@@ -29,12 +24,12 @@ Friend Class SelectivePrint
     End Enum
 
     Friend Filetype As ExportTo = ExportTo.Text
-    Friend SPMode As PrintMode = PrintMode.Print
+    Friend SPMode As sysprint = sysprint.Print
     Friend Scope As PrintScope = PrintScope.PrintAll
 
     Friend WriteOnly Property syssp() As sysprint
         Set(ByVal Value As sysprint)
-            SPMode = If(Value = sysprint.Export, PrintMode.Export, PrintMode.Print)
+            SPMode = Value
         End Set
     End Property
 
@@ -64,7 +59,7 @@ Friend Class SelectivePrint
         MyBase.OnLoad(e)
         Dim padTree As TreeView = Nothing
         If TypeOf Me.Owner Is PadForm Then padTree = CType(Me.Owner, PadForm).TreeView1
-        If SPMode = PrintMode.Print Then
+        If SPMode = sysprint.Print Then
             Me.Text = "Selective Print"
             _goButton.Text = "Print..."
         Else
@@ -91,33 +86,20 @@ Friend Class SelectivePrint
     Private Sub TopicChecked(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles _topicTree.AfterCheck
         If _checking Then Exit Sub
         _checking = True
-        SetChildren(e.Node, e.Node.Checked)
+        For Each child As TreeNode In HelpLinks.CollectAllNodes(e.Node.Nodes)
+            child.Checked = e.Node.Checked
+        Next
         _checking = False
     End Sub
 
-    Private Shared Sub SetChildren(ByVal node As TreeNode, ByVal value As Boolean)
-        For Each child As TreeNode In node.Nodes
-            child.Checked = value
-            SetChildren(child, value)
-        Next
-    End Sub
-
-    Private Shared Sub CollectChecked(ByVal nodes As TreeNodeCollection, ByVal checkedNodes As List(Of TreeNode))
-        For Each n As TreeNode In nodes
-            If n.Checked Then checkedNodes.Add(n)
-            CollectChecked(n.Nodes, checkedNodes)
-        Next
-    End Sub
-
     Private Sub GoClick(ByVal sender As Object, ByVal e As EventArgs)
-        Dim checkedNodes As New List(Of TreeNode)
-        CollectChecked(_topicTree.Nodes, checkedNodes)
+        Dim checkedNodes As List(Of TreeNode) = HelpLinks.CollectAllNodes(_topicTree.Nodes).Where(Function(n) n.Checked).ToList
         If checkedNodes.Count = 0 Then
             MessageBox.Show("Tick at least one branch.", Base.gProgName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
         Dim details As Dictionary(Of String, String) = DialogPadData.ReadDetails()
-        If SPMode = PrintMode.Print Then
+        If SPMode = sysprint.Print Then
             PrintTopics(checkedNodes, details)
         Else
             If Not ExportTopics(checkedNodes, details) Then Exit Sub

@@ -6,18 +6,25 @@
 Module Startup
     Sub Main(ByVal args() As String)
         gdatSystemStart = Date.Now
-        gstrDataFileName = If(args.Length > 0, System.IO.Path.GetFullPath(args(0)), System.IO.Path.Combine(Application.StartupPath, "Ideaspad.pad"))
+        OpenPadFile(If(args.Length > 0, System.IO.Path.GetFullPath(args(0)), System.IO.Path.Combine(Application.StartupPath, "Ideaspad.pad")))
+        Application.Run(New PadForm)
+    End Sub
+
+    ''' <summary>
+    ''' Makes a pad file the current pad: sets gstrDataFileName and the connection strings to it,
+    ''' and creates it, empty, when it is missing.
+    ''' </summary>
+    Friend Sub OpenPadFile(ByVal strPath As String)
+        gstrDataFileName = strPath
         gconstrConnectionJustProvider = "Microsoft.Jet.OLEDB.4.0"
         gconstrConnectionProvider = "Provider=" & gconstrConnectionJustProvider & ";Data Source="
         gstrConnectionString = gconstrConnectionProvider & gstrDataFileName
         If Not System.IO.File.Exists(gstrDataFileName) Then CreatePad()
-        Application.Run(New PadForm)
     End Sub
 
     ''' <summary>Creates a new, empty pad from PadSchema.sql beside the program.</summary>
     Friend Sub CreatePad()
-        Dim lcnDB As New ADODB.Connection
-        lcnDB.Open(gstrConnectionString)
+        Dim lcnDB As ADODB.Connection = DialogPadData.OpenPad()
         For Each lstrStatement As String In System.IO.File.ReadAllText(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PadSchema.sql")).Split(";"c)
             If lstrStatement.Trim <> "" Then lcnDB.Execute(lstrStatement)
         Next

@@ -21,7 +21,7 @@ Friend Class frmAbout
         Me.StartPosition = FormStartPosition.CenterParent
         Me.ClientSize = New Size(320, 130)
         Dim lblName As New Label With {.Text = lstrProduct, .Font = New Font(Me.Font.FontFamily, 12, FontStyle.Bold), .Location = New Point(12, 12), .AutoSize = True}
-        Dim lblVersion As New Label With {.Text = "Version " & FileVersionInfo.GetVersionInfo(asm.Location).ProductVersion, .Location = New Point(12, 44), .AutoSize = True}
+        Dim lblVersion As New Label With {.Text = "Version " & AppCaption.ProductVersion, .Location = New Point(12, 44), .AutoSize = True}
         Dim lblCopyright As New Label With {.Text = lstrCopyright, .Location = New Point(12, 66), .AutoSize = True}
         Dim cmdOK As New Button With {.Text = "OK", .DialogResult = DialogResult.OK}
         cmdOK.SetBounds(233, 96, 75, 24)
