@@ -10,8 +10,12 @@ Public Module ResFuncs
     Private Const SeparatorWidth As Integer = 8
     Private Const BandHeight As Integer = 34
 
+    ' Spacer buttons under the combo boxes of the Font and Search bands.
+    Private Const FontComboSpacers As Integer = 9
+    Private Const SearchComboSpacers As Integer = 4
+
     ' Buttons (spacers included) and separators of each band, as BuildToolbars adds them.
-    Private ReadOnly BandButtons() As Integer = {14, 7, 11 + 9, 1 + 4}
+    Private ReadOnly BandButtons() As Integer = {14, 7, 11 + FontComboSpacers, 1 + SearchComboSpacers}
     Private ReadOnly BandSeparators() As Integer = {6, 3, 4, 1}
 
     ''' <summary>The width in pixels of tool bar band 0 to 3.</summary>
@@ -60,12 +64,12 @@ Public Module ResFuncs
 
     ''' <summary>Spacer buttons under the two font combos (family at 10, size 10 pixels after it).</summary>
     Public Function GetToolbarNumOfFontComboSpacers() As Integer
-        Return 9
+        Return FontComboSpacers
     End Function
 
     ''' <summary>Spacer buttons under the search combo; the Search button follows them at index 5.</summary>
     Public Function GetToolbarNumOfSearchComboSpacers() As Integer
-        Return 4
+        Return SearchComboSpacers
     End Function
 
     ''' <summary>The tree icon index for a stored image number; a number outside the icons gives 0.</summary>

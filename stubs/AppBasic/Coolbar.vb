@@ -9,7 +9,6 @@ Public Class Coolbar
     Public Event ButtonClick(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs, ByVal bandIndex As Integer)
 
     Private ReadOnly mBands As New CoolbarBandCollection
-    Private ReadOnly mBandImages(2) As Image
     Private mBandHeight As Integer
     Private mMaxVerticalBands As Integer = 1
     Private mDontDrawShadow As Boolean
@@ -23,31 +22,8 @@ Public Class Coolbar
     End Property
 
     Public Property Band1Image As Image
-        Get
-            Return mBandImages(0)
-        End Get
-        Set(ByVal value As Image)
-            SetBandImage(0, value)
-        End Set
-    End Property
-
     Public Property Band2Image As Image
-        Get
-            Return mBandImages(1)
-        End Get
-        Set(ByVal value As Image)
-            SetBandImage(1, value)
-        End Set
-    End Property
-
     Public Property Band3Image As Image
-        Get
-            Return mBandImages(2)
-        End Get
-        Set(ByVal value As Image)
-            SetBandImage(2, value)
-        End Set
-    End Property
 
     ''' <summary>Height of one row of bands (at least the tallest band).</summary>
     Public Property BandHeight As Integer
@@ -85,7 +61,6 @@ Public Class Coolbar
     Public Sub AddBandEvents(ByVal lastBand As Integer)
         Do While mBands.Count <= lastBand
             Dim lobjBand As New CoolbarBand
-            If mBands.Count <= mBandImages.GetUpperBound(0) Then lobjBand.BackgroundImage = mBandImages(mBands.Count)
             mBands.Add(lobjBand)
             Controls.Add(lobjBand)
             AddHandler lobjBand.ButtonClick, AddressOf OnBandButtonClick
@@ -200,11 +175,6 @@ Public Class Coolbar
         Next
         Height = lintTop
         Invalidate()
-    End Sub
-
-    Private Sub SetBandImage(ByVal index As Integer, ByVal value As Image)
-        mBandImages(index) = value
-        If index < mBands.Count Then mBands(index).BackgroundImage = value
     End Sub
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)

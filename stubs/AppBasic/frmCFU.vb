@@ -9,7 +9,6 @@ Public Class frmCFU
     Private ReadOnly mDownload As New Button
     Private ReadOnly mClose As New Button
     Private mDownloadAddress As String
-    Private mManifestSites As Object
 
     Public Sub New()
         FormBorderStyle = FormBorderStyle.FixedDialog
@@ -48,9 +47,8 @@ Public Class frmCFU
         End Set
     End Property
 
-    ''' <summary>Takes the program's manifest-site records; the manifest address itself comes from the setting "CFU Manifest Site".</summary>
+    ''' <summary>Takes the program's manifest-site records, unused: the manifest address comes from the setting "CFU Manifest Site".</summary>
     Public Sub strManifestSite(ByVal sites As Object)
-        mManifestSites = sites
     End Sub
 
     Protected Overrides Sub OnShown(ByVal e As EventArgs)

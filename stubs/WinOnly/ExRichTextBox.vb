@@ -26,9 +26,9 @@ Public Class ExRichTextBox
 
     Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
         If Not _restoring Then
-            If (Focused OrElse _editing) AndAlso _shownRtf IsNot Nothing Then
-                _undo.Push(_shownRtf)
-            ElseIf Not (Focused OrElse _editing) Then
+            If Focused OrElse _editing Then
+                If _shownRtf IsNot Nothing Then _undo.Push(_shownRtf)
+            Else
                 _undo.Clear()
             End If
             _redo.Clear()
@@ -86,10 +86,15 @@ Public Class ExRichTextBox
             Return MyBase.Rtf
         End Get
         Set(ByVal value As String)
-            Dim lastPar As Integer = value.LastIndexOf("\par")
-            MyBase.Rtf = If(lastPar > 0 AndAlso value.Substring(lastPar + 4).Trim = "}", value.Remove(lastPar, 4), value)
+            MyBase.Rtf = WithoutClosingPar(value)
         End Set
     End Property
+
+    ''' <summary>The RTF without its closing paragraph mark (a \par followed only by the last brace), if it has one.</summary>
+    Private Shared Function WithoutClosingPar(ByVal rtf As String) As String
+        Dim lastPar As Integer = rtf.LastIndexOf("\par")
+        Return If(lastPar > 0 AndAlso rtf.Substring(lastPar + 4).Trim = "}", rtf.Remove(lastPar, 4), rtf)
+    End Function
 
     ''' <summary>
     ''' The font of the selection. The platform's box reads the last character of its text in the
@@ -136,10 +141,9 @@ Public Class ExRichTextBox
                 SelectedText = ""
                 Exit Property
             End If
-            Dim lastPar As Integer = value.LastIndexOf("\par")
             Dim text As String = Me.Text
             Dim selEnd As Integer = SelectionStart + SelectionLength
-            If lastPar > 0 AndAlso value.Substring(lastPar + 4).Trim = "}" AndAlso (selEnd = 0 OrElse selEnd > text.Length OrElse text(selEnd - 1) <> vbLf) Then value = value.Remove(lastPar, 4)
+            If selEnd = 0 OrElse selEnd > text.Length OrElse text(selEnd - 1) <> vbLf Then value = WithoutClosingPar(value)
             _editing = True
             Try
                 MyBase.SelectedRtf = value

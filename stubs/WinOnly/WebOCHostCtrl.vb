@@ -1,8 +1,8 @@
 ' Stand-in for WinOnly.WebOCHostCtrl, the vendor's host of the Internet Explorer browser control.
 ' The browser (a renderer) is not rebuilt: this control loads the HTML it is navigated to (a local
-' file) or given (DocumentText), shows it plainly - its text, and its form fields as edit boxes the
-' user can type in - and exposes the page through the mshtml stand-in (HtmlDocument), whose field
-' objects are bound to those boxes.
+' file), shows it plainly - its text, and its form fields as edit boxes the user can type in - and
+' exposes the page through the mshtml stand-in (HtmlDocument), whose field objects are bound to
+' those boxes.
 Imports System.Drawing.Printing
 Imports System.IO
 
@@ -12,7 +12,7 @@ Public Class WebOCHostCtrl
     ''' <summary>Browser-like text sizes: 0 = smallest ... 4 = largest, 2 = medium.</summary>
     Private Shared ReadOnly FontSizes As Single() = {7.0F, 8.0F, 9.75F, 12.0F, 14.0F}
 
-    Private WithEvents _document As mshtml.HTMLDocument
+    Private _document As mshtml.HTMLDocument
     Private ReadOnly _page As FlowLayoutPanel
     Private _fontSize As Integer = 2
     Private _lastBox As TextBoxBase
@@ -49,17 +49,6 @@ Public Class WebOCHostCtrl
         End Get
     End Property
 
-    ''' <summary>The page's markup (with the fields' current values); setting it loads that markup.</summary>
-    Public Property DocumentText() As String
-        Get
-            Return _document.Html()
-        End Get
-        Set(ByVal value As String)
-            _url = "about:blank"
-            LoadPage(value)
-        End Set
-    End Property
-
     ''' <summary>Loads a local file (a path or a file: URL).</summary>
     Public Sub Navigate(ByVal url As String)
         _url = url
@@ -76,6 +65,7 @@ Public Class WebOCHostCtrl
     Private Sub LoadPage(ByVal html As String)
         _busy = True
         _document.Load(html)
+        ShowPage()
         If IsHandleCreated Then
             BeginInvoke(New MethodInvoker(AddressOf OnLoaded))
         Else
@@ -89,8 +79,8 @@ Public Class WebOCHostCtrl
         RaiseEvent DocumentComplete(Me, EventArgs.Empty)
     End Sub
 
-    ''' <summary>Shows the page again: text as labels, fields as edit boxes bound to their elements.</summary>
-    Private Sub OnDocumentReloaded(ByVal sender As Object, ByVal e As EventArgs) Handles _document.Reloaded
+    ''' <summary>Shows the loaded page: text as labels, fields as edit boxes bound to their elements.</summary>
+    Private Sub ShowPage()
         _page.SuspendLayout()
         For Each c As Control In _page.Controls.Cast(Of Control).ToList
             c.Dispose()
@@ -255,7 +245,7 @@ Public Class WebOCHostCtrl
         box.WordWrap = False
         box.Dock = DockStyle.Fill
         box.Font = New Font(FontFamily.GenericMonospace, 9)
-        box.Text = DocumentText.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
+        box.Text = _document.Html().Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
         viewer.Text = _url
         viewer.Size = New Size(640, 480)
         viewer.Controls.Add(box)

@@ -23,9 +23,6 @@ Public Class HTMLDocument
     ''' <summary>The page in reading order: text (String, vbLf = line break) and fields (HTMLInputElement).</summary>
     Friend Parts As New List(Of Object)
 
-    ''' <summary>Raised when the markup is replaced through body.innerHTML, so the host shows it again.</summary>
-    Friend Event Reloaded As EventHandler
-
     Friend Sub New(ByVal html As String)
         Load(html)
     End Sub
@@ -62,7 +59,7 @@ Public Class HTMLDocument
                 Dim tag As String = m.Groups(7).Value.ToLower
                 If tag = "form" Then
                     If m.Groups(6).Value = "" Then
-                        form = New HTMLFormElement(HTMLInputElement.GetAttribute(m.Value, "name"))
+                        form = New HTMLFormElement
                         _forms.Add(form)
                     Else
                         form = Nothing
@@ -76,7 +73,6 @@ Public Class HTMLDocument
             End If
         Next
         AddText(_html.Substring(last))
-        RaiseEvent Reloaded(Me, EventArgs.Empty)
     End Sub
 
     Private Sub AddText(ByVal text As String)
@@ -105,21 +101,12 @@ Public Class HTMLDocument
 
     Private Shared ReadOnly BodyPattern As New Regex("(<body\b[^>]*>)(.*)(</body\s*>)", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
 
-    Friend Property BodyHtml() As String
+    Friend ReadOnly Property BodyHtml() As String
         Get
             Dim page As String = Html()
             Dim m As Match = BodyPattern.Match(page)
             Return If(m.Success, m.Groups(2).Value, page)
         End Get
-        Set(ByVal value As String)
-            Dim page As String = Html()
-            Dim m As Match = BodyPattern.Match(page)
-            If m.Success Then
-                Load(page.Substring(0, m.Groups(2).Index) & value & page.Substring(m.Groups(3).Index))
-            Else
-                Load(value)
-            End If
-        End Set
     End Property
 End Class
 
@@ -133,17 +120,14 @@ Public Class HTMLBodyElement
         _document = document
     End Sub
 
-    Public Property innerHTML() As String Implements IHTMLElement.innerHTML
+    Public ReadOnly Property innerHTML() As String Implements IHTMLElement.innerHTML
         Get
             Return _document.BodyHtml
         End Get
-        Set(ByVal value As String)
-            _document.BodyHtml = value
-        End Set
     End Property
 End Class
 
-''' <summary>A list of forms (document.forms), read by position or by name.</summary>
+''' <summary>A list of forms (document.forms), read by position.</summary>
 Public Class HTMLElementCollection
     Implements IHTMLElementCollection
 
@@ -159,18 +143,8 @@ Public Class HTMLElementCollection
         End Get
     End Property
 
-    ''' <summary>A number picks by position; a string picks the index-th item of that name.</summary>
+    ''' <summary>The item at position name (index is not used), or Nothing past the end.</summary>
     Public Function item(Optional ByVal name As Object = Nothing, Optional ByVal index As Object = Nothing) As Object Implements IHTMLElementCollection.item
-        If TypeOf name Is String Then
-            Dim n As Integer = If(index Is Nothing, 0, CInt(index))
-            For Each o As Object In _items
-                If String.Equals(o.name, name, StringComparison.OrdinalIgnoreCase) Then
-                    If n = 0 Then Return o
-                    n -= 1
-                End If
-            Next
-            Return Nothing
-        End If
         Dim i As Integer = If(name Is Nothing, 0, CInt(name))
         If i < 0 OrElse i >= _items.Count Then Return Nothing
         Return _items(i)
@@ -182,12 +156,6 @@ Public Class HTMLFormElement
     Implements IHTMLFormElement
 
     Friend Fields As New List(Of HTMLInputElement)
-
-    Friend Sub New(ByVal formName As String)
-        name = formName
-    End Sub
-
-    Public Property name() As String
 
     Public ReadOnly Property length() As Integer Implements IHTMLFormElement.length
         Get

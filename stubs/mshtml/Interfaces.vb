@@ -7,12 +7,12 @@ Public Interface IHTMLDocument2
     ReadOnly Property forms() As IHTMLElementCollection
 End Interface
 
-''' <summary>An element whose markup can be read or replaced (the document body).</summary>
+''' <summary>An element whose markup can be read (the document body).</summary>
 Public Interface IHTMLElement
-    Property innerHTML() As String
+    ReadOnly Property innerHTML() As String
 End Interface
 
-''' <summary>A list of elements, read by position (or by name).</summary>
+''' <summary>A list of elements, read by position.</summary>
 Public Interface IHTMLElementCollection
     ReadOnly Property length() As Integer
     Function item(Optional ByVal name As Object = Nothing, Optional ByVal index As Object = Nothing) As Object
