@@ -1,17 +1,13 @@
 Imports Xunit
-Imports System.Reflection
 
 ''' <summary>Editing a topic's text: Edit, Format, Insert and View menus, the font tool bar band and links.</summary>
 Public Class EditingTests
-    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-
     ''' <summary>A window on a new pad with topics One and Two, One open and the editor focused.</summary>
     Private Shared Function OpenTopic(ByVal strText As String) As PadForm
         TestPad.NewPad()
         Dim lfrm As PadForm = TestPad.OpenWindow()
         For Each lstrTitle As String In {"One", "Two"}
-            TestPad.Answer(TestPad.Typed(lstrTitle))
-            lfrm.ClickMenuItem19.PerformClick()
+            AddRoot(lfrm, lstrTitle)
         Next
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
         lfrm.Editor.Focus()
@@ -20,17 +16,10 @@ Public Class EditingTests
         Return lfrm
     End Function
 
-    ''' <summary>Clicks the tool bar button with this tag, as the band does.</summary>
-    Private Shared Sub ClickButton(ByVal frm As PadForm, ByVal intBand As Integer, ByVal strTag As String)
-        Dim lobjBand As ToolBar = frm.ToolCoolbar.Bands(intBand)
-        Dim lobjButton As ToolBarButton = lobjBand.Buttons.Cast(Of ToolBarButton)().First(Function(b) CStr(b.Tag) = strTag)
-        GetType(ToolBar).GetMethod("OnButtonClick", Hidden).Invoke(lobjBand, {New ToolBarButtonClickEventArgs(lobjButton)})
-    End Sub
-
     ''' <summary>Picks red among the colour dialog's base colours and accepts.</summary>
     Private Shared Sub PickRed(ByVal frm As Form)
         Dim lctl As Control = TestPad.AllControls(frm).First(Function(c) c.GetType.Name = "SmallColorControl" AndAlso CType(c.GetType.GetField("internalcolor", Hidden).GetValue(c), Color).ToArgb = Color.Red.ToArgb)
-        lctl.GetType.GetMethod("OnClick", Hidden).Invoke(lctl, {EventArgs.Empty})
+        Raise(lctl, "OnClick", EventArgs.Empty)
         TestPad.Clicked("OK")(frm)
     End Sub
 
@@ -58,7 +47,7 @@ Public Class EditingTests
         lfrm.ClickMenuItem09.PerformClick()
         Assert.Equal("big hello world", led.Text)
         led.Select(0, 0)
-        GetType(Control).GetMethod("OnDragDrop", Hidden).Invoke(led, {New DragEventArgs(New DataObject(DataFormats.Text, "dropped "), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+        Raise(led, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.Text, "dropped "), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
         Assert.Equal("dropped big hello world", led.Text)
         lfrm.ClickMenuItem08.PerformClick()
         lfrm.StrikethroughMenuItem.PerformClick()
@@ -75,7 +64,7 @@ Public Class EditingTests
             If lstrTag = "Font Colour" Then TestPad.Answer(AddressOf PickRed)
             ClickButton(lfrm, 2, lstrTag)
         Next
-        Assert.True(lfrm.ToolCoolbar.Bands(2).Buttons.Cast(Of ToolBarButton).First(Function(b) CStr(b.Tag) = "Font Bold").Pushed)
+        Assert.True(Button(lfrm, 2, "Font Bold").Pushed)
         ' Mono's box keeps the highlight only while shown (its RTF has none), so it is checked here.
         led.Select(6, 3)
         Assert.Equal(Color.Yellow.ToArgb, led.SelectionBackColor.ToArgb)
@@ -157,7 +146,7 @@ Public Class EditingTests
     Public Sub ClickingATopicLinkOpensThatTopic()
         Dim lfrm As PadForm = OpenTopic("")
         Dim lnodTwo As TreeNode = lfrm.TreeView1.Nodes(1)
-        GetType(RichTextBox).GetMethod("OnLinkClicked", Hidden).Invoke(lfrm.Editor, {New LinkClickedEventArgs("http://IdeasPadTopic:" & CStr(lnodTwo.Tag))})
+        Raise(lfrm.Editor, "OnLinkClicked", New LinkClickedEventArgs("http://IdeasPadTopic:" & CStr(lnodTwo.Tag)))
         Assert.Same(lnodTwo, lfrm.TreeView1.SelectedNode)
         TestPad.CloseWindow(lfrm)
     End Sub

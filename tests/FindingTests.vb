@@ -3,8 +3,7 @@ Imports Xunit
 ''' <summary>Find and replace, the search box, Find Template Topic, bookmarks and spelling.</summary>
 Public Class FindingTests
     Private Shared Sub AddTopic(ByVal frm As PadForm, ByVal strTitle As String, ByVal strText As String)
-        TestPad.Answer(TestPad.Typed(strTitle))
-        frm.ClickMenuItem19.PerformClick()
+        AddRoot(frm, strTitle)
         frm.TreeView1.SelectedNode = frm.TreeView1.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = strTitle)
         frm.Editor.Focus()
         frm.Editor.Text = strText
@@ -17,8 +16,7 @@ Public Class FindingTests
 
     Private Shared Sub ClickSearch(ByVal frm As PadForm, ByVal strText As String)
         frm.LanguageComboBox.Text = strText
-        Dim lbar As ToolBar = frm.ToolCoolbar.Bands(3)
-        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lbar, {New ToolBarButtonClickEventArgs(lbar.Buttons(5))})
+        ClickButton(frm, 3, "Search")
     End Sub
 
     Private Shared Sub WaitFor(ByVal cond As Func(Of Boolean))

@@ -2,9 +2,9 @@ Imports Xunit
 
 ''' <summary>Import into a topic, export, the Import and Export wizards, and printing.</summary>
 Public Class ImportExportTests
-    Private Shared Sub AddRoot(ByVal frm As PadForm, ByVal strTitle As String, Optional ByVal strText As String = "")
-        TestPad.Answer(TestPad.Typed(strTitle))
-        frm.ClickMenuItem19.PerformClick()
+    ''' <summary>Adds a root topic and, when there is a text, opens the topic and types it.</summary>
+    Private Shared Sub AddTopic(ByVal frm As PadForm, ByVal strTitle As String, Optional ByVal strText As String = "")
+        AddRoot(frm, strTitle)
         If strText = "" Then Exit Sub
         frm.TreeView1.SelectedNode = frm.TreeView1.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = strTitle)
         frm.Editor.Focus()
@@ -23,20 +23,9 @@ Public Class ImportExportTests
                End Sub
     End Function
 
-    ''' <summary>Runs the answer after the answering timer's tick, so the dialog it opens can be answered too.</summary>
-    Private Shared Function Later(ByVal act As Action(Of Form)) As Action(Of Form)
-        Return Sub(f) f.BeginInvoke(act, f)
-    End Function
-
     ''' <summary>Clicks the root topic of this title in the tree as the mouse does.</summary>
     Private Shared Function Selected(ByVal frm As PadForm, ByVal strTitle As String) As PadForm
-        Dim lnod As TreeNode = frm.TreeView1.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = strTitle)
-        frm.TreeView1.Focus()
-        Dim largs As New MouseEventArgs(MouseButtons.Left, 1, lnod.Bounds.X + 2, lnod.Bounds.Y + 2, 0)
-        For Each lstrEvent As String In {"OnMouseMove", "OnMouseDown", "OnClick", "OnMouseUp"}
-            GetType(Control).GetMethod(lstrEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.TreeView1, {If(lstrEvent = "OnClick", EventArgs.Empty, largs)})
-        Next
-        Application.DoEvents()
+        ClickTopic(frm, frm.TreeView1.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = strTitle))
         Return frm
     End Function
 
@@ -48,8 +37,8 @@ Public Class ImportExportTests
         IO.File.WriteAllText(lstrRtf, "{\rtf1\ansi{\fonttbl{\f0 Arial;}}\f0 plain \b strong\b0  end\par}")
         IO.File.WriteAllText(lstrTxt, "text from a file")
         Dim lfrm As PadForm = TestPad.OpenWindow()
-        AddRoot(lfrm, "Rich")
-        AddRoot(lfrm, "Plain")
+        AddTopic(lfrm, "Rich")
+        AddTopic(lfrm, "Plain")
         Selected(lfrm, "Rich").Editor.Focus()
         TestPad.Answer(FileNamed(lstrRtf))
         lfrm.SaveMenuItem.PerformClick()
@@ -83,9 +72,9 @@ Public Class ImportExportTests
     Public Sub ExportWritesTheTopicsAsRtfTextAndXml()
         Dim lstrFolder As String = TestPad.NewPad()
         Dim lfrm As PadForm = TestPad.OpenWindow()
-        AddRoot(lfrm, "Alpha", "first note")
-        AddRoot(lfrm, "Beta", "second note")
-        AddRoot(lfrm, "Gamma", "third note")
+        AddTopic(lfrm, "Alpha", "first note")
+        AddTopic(lfrm, "Beta", "second note")
+        AddTopic(lfrm, "Gamma", "third note")
         Selected(lfrm, "Alpha")
         ExportAll(lfrm.PreferencesMenuItem, IO.Path.Combine(lstrFolder, "out.rtf"))
         ExportAll(lfrm.FileExportTxt, IO.Path.Combine(lstrFolder, "out.txt"))
@@ -107,10 +96,9 @@ Public Class ImportExportTests
     Public Sub TextExportTakesTheCurrentBranchWithItsChildren()
         Dim lstrFile As String = IO.Path.Combine(TestPad.NewPad(), "branch.txt")
         Dim lfrm As PadForm = TestPad.OpenWindow()
-        AddRoot(lfrm, "Other", "not wanted")
-        AddRoot(lfrm, "Parent", "parent note")
-        TestPad.Answer(TestPad.Typed("Child"))
-        lfrm.AddItemMenu.PerformClick()
+        AddTopic(lfrm, "Other", "not wanted")
+        AddTopic(lfrm, "Parent", "parent note")
+        AddChild(lfrm, "Child")
         Selected(lfrm, "Parent")
         TestPad.Answer(Later(TestPad.Clicked("Export...")), FileNamed(lstrFile))
         lfrm.FileExportTxt.PerformClick()
@@ -122,19 +110,9 @@ Public Class ImportExportTests
 
     ''' <summary>Templates ▸ Select ▸ Contact over the current topic, then its first fields filled in.</summary>
     Private Shared Sub Contact(ByVal frm As PadForm, ByVal ParamArray values() As String)
-        TestPad.Answer(Sub(f)
-                           TestPad.AllControls(f).OfType(Of ListBox)().First().SelectedItem = "Contact"
-                           TestPad.Accept(f)
-                       End Sub, Sub(f)
-                           TestPad.AllControls(f).OfType(Of RadioButton)().First(Function(r) CStr(r.Tag) = "OVERWRITE").Checked = True
-                           TestPad.Accept(f)
-                       End Sub)
-        frm.AboutMenuItem.PerformClick()
-        Application.DoEvents()
+        UseTemplate(frm, "Contact", "OVERWRITE")
         For i As Integer = 0 To values.Length - 1
-            Dim ltxt As TextBox = TestPad.AllControls(frm.BrowserHost).OfType(Of TextBox)().ElementAt(i)
-            ltxt.Focus()
-            ltxt.Text = values(i)
+            Fill(frm, i, values(i))
         Next
     End Sub
 
@@ -142,11 +120,11 @@ Public Class ImportExportTests
     Public Sub TemplateDataExportsTheFieldsOfEachTemplateTopic()
         Dim lstrFolder As String = TestPad.NewPad()
         Dim lfrm As PadForm = TestPad.OpenWindow()
-        AddRoot(lfrm, "Ann")
+        AddTopic(lfrm, "Ann")
         Contact(lfrm, "Ann Smith", "Leeds")
-        AddRoot(lfrm, "Bob")
+        AddTopic(lfrm, "Bob")
         Contact(lfrm, "Bob Jones")
-        AddRoot(lfrm, "Plain", "plain note")
+        AddTopic(lfrm, "Plain", "plain note")
         TestPad.Answer(Later(TestPad.Clicked("Export...")), FileNamed(IO.Path.Combine(lstrFolder, "data.txt")), AddressOf TestPad.Accept)
         lfrm.DeleteMenuItem.PerformClick()
         TestPad.Answer(Later(TestPad.Clicked("Export...")), FileNamed(IO.Path.Combine(lstrFolder, "data.xml")), AddressOf TestPad.Accept)
@@ -187,9 +165,8 @@ Public Class ImportExportTests
     Public Sub ExportWizardFileImportsIntoANewPadWithTreeTextsAndBookmarks()
         Dim lstrFile As String = IO.Path.Combine(TestPad.NewPad(), "pad.xml")
         Dim lfrm As PadForm = TestPad.OpenWindow()
-        AddRoot(lfrm, "Alpha", "alpha note")
-        TestPad.Answer(TestPad.Typed("Beta"))
-        lfrm.AddItemMenu.PerformClick()
+        AddTopic(lfrm, "Alpha", "alpha note")
+        AddChild(lfrm, "Beta")
         Selected(lfrm, "Alpha")
         TestPad.Answer(AddressOf TestPad.Accept)
         lfrm.PrintMenuItem.PerformClick()
@@ -211,7 +188,7 @@ Public Class ImportExportTests
     Public Sub ImportWizardFlagsOnlyThePartsTheFileHolds()
         Dim lstrFile As String = IO.Path.Combine(TestPad.NewPad(), "part.xml")
         Dim lfrm As PadForm = TestPad.OpenWindow()
-        AddRoot(lfrm, "Only")
+        AddTopic(lfrm, "Only")
         ExportPad(lfrm, lstrFile, "Bookmarks", "Settings")
         TestPad.CloseWindow(lfrm)
 
@@ -248,7 +225,7 @@ Public Class ImportExportTests
     Public Sub PrintPrintsTheTopicOrJustTheSelection()
         Dim lstrFolder As String = TestPad.NewPad()
         Dim lfrm As PadForm = TestPad.OpenWindow()
-        AddRoot(lfrm, "Letter", "Dear reader" & vbLf & "kind regards")
+        AddTopic(lfrm, "Letter", "Dear reader" & vbLf & "kind regards")
         lfrm.Editor.Select(0, 0)
         TestPad.Answer(PrintTo(IO.Path.Combine(lstrFolder, "all.ps"), False))
         lfrm.ClickMenuItem29.PerformClick()
@@ -256,8 +233,7 @@ Public Class ImportExportTests
 
         lfrm.Editor.Select(12, 4)
         TestPad.Answer(PrintTo(IO.Path.Combine(lstrFolder, "sel.ps"), True))
-        Dim lbnd As ToolBar = lfrm.ToolCoolbar.Bands(0)
-        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lbnd, {New ToolBarButtonClickEventArgs(lbnd.Buttons.Cast(Of ToolBarButton)().First(Function(b) CStr(b.Tag) = "Print"))})
+        ClickButton(lfrm, 0, "Print")
         Assert.Equal("kind", PrintedText(IO.Path.Combine(lstrFolder, "sel.ps")).Trim())
         TestPad.CloseWindow(lfrm)
     End Sub
@@ -266,7 +242,7 @@ Public Class ImportExportTests
     Public Sub PrintOfATemplatePagePrintsItsFields()
         Dim lstrFile As String = IO.Path.Combine(TestPad.NewPad(), "page.ps")
         Dim lfrm As PadForm = TestPad.OpenWindow()
-        AddRoot(lfrm, "Ann")
+        AddTopic(lfrm, "Ann")
         Contact(lfrm, "Ann Smith", "Leeds")
         TestPad.Answer(PrintTo(lstrFile, False))
         lfrm.ClickMenuItem29.PerformClick()
@@ -278,8 +254,8 @@ Public Class ImportExportTests
     Public Sub SelectivePrintPrintsTheTickedTopicsWithThePageSetup()
         Dim lstrFile As String = IO.Path.Combine(TestPad.NewPad(), "sp.ps")
         Dim lfrm As PadForm = TestPad.OpenWindow()
-        AddRoot(lfrm, "Alpha", "first note")
-        AddRoot(lfrm, "Beta", "second note")
+        AddTopic(lfrm, "Alpha", "first note")
+        AddTopic(lfrm, "Beta", "second note")
         TestPad.Answer(Sub(f)
                            TestPad.AllControls(f).OfType(Of RadioButton)().First(Function(r) r.Text.Replace("&", "") = "Landscape").Checked = True
                            TestPad.Accept(f)

@@ -6,11 +6,6 @@ Public Class MainWindowTests
         Return String.Join(",", nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
     End Function
 
-    Private Shared Sub AddRoot(ByVal frm As PadForm, ByVal strTitle As String)
-        TestPad.Answer(TestPad.Typed(strTitle))
-        frm.ClickMenuItem19.PerformClick()
-    End Sub
-
     <Fact>
     Public Sub StartFillsTheTreeFromThePadSortedWithTheTrialCaption()
         TestPad.NewPad()
@@ -81,8 +76,7 @@ Public Class MainWindowTests
         Dim lfrm As PadForm = TestPad.OpenWindow()
         AddRoot(lfrm, "Parent")
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
-        TestPad.Answer(TestPad.Typed("Child"))
-        lfrm.AddItemMenu.PerformClick()
+        AddChild(lfrm, "Child")
 
         TestPad.Answer(TestPad.Typed("Renamed"))
         lfrm.ClickMenuItem01.PerformClick()
@@ -110,10 +104,8 @@ Public Class MainWindowTests
         AddRoot(lfrm, "Keep")
         AddRoot(lfrm, "Top")
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(1)
-        TestPad.Answer(TestPad.Typed("Middle"))
-        lfrm.AddItemMenu.PerformClick()
-        TestPad.Answer(TestPad.Typed("Bottom"))
-        lfrm.AddItemMenu.PerformClick()
+        AddChild(lfrm, "Middle")
+        AddChild(lfrm, "Bottom")
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(1)
         TestPad.Answer(TestPad.Clicked("Yes"))
         lfrm.ClickMenuItem37.PerformClick()
@@ -128,10 +120,8 @@ Public Class MainWindowTests
         Dim lfrm As PadForm = TestPad.OpenWindow()
         AddRoot(lfrm, "Top")
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
-        TestPad.Answer(TestPad.Typed("Middle"))
-        lfrm.AddItemMenu.PerformClick()
-        TestPad.Answer(TestPad.Typed("Bottom"))
-        lfrm.AddItemMenu.PerformClick()
+        AddChild(lfrm, "Middle")
+        AddChild(lfrm, "Bottom")
         lfrm.TreeView1.Nodes(0).Text = "Changed only on screen"
         lfrm.ClickMenuItem34.PerformClick()
         Assert.Equal("Top", lfrm.TreeView1.Nodes(0).Text)

@@ -7,8 +7,6 @@ Public Class OptionsHelpTests
         f.Close()
     End Sub
 
-    Private Const Hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-
     ''' <summary>Notes a dialog's caption and texts (a message box's too), then closes it.</summary>
     Private Shared Function Seen(ByVal lst As List(Of String)) As Action(Of Form)
         Return Sub(f)
@@ -18,32 +16,23 @@ Public Class OptionsHelpTests
                End Sub
     End Function
 
-    ''' <summary>Does act, answering the dialogs it opens (a busy answer timer does not tick).</summary>
-    Private Shared Function Opening(ByVal act As Action(Of Form), ByVal ParamArray answers() As Action(Of Form)) As Action(Of Form)
-        Return Sub(f)
-                   TestPad.Answer(answers)
-                   act(f)
-               End Sub
-    End Function
-
     <Fact>
     Public Sub OptionsChangeTheFontAndSortOrderAtOnceAndAfterARestart()
         TestPad.NewPad()
         Dim lfrm As PadForm = TestPad.OpenWindow()
         For Each lstrTitle As String In {"Zeta", "Alpha"}
-            TestPad.Answer(TestPad.Typed(lstrTitle))
-            lfrm.ClickMenuItem19.PerformClick()
+            AddRoot(lfrm, lstrTitle)
         Next
-        TestPad.Answer(Opening(Sub(f)
-                                   TestPad.AllControls(f).OfType(Of CheckBox)().First().Checked = True
-                                   TestPad.Clicked("Font...")(f)
-                                   TestPad.Accept(f)
-                               End Sub,
-                               Sub(f)
-                                   Dim lst As ListBox = TestPad.AllControls(f).OfType(Of ListBox)().First(Function(l) l.Text = "8")
-                                   lst.SelectedIndex = lst.FindStringExact("14")
-                                   TestPad.Clicked("OK")(f)
-                               End Sub))
+        TestPad.Answer(Later(Sub(f)
+                                 TestPad.AllControls(f).OfType(Of CheckBox)().First().Checked = True
+                                 TestPad.Clicked("Font...")(f)
+                                 TestPad.Accept(f)
+                             End Sub),
+                       Sub(f)
+                           Dim lst As ListBox = TestPad.AllControls(f).OfType(Of ListBox)().First(Function(l) l.Text = "8")
+                           lst.SelectedIndex = lst.FindStringExact("14")
+                           TestPad.Clicked("OK")(f)
+                       End Sub)
         lfrm.ClickMenuItem26.PerformClick()
         For i As Integer = 1 To 2
             Assert.Equal(14.0F, lfrm.Editor.Font.Size)
@@ -122,7 +111,7 @@ Public Class OptionsHelpTests
         Next
         Assert.Contains("latest version", lst(0))
         Assert.Contains("1.2 is available", lst(1))
-        TestPad.Answer(Opening(TestPad.Clicked("Download"), Seen(lst)))
+        TestPad.Answer(Later(TestPad.Clicked("Download")), Seen(lst))
         lfrm.ClickMenuItem24.PerformClick()
         Try
             Assert.True(AppBasic.apphealth.gbooNeedToRestartProgAfterCFU)
@@ -139,17 +128,17 @@ Public Class OptionsHelpTests
         Dim lstrReport As String = IO.Path.Combine(TestPad.NewPad(), "report.txt")
         Dim lfrm As PadForm = TestPad.OpenWindow()
         ' Clicks the third panel, then right-clicks the status bar.
-        GetType(StatusBar).GetMethod("OnPanelClick", Hidden).Invoke(lfrm.StatusBarControl, {New StatusBarPanelClickEventArgs(lfrm.EncodingPanel, MouseButtons.Left, 1, 0, 0)})
+        Raise(lfrm.StatusBarControl, "OnPanelClick", New StatusBarPanelClickEventArgs(lfrm.EncodingPanel, MouseButtons.Left, 1, 0, 0))
         TestPad.Answer(TestPad.Typed("Report Problem"),
-                       Opening(Sub(f)
-                                   TestPad.AllControls(f).OfType(Of TextBox)().Last().Text = "It broke"
-                                   TestPad.Clicked("Save Report...")(f)
-                               End Sub,
-                               Sub(f)
-                                   TestPad.AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = lstrReport
-                                   TestPad.Clicked("Save")(f)
-                               End Sub))
-        GetType(Control).GetMethod("OnMouseUp", Hidden).Invoke(lfrm.StatusBarControl, {New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)})
+                       Later(Sub(f)
+                                 TestPad.AllControls(f).OfType(Of TextBox)().Last().Text = "It broke"
+                                 TestPad.Clicked("Save Report...")(f)
+                             End Sub),
+                       Sub(f)
+                           TestPad.AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = lstrReport
+                           TestPad.Clicked("Save")(f)
+                       End Sub)
+        Raise(lfrm.StatusBarControl, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
         Assert.Matches("(?s)It broke.*Recent steps:.*frmPad", IO.File.ReadAllText(lstrReport))
         TestPad.CloseWindow(lfrm)
     End Sub

@@ -1,10 +1,7 @@
 Imports Xunit
-Imports System.Reflection
 
 ''' <summary>Reorganising topics: drag and drop, move to root, up/down, properties, startup topic.</summary>
 Public Class ReorganiseTests
-    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-
     Private Shared Function Shape(ByVal nodes As TreeNodeCollection) As String
         Return String.Join(",", nodes.Cast(Of TreeNode)().Select(Function(n) n.Text & If(n.Nodes.Count > 0, "(" & Shape(n.Nodes) & ")", "")))
     End Function
@@ -27,8 +24,7 @@ Public Class ReorganiseTests
         Dim lfrm As PadForm = TestPad.OpenWindow()
         For Each lstrTitle As String In {"A", "B", "C", "A1", "A2"}
             If lstrTitle.Length > 1 Then lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
-            TestPad.Answer(TestPad.Typed(lstrTitle))
-            If lstrTitle.Length > 1 Then lfrm.AddItemMenu.PerformClick() Else lfrm.ClickMenuItem19.PerformClick()
+            If lstrTitle.Length > 1 Then AddChild(lfrm, lstrTitle) Else AddRoot(lfrm, lstrTitle)
         Next
         Return lfrm
     End Function
@@ -38,7 +34,7 @@ Public Class ReorganiseTests
         GetType(PadForm).GetField("DraggedNode", Hidden).SetValue(frm, Find(frm, strDragged))
         frm.TreeView1.SelectedNode = Find(frm, strTarget)
         GetType(PadForm).GetField("DropTargetNode", Hidden).SetValue(frm, frm.TreeView1.SelectedNode)
-        GetType(ContextMenu).GetMethod("OnPopup", Hidden).Invoke(frm.PopupContextMenu, {EventArgs.Empty})
+        Raise(frm.PopupContextMenu, "OnPopup", EventArgs.Empty)
         Drop = item.Enabled
         item.PerformClick()
     End Function
@@ -125,8 +121,7 @@ Public Class ReorganiseTests
         Dim lfrm As PadForm = FiveTopics()
         lfrm.TreeView1.SelectedNode = Find(lfrm, "C")
         TestPad.Answer(TestPad.Clicked("Yes"))
-        Dim lobjBar As ToolBar = lfrm.ToolCoolbar.Bands(1)
-        GetType(ToolBar).GetMethod("OnButtonClick", Hidden).Invoke(lobjBar, {New ToolBarButtonClickEventArgs(lobjBar.Buttons(3))})
+        ClickButton(lfrm, 1, "Move Up")
         Assert.Equal("SEQNUM", AppBasic.apphealth.GetSetting("Tree Sort Order", ""))
         Assert.Equal("A(A1,A2),C,B", Tree(lfrm))
         lfrm.GoToLineMenuItem.PerformClick()

@@ -1,47 +1,8 @@
 Imports Xunit
-Imports System.Reflection
 Imports Cfg = AppBasic.InitalXMLConfig
 
 ''' <summary>Startup page, template topics, the template menus, rapid entry and the browser host.</summary>
 Public Class TemplateTests
-    Private Shared Function Boxes(ByVal frm As PadForm) As List(Of TextBox)
-        Return TestPad.AllControls(frm.BrowserHost).OfType(Of TextBox)().ToList
-    End Function
-
-    Private Shared Sub Raise(ByVal target As Object, ByVal strMethod As String, ByVal e As EventArgs)
-        target.GetType().GetMethod(strMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {e})
-    End Sub
-
-    ''' <summary>Templates > Select: the template, then the option, then the rest.</summary>
-    Private Shared Sub UseTemplate(ByVal frm As PadForm, ByVal strTemplate As String, ByVal strChoice As String, ByVal ParamArray more() As Action(Of Form))
-        Dim lactPick As Action(Of Form) = Sub(f)
-            TestPad.AllControls(f).OfType(Of ListBox)().First().SelectedItem = strTemplate
-            TestPad.Accept(f)
-        End Sub
-        Dim lactOption As Action(Of Form) = Sub(f)
-            TestPad.AllControls(f).OfType(Of RadioButton)().First(Function(r) CStr(r.Tag) = strChoice).Checked = True
-            TestPad.Accept(f)
-        End Sub
-        TestPad.Answer({lactPick, lactOption}.Concat(more).ToArray)
-        frm.AboutMenuItem.PerformClick()
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Sub Fill(ByVal frm As PadForm, ByVal intField As Integer, ByVal strValue As String)
-        Boxes(frm)(intField).Focus()
-        Boxes(frm)(intField).Text = strValue
-    End Sub
-
-    ''' <summary>Clicks the topic in the tree as the mouse does.</summary>
-    Private Shared Sub ClickTopic(ByVal frm As PadForm, ByVal node As TreeNode)
-        frm.TreeView1.Focus()
-        Dim largs As New MouseEventArgs(MouseButtons.Left, 1, node.Bounds.X + 2, node.Bounds.Y + 2, 0)
-        For Each lstrEvent As String In {"OnMouseMove", "OnMouseDown", "OnClick", "OnMouseUp"}
-            Raise(frm.TreeView1, lstrEvent, If(lstrEvent = "OnClick", EventArgs.Empty, largs))
-        Next
-        Application.DoEvents()
-    End Sub
-
     Private Shared Function Detail(ByVal strTitle As String) As String
         Return CStr(TestPad.PadValue("SELECT d.TemplateID || ':' || d.Detail FROM TopicDetail d JOIN Topics t ON t.TopicCode LIKE '%' || d.TopicCode WHERE t.Title = @v", strTitle))
     End Function
@@ -49,8 +10,7 @@ Public Class TemplateTests
     Private Shared Function NewRoot(ByVal strTitle As String) As PadForm
         TestPad.NewPad()
         Dim lfrm As PadForm = TestPad.OpenWindow()
-        TestPad.Answer(TestPad.Typed(strTitle))
-        lfrm.ClickMenuItem19.PerformClick()
+        AddRoot(lfrm, strTitle)
         Return lfrm
     End Function
 
@@ -63,8 +23,7 @@ Public Class TemplateTests
         Assert.Contains("Welcome", lfrm.BrowserHost.HtmlDocument.body.innerHTML)
         ' The Templates menu opens on the startup page before any template was used.
         Raise(lfrm.FileMenu, "OnPopup", EventArgs.Empty)
-        TestPad.Answer(TestPad.Typed("Notes"))
-        lfrm.ClickMenuItem19.PerformClick()
+        AddRoot(lfrm, "Notes")
         lfrm.ClickMenuItem21.PerformClick()
         Assert.True(lfrm.BrowserHost.Visible)
         Assert.True(IO.File.Exists(lstrCopy))

@@ -2,7 +2,8 @@
 
 ''' <summary>
 ''' Points the program's globals and settings at a new, empty pad in a folder of its own, as the
-''' start does, and answers the dialogs the program opens through their own controls.
+''' start does, answers the dialogs the program opens through their own controls, and works the
+''' main window as the user does (its menus, tool bar buttons, tree and template pages).
 ''' </summary>
 Friend Module TestPad
     Friend Function NewPad() As String
@@ -10,10 +11,7 @@ Friend Module TestPad
         System.IO.Directory.CreateDirectory(lstrFolder)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", lstrFolder)
         gdatSystemStart = Date.Now
-        gstrDataFileName = System.IO.Path.Combine(lstrFolder, "test.pad")
-        gconstrConnectionProvider = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source="
-        gstrConnectionString = gconstrConnectionProvider & gstrDataFileName
-        Startup.CreatePad()
+        Startup.OpenPadFile(System.IO.Path.Combine(lstrFolder, "test.pad"))
         Return lstrFolder
     End Function
 
@@ -77,4 +75,74 @@ Friend Module TestPad
             Return lcmd.ExecuteScalar()
         End Using
     End Function
+
+    ''' <summary>Runs the answer after the answering timer's tick, so the dialog it opens can be answered too.</summary>
+    Friend Function Later(ByVal act As Action(Of Form)) As Action(Of Form)
+        Return Sub(f) f.BeginInvoke(act, f)
+    End Function
+
+    ''' <summary>Adds a root topic of this title through File > New Root.</summary>
+    Friend Sub AddRoot(ByVal frm As PadForm, ByVal strTitle As String)
+        Answer(Typed(strTitle))
+        frm.ClickMenuItem19.PerformClick()
+    End Sub
+
+    ''' <summary>Adds a topic of this title under the selected topic (the tree menu's New Branch).</summary>
+    Friend Sub AddChild(ByVal frm As PadForm, ByVal strTitle As String)
+        Answer(Typed(strTitle))
+        frm.AddItemMenu.PerformClick()
+    End Sub
+
+    Friend Const Hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+
+    ''' <summary>Calls the target's protected event method (OnClick and the like) with these arguments.</summary>
+    Friend Sub Raise(ByVal target As Object, ByVal strMethod As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(strMethod, Hidden).Invoke(target, {e})
+    End Sub
+
+    ''' <summary>The tool bar button with this tag on the main window's band.</summary>
+    Friend Function Button(ByVal frm As PadForm, ByVal intBand As Integer, ByVal strTag As String) As ToolBarButton
+        Return frm.ToolCoolbar.Bands(intBand).Buttons.Cast(Of ToolBarButton)().First(Function(b) CStr(b.Tag) = strTag)
+    End Function
+
+    ''' <summary>Clicks the tool bar button with this tag, as the band does.</summary>
+    Friend Sub ClickButton(ByVal frm As PadForm, ByVal intBand As Integer, ByVal strTag As String)
+        Raise(frm.ToolCoolbar.Bands(intBand), "OnButtonClick", New ToolBarButtonClickEventArgs(Button(frm, intBand, strTag)))
+    End Sub
+
+    ''' <summary>Clicks the topic in the tree as the mouse does.</summary>
+    Friend Sub ClickTopic(ByVal frm As PadForm, ByVal node As TreeNode)
+        frm.TreeView1.Focus()
+        Dim largs As New MouseEventArgs(MouseButtons.Left, 1, node.Bounds.X + 2, node.Bounds.Y + 2, 0)
+        For Each lstrEvent As String In {"OnMouseMove", "OnMouseDown", "OnClick", "OnMouseUp"}
+            Raise(frm.TreeView1, lstrEvent, If(lstrEvent = "OnClick", EventArgs.Empty, largs))
+        Next
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Templates > Select: the template, then the option, then the rest.</summary>
+    Friend Sub UseTemplate(ByVal frm As PadForm, ByVal strTemplate As String, ByVal strChoice As String, ByVal ParamArray more() As Action(Of Form))
+        Dim lactPick As Action(Of Form) = Sub(f)
+            AllControls(f).OfType(Of ListBox)().First().SelectedItem = strTemplate
+            Accept(f)
+        End Sub
+        Dim lactOption As Action(Of Form) = Sub(f)
+            AllControls(f).OfType(Of RadioButton)().First(Function(r) CStr(r.Tag) = strChoice).Checked = True
+            Accept(f)
+        End Sub
+        Answer({lactPick, lactOption}.Concat(more).ToArray)
+        frm.AboutMenuItem.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The text boxes of the template page shown in the browser host.</summary>
+    Friend Function Boxes(ByVal frm As PadForm) As List(Of TextBox)
+        Return AllControls(frm.BrowserHost).OfType(Of TextBox)().ToList
+    End Function
+
+    ''' <summary>Focuses the template page's text box of this index and types the value into it.</summary>
+    Friend Sub Fill(ByVal frm As PadForm, ByVal intField As Integer, ByVal strValue As String)
+        Boxes(frm)(intField).Focus()
+        Boxes(frm)(intField).Text = strValue
+    End Sub
 End Module
