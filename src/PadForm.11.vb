@@ -210,7 +210,7 @@ Partial Friend Class PadForm
     End Sub
 
     Private Sub OnHelpContentsClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportMenuItem.Click
-        Help.ShowHelp(Me, GetThisHelpFilePath(), HelpNavigator.TableOfContents)
+        Help.ShowHelp(Me, GetThisHelpFilePath(), HelpLinks.GetHelpIndex(HelpLinks.HelpTopic.Contents))
     End Sub
 
     Private Sub OnExportRtfClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles PreferencesMenuItem.Click

@@ -547,7 +547,7 @@ Partial Friend Class PadForm
     End Sub
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
-        If keyData = Keys.Delete AndAlso Editor.Visible = True Then
+        If keyData = Keys.Delete AndAlso Editor.Visible = True AndAlso Editor.Focused Then
             ' With no selection, the one character after the caret is selected and cleared. With a
             ' selection, clearing SelectedRtf removes the formatted text as a whole.
             If Editor.SelectionLength = 0 Then
@@ -556,6 +556,8 @@ Partial Friend Class PadForm
             Else
                 Editor.SelectedRtf = ""
             End If
+            ' Handled here, so the box does not delete a second time.
+            Return True
         End If
         'Let the base form process the key (which will trigger 
         'the form's defined accelerators and all other key events)

@@ -287,6 +287,11 @@ Partial Friend Class PadForm
         objToDiplay = Nothing
         Me.Focus()
     End Sub
+
+    Private Sub OnFormShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        ShowTipOfTheDay()
+    End Sub
+
     Private Sub UpdateBranchMenuEnabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddGroupContextMenu.Popup
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuMainEditTabCall")
         Dim bolmnuEditTabItemDis As Boolean = True

@@ -30,10 +30,10 @@ Friend Class frmRemind
         MyBase.OnLoad(e)
         If TrialExpired Then
             _message.Text = "The trial period of " & Base.gProgName & " has ended." & Environment.NewLine & Environment.NewLine & _
-                "To keep using it, buy a licence and enter your code with Help > Enter Code."
+                "To keep using it, buy a licence and enter your code with Help > Enter Registration Code."
         Else
             _message.Text = "Thank you for trying " & Base.gProgName & "." & Environment.NewLine & Environment.NewLine & _
-                "This is a trial version. If you find it useful, please buy a licence and enter your code with Help > Enter Code."
+                "This is a trial version. If you find it useful, please buy a licence and enter your code with Help > Enter Registration Code."
         End If
     End Sub
 

@@ -116,6 +116,13 @@ Public Class EditingTests
             lobjCase.Item1.PerformClick()
             Assert.Equal(lobjCase.Item2, led.Text)
         Next
+        ' Each item's caption is written in the case the item makes.
+        For Each lobjItem As MenuItem In lfrm.FormatChangeCase.MenuItems
+            led.Text = lobjItem.Text.Replace("&", "").ToLower
+            led.SelectAll()
+            lobjItem.PerformClick()
+            Assert.Equal(lobjItem.Text.Replace("&", ""), led.Text)
+        Next
         TestPad.CloseWindow(lfrm)
     End Sub
 
@@ -170,10 +177,14 @@ Public Class EditingTests
     End Sub
 
     <Fact>
-    Public Sub DeleteKeyRemovesTheCharacterAfterTheCaret()
+    Public Sub DeleteKeyRemovesTheCharacterAfterTheCaretOnlyInTheEditor()
         Dim lfrm As PadForm = OpenTopic("abc")
         lfrm.Editor.Select(1, 0)
         Dim lobjArgs() As Object = {Message.Create(lfrm.Editor.Handle, &H100, New IntPtr(Keys.Delete), IntPtr.Zero), Keys.Delete}
+        ' Handled, so the box does not delete a second character.
+        Assert.True(CBool(GetType(PadForm).GetMethod("ProcessCmdKey", Hidden).Invoke(lfrm, lobjArgs)))
+        Assert.Equal("ac", lfrm.Editor.Text)
+        lfrm.TreeView1.Focus()
         GetType(PadForm).GetMethod("ProcessCmdKey", Hidden).Invoke(lfrm, lobjArgs)
         Assert.Equal("ac", lfrm.Editor.Text)
         TestPad.CloseWindow(lfrm)

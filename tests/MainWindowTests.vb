@@ -19,6 +19,9 @@ Public Class MainWindowTests
         Assert.Contains("Trial", lfrm.Text)
         Assert.Equal(4, lfrm.ToolCoolbar.Bands.Count)
         Assert.True(lfrm.ToolCoolbar.Bands(0).Buttons.Count > 0)
+        ' Each top menu has an access key of its own.
+        Dim lstrKeys = lfrm.Menu.MenuItems.Cast(Of MenuItem)().Select(Function(m) Char.ToUpper(m.Text(m.Text.IndexOf("&"c) + 1))).ToList
+        Assert.Equal(lstrKeys.Count, lstrKeys.Distinct.Count)
         TestPad.CloseWindow(lfrm)
     End Sub
 

@@ -50,7 +50,7 @@ Public Class OptionsHelpTests
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", IO.Path.Combine(lstrBin, "HelpViewer.exe"))
         Dim lfrm As PadForm = TestPad.OpenWindow()
         Dim lintPages As Integer = 0 ' one at a time: viewers write to one log
-        For Each lobjItem As MenuItem In {lfrm.ClickMenuItem20, lfrm.ClickMenuItem23, lfrm.ClickMenuItem18, lfrm.FontSizeMenuItem}
+        For Each lobjItem As MenuItem In {lfrm.ClickMenuItem20, lfrm.ClickMenuItem23, lfrm.ClickMenuItem18, lfrm.FontSizeMenuItem, lfrm.ImportMenuItem}
             If lobjItem Is lfrm.FontSizeMenuItem Then TestPad.Answer(AddressOf HelpAndClose)
             lobjItem.PerformClick()
             lintPages += 1
@@ -58,21 +58,25 @@ Public Class OptionsHelpTests
                 If Not IO.File.Exists(lstrLog) OrElse IO.File.ReadAllLines(lstrLog).Length < lintPages Then Threading.Thread.Sleep(100)
             Next
         Next
-        Assert.Equal({"Contents", "FindNodes", "Index", "MenuEditDeleteTemplate"}.Select(Function(p) IO.Path.Combine(lstrBin, "Help", "html", p & ".htm")), IO.File.ReadAllLines(lstrLog).OrderBy(Function(l) l))
+        Assert.Equal({"Contents", "Contents", "FindNodes", "Index", "MenuEditDeleteTemplate"}.Select(Function(p) IO.Path.Combine(lstrBin, "Help", "html", p & ".htm")), IO.File.ReadAllLines(lstrLog).OrderBy(Function(l) l))
         TestPad.CloseWindow(lfrm)
     End Sub
 
     <Fact>
-    Public Sub AboutTheNextTipTheLicenceAndSubscribeShowTheirTexts()
+    Public Sub TheTipShowsAtStartAndAboutTheNextTipTheLicenceAndSubscribeShowTheirTexts()
         TestPad.NewPad()
-        AppBasic.apphealth.SaveSetting("Last Tip of the Day", "9")
-        Dim lfrm As PadForm = TestPad.OpenWindow()
+        AppBasic.apphealth.SaveSetting("Last Tip of the Day", "8")
+        AppBasic.apphealth.SaveSetting("Show Tips at Startup", "TRUE")
         Dim lst As New List(Of String)
+        TestPad.Answer(Seen(lst))
+        Dim lfrm As PadForm = TestPad.OpenWindow()
+        Assert.Equal("9", AppBasic.apphealth.GetSetting("Last Tip of the Day"))
+        lst.Clear()
         For Each lobjItem As MenuItem In {lfrm.ClickMenuItem07, lfrm.ClickMenuItem25, lfrm.ClickMenuItem22, lfrm.LineNumbersMenuItem}
             TestPad.Answer(Seen(lst))
             lobjItem.PerformClick()
         Next
-        Assert.Matches("^About IdeasPad\|.*Version 1\.0\.0 Trial\|Copyright", lst(0))
+        Assert.Matches("^About Ideaspad\|.*Version 1\.0\.0 Trial\|Copyright", lst(0))
         Assert.Contains("|Drag a branch", lst(1))
         Assert.Equal("1", AppBasic.apphealth.GetSetting("Last Tip of the Day"))
         Assert.Matches("^IDEASPAD Licence\|.*IDEASPAD is licensed", lst(2))
@@ -93,6 +97,7 @@ Public Class OptionsHelpTests
         TestPad.Answer(Seen(lst))
         lfrm.Close()
         Assert.Contains("trial version", lst(1))
+        Assert.Contains("Help > " & lfrm.StatusBarMenuItem.Text.Replace("&", "").TrimEnd("."c), lst(1))
     End Sub
 
     <Fact>

@@ -11,6 +11,7 @@ Friend Module TestPad
         System.IO.Directory.CreateDirectory(lstrFolder)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", lstrFolder)
         gdatSystemStart = Date.Now
+        AppBasic.apphealth.SaveSetting("Show Tips at Startup", "FALSE")
         Startup.OpenPadFile(System.IO.Path.Combine(lstrFolder, "test.pad"))
         Return lstrFolder
     End Function
