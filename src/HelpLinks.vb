@@ -303,7 +303,8 @@ Friend Module HelpLinks
 
     ''' <summary>
     ''' Selects (and shows) the node of a topic code; when no node has that code, the first node
-    ''' linked to the same content. Selecting raises AfterSelect, which loads the topic.
+    ''' linked to the same content. Selecting raises AfterSelect, which loads the topic in the normal
+    ''' view; for the normal view the pad is brought there and the topic loaded from any other view.
     ''' </summary>
     Friend Sub SelectTopicNode(ByVal strTopicCode As String, ByVal tvw As TreeView, ByVal eLayout As PadForm.PadLayout)
         strTopicCode = (strTopicCode & "").Trim
@@ -316,6 +317,7 @@ Friend Module HelpLinks
         If lobjNode Is Nothing Then Exit Sub
         lobjNode.EnsureVisible()
         tvw.SelectedNode = lobjNode
+        If eLayout = PadForm.PadLayout.Normal AndAlso TypeOf tvw.FindForm() Is PadForm Then CType(tvw.FindForm(), PadForm).ShowSelectedTopic()
     End Sub
 
     Friend Sub LooptoNode(ByVal strTopicCode As String, ByVal tvw As TreeView, ByVal eLayout As PadForm.PadLayout)

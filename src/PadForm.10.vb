@@ -23,6 +23,7 @@ Partial Friend Class PadForm
         ' OK so now we find a matching one
         ' show a FORM for them to fill in
         ' and we are ready to go !!
+        SaveCurrentRtf()
         With New TemplateSearch
             .Owner = Me
             .SetViewMode(_viewMode)

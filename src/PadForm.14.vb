@@ -479,6 +479,13 @@ Partial Friend Class PadForm
         _viewMode = PadLayout.Normal
     End Sub
 
+    ''' <summary>Loads the selected topic while another view is shown, where AfterSelect does not.</summary>
+    Friend Sub ShowSelectedTopic()
+        If _viewMode = PadLayout.Normal OrElse _suppressRefresh Then Exit Sub
+        _selectedTopicCode = TreeView1.SelectedNode.Tag
+        LoadSelectedNode()
+    End Sub
+
     ''' <summary>
     ''' Layout modes. The menu and toolbar handlers above act on the editor only in Normal.
     ''' </summary>

@@ -95,6 +95,7 @@ Partial Friend Class PadForm
             End If
 
             _alwaysOnTop = CBool(.GetValue("AlwaysOnTop", "False"))    '29/Feb/04
+            WinOnly.WinOnly.AlwaysOnTop(Me, _alwaysOnTop)
 
             _searchBox = New AppBasic.SearchWithHistory(LanguageComboBox, lobjConfig)
         End With

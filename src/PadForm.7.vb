@@ -215,10 +215,10 @@ Partial Friend Class PadForm
             If dlgResult = DialogResult.OK Then
                 Me.PrintDocument.PrintSelectedTextOnly = True
                 Me.PrintDocument.Print()
-                SetBusyCursor(Me, False)
             End If
 
         End If
+        SetBusyCursor(Me, False)
 
     End Sub
 
@@ -279,7 +279,7 @@ Partial Friend Class PadForm
     ''' <summary>
     ''' Keeps the selection on the node under the pointer while dragging. Within 5 pixels of the
     ''' tree's top edge, it steps the selection up one visible node, so the tree scrolls upward.
-    ''' _suppressRefresh is set here, and of the handlers shown only OnLinkHereClick clears it.
+    ''' _suppressRefresh is set here and cleared when the drop menu closes.
     ''' </summary>
     Private Sub OnTreeDragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeView1.DragOver
 
@@ -310,6 +310,10 @@ Partial Friend Class PadForm
 
         End If
 
+    End Sub
+
+    Private Sub OnDropMenuCollapse(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupContextMenu.Collapse
+        _suppressRefresh = False
     End Sub
 
     ''' <summary>
@@ -484,7 +488,7 @@ Partial Friend Class PadForm
                     _newTopicCode = lngNewTopicCounter & "T" & AppBasic.strman.FormatNumberGet(Base.glngLastTopicNum, "0000000")
 
                     _parentTopicCode = t2.Parent.Tag
-                    lngNewIndentLevel = HelpLinks.GetMaxNodeNum(t2)
+                    lngNewIndentLevel = HelpLinks.GetMaxNodeNum(t2.Parent) + 1
                     ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDCopyHere_Click - " & lngNewIndentLevel & " " & _newTopicCode & " " & _parentTopicCode & " " & t2.Tag & " " & t2.ImageIndex)
                     HelpLinks.AddNewTopic(lngNewIndentLevel, t2.Text, _newTopicCode, _parentTopicCode, CStr(t2.Tag), t2.ImageIndex, "", NodePath, 0, "Default")
 
@@ -573,8 +577,8 @@ Partial Friend Class PadForm
                 Base.glngLastTopicNum = HelpLinks.GetLastTopicNum() + 1
 
                 _parentTopicCode = tn2.Parent.Tag
-                ' One deeper than the value HelpLinks.GetMaxNodeNum returns for the node.
-                lngNewIndentLevel = HelpLinks.GetMaxNodeNum(tn2) + 1
+                ' One deeper than the node's new parent.
+                lngNewIndentLevel = HelpLinks.GetMaxNodeNum(tn2.Parent) + 1
                 TopicSuffix = HelpLinks.GetLinkCode(CStr(tn2.Tag))
                 lngLatestPrefix = HelpLinks.GetClientRelease()
                 ' The prefix goes up by one only when HelpLinks.GetClientRelease() returns the prefix already in

@@ -605,7 +605,8 @@ Partial Friend Class PadForm
 
 
         '***** go do the refresh of things
-        HelpLinks.SelectTopicNode((lc), TreeView1, _viewMode)
+        SaveCurrentRtf()
+        HelpLinks.SelectTopicNode((lc), TreeView1, PadLayout.Normal)
     End Sub
     Private Sub AddBookmark(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem43.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuBookmarksAdd_Click")

@@ -103,7 +103,7 @@ Friend Class TemplateSearch
     ''' <summary>Selecting the topic's node in the pad's tree loads the topic there.</summary>
     Private Sub GoToClick(ByVal sender As Object, ByVal e As EventArgs)
         If _results.SelectedIndex < 0 OrElse _results.SelectedIndex >= _resultCodes.Count Then Exit Sub
-        HelpLinks.SelectTopicNode(_resultCodes(_results.SelectedIndex), TreeView1, _viewMode)
+        HelpLinks.SelectTopicNode(_resultCodes(_results.SelectedIndex), TreeView1, PadForm.PadLayout.Normal)
         Me.DialogResult = DialogResult.OK
     End Sub
 

@@ -174,6 +174,9 @@ Public Class EditingTests
         lfrm.ViewAlwaysOnTop.PerformClick()
         Assert.True(lfrm.TopMost)
         TestPad.CloseWindow(lfrm)
+        lfrm = TestPad.OpenWindow()
+        Assert.True(lfrm.TopMost)
+        TestPad.CloseWindow(lfrm)
     End Sub
 
     <Fact>

@@ -102,6 +102,9 @@ Public Class FindingTests
         AddTopic(lfrm, "Ann", "")
         AddTopic(lfrm, "Plain", "Leeds")
         TestPad.PadValue("UPDATE TopicDetail SET TemplateID = 'SYSCONTACT', Detail = '<emaNtcatnoC>Ann Smith</emaNtcatnoC><1sserddAtcatnoC>Leeds</1sserddAtcatnoC>' WHERE TopicCode = @v", HelpLinks.GetLinkCode(lfrm.TreeView1.Nodes(0).Tag))
+        ' Searched from the startup page after a restart.
+        TestPad.CloseWindow(lfrm)
+        lfrm = TestPad.OpenWindow()
         Dim lstrFound As String = ""
         TestPad.Answer(Sub(f)
                            TestPad.Typed("leeds")(f)
@@ -113,6 +116,7 @@ Public Class FindingTests
         lfrm.RedoMenuItem.PerformClick()
         Assert.Equal("Ann - ContactAddress1: Leeds", lstrFound)
         Assert.Equal("Ann", lfrm.TreeView1.SelectedNode.Text)
+        Assert.Equal("Ann Smith", TestPad.Boxes(lfrm)(0).Text)
         TestPad.CloseWindow(lfrm)
     End Sub
 
@@ -130,9 +134,17 @@ Public Class FindingTests
         lfrm.ClickMenuItem43.PerformClick()
         TestPad.CloseWindow(lfrm)
 
+        ' From the startup page a bookmark opens its topic, and a line typed stays when the next one moves on.
         lfrm = TestPad.OpenWindow()
-        lfrm.PlainMenuItem18.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = "First").PerformClick()
+        Dim lactOpen As Action(Of String) = Sub(t) lfrm.PlainMenuItem18.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = t).PerformClick()
+        lactOpen("First")
         Assert.Equal("First", lfrm.TreeView1.SelectedNode.Text)
+        Assert.Equal("one", lfrm.Editor.Text.TrimEnd())
+        lfrm.Editor.Text = "one more"
+        lactOpen("Second")
+        Assert.Equal("two", lfrm.Editor.Text.TrimEnd())
+        lactOpen("First")
+        Assert.Equal("one more", lfrm.Editor.Text.TrimEnd())
         TestPad.Answer(Sub(f)
                            Control(Of ListView)(f, "lvwItems").Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "Second").Selected = True
                            Control(Of Button)(f, "Remove").PerformClick()

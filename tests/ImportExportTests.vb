@@ -246,6 +246,7 @@ Public Class ImportExportTests
         Contact(lfrm, "Ann Smith", "Leeds")
         TestPad.Answer(PrintTo(lstrFile, False))
         lfrm.ClickMenuItem29.PerformClick()
+        Assert.Equal(Cursors.Default, lfrm.Cursor)
         TestPad.CloseWindow(lfrm)
         Assert.Matches("\[Ann Smith\][\s\S]*\[Leeds\]", PrintedText(lstrFile))
     End Sub

@@ -29,14 +29,17 @@ Public Class ReorganiseTests
         Return lfrm
     End Function
 
-    ''' <summary>Drops as OnTreeDragDrop does and clicks the drop menu's item; True when it was enabled.</summary>
+    ''' <summary>Drags over the tree, drops as OnTreeDragDrop does and clicks the drop menu's item, which then closes; True when it was enabled.</summary>
     Private Shared Function Drop(ByVal frm As PadForm, ByVal strDragged As String, ByVal strTarget As String, ByVal item As MenuItem) As Boolean
+        Dim lptOver As Point = frm.TreeView1.PointToScreen(Find(frm, strTarget).Bounds.Location)
+        Raise(frm.TreeView1, "OnDragOver", New DragEventArgs(New DataObject(Find(frm, strDragged)), 0, lptOver.X, lptOver.Y, DragDropEffects.Move, DragDropEffects.Move))
         GetType(PadForm).GetField("DraggedNode", Hidden).SetValue(frm, Find(frm, strDragged))
         frm.TreeView1.SelectedNode = Find(frm, strTarget)
         GetType(PadForm).GetField("DropTargetNode", Hidden).SetValue(frm, frm.TreeView1.SelectedNode)
         Raise(frm.PopupContextMenu, "OnPopup", EventArgs.Empty)
         Drop = item.Enabled
         item.PerformClick()
+        Raise(frm.PopupContextMenu, "OnCollapse", EventArgs.Empty)
     End Function
 
     Private Shared Sub Write(ByVal frm As PadForm, ByVal strPath As String, ByVal strText As String)
@@ -93,6 +96,19 @@ Public Class ReorganiseTests
         TestPad.CloseWindow(lfrm)
         lfrm = TestPad.OpenWindow()
         Assert.Equal("A(A2),B(A(A1,A2),A1),C(A(A1,A2),A1)", Tree(lfrm))
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
+    Public Sub CopiesAndLinksSitOneLevelBelowTheirNewParentAndTheNextClickOpensItsTopic()
+        Dim lfrm As PadForm = FiveTopics()
+        Write(lfrm, "A\A2", "two")
+        Drop(lfrm, "C", "B", lfrm.ClickMenuItem31)
+        Drop(lfrm, "A", "B\C", lfrm.ClickMenuItem32)
+        Drop(lfrm, "A", "B\C", lfrm.ClickMenuItem30)
+        Assert.Equal(0L, TestPad.PadValue("SELECT count(*) FROM Topics t LEFT JOIN Topics p ON t.ParentTopicCode = p.TopicCode WHERE t.Level <> ifnull(p.Level, 0) + 1 AND @v = ''", ""))
+        TestPad.ClickTopic(lfrm, Find(lfrm, "A\A2"))
+        Assert.Equal("two", lfrm.Editor.Text.TrimEnd())
         TestPad.CloseWindow(lfrm)
     End Sub
 
