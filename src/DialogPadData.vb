@@ -129,8 +129,8 @@ Friend Module DialogPadData
     End Function
 
     ''' <summary>
-    ''' The names of the templates by template ID, from the pad's template list; an ID used by a
-    ''' topic but missing from the list is named by the ID itself.
+    ''' The names of the templates by template ID, from the pad's template list, then the built-in
+    ''' templates' titles; an ID used by a topic but missing from both is named by the ID itself.
     ''' </summary>
     Friend Function TemplateNames(ByVal templateTopics As List(Of String())) As Dictionary(Of String, String)
         Dim config As New AppBasic.InitalXMLConfig(AppBasic.InitalXMLConfig.XmlConfigType.User_UserPreferences, Base.lstrDBID)
@@ -139,6 +139,11 @@ Friend Module DialogPadData
             Dim id As String = config.GetValue("ID" & j, "").Trim
             Dim name As String = config.GetValue("Name" & j, "")
             If id <> "" AndAlso name <> "" Then names(id) = name
+        Next
+        Dim forms() As IPTemplates._main.resources = Nothing
+        Call New IPTemplates._main().HTMLForms(forms)
+        For Each r As IPTemplates._main.resources In forms
+            If Not names.ContainsKey(r.ID) Then names(r.ID) = r.Title
         Next
         For Each t As String() In templateTopics
             If Not names.ContainsKey(t(2)) Then names(t(2)) = t(2)

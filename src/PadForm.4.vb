@@ -1799,6 +1799,7 @@ Partial Friend Class PadForm
         Me.BrowserHost.AutoScrollMinSize = CType(resources.GetObject("AxWebBrowser1.AutoScrollMinSize"), System.Drawing.Size)
         Me.BrowserHost.BackgroundImage = CType(resources.GetObject("AxWebBrowser1.BackgroundImage"), System.Drawing.Image)
         Me.BrowserHost.BrowserContextMenu = False
+        Me.BrowserHost.ContextMenu = Me.EditContextMenu
         Me.BrowserHost.Dock = CType(resources.GetObject("AxWebBrowser1.Dock"), System.Windows.Forms.DockStyle)
         Me.BrowserHost.Enabled = CType(resources.GetObject("AxWebBrowser1.Enabled"), Boolean)
         Me.BrowserHost.Font = CType(resources.GetObject("AxWebBrowser1.Font"), System.Drawing.Font)

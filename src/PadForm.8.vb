@@ -294,6 +294,7 @@ Partial Friend Class PadForm
 
     Private Sub UpdateBranchMenuEnabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddGroupContextMenu.Popup
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuMainEditTabCall")
+        RefreshItemTemplateMenu()
         Dim bolmnuEditTabItemDis As Boolean = True
         Dim intCtr As Integer
         Dim x As MenuItem

@@ -458,6 +458,7 @@ Partial Friend Class PadForm
             If .DialogResult = DialogResult.OK Then
                 ' The menu is rebuilt before the template is applied, so a template made in the
                 ' dialog shows up in the menu at once.
+                TemplateFuncs.AddToTemplateLists(.TempName, .TempTitle, .TemplateID)
                 RefreshTemplatesMenu()
                 Dim bSystem As Boolean = False
                 Dim sName As String = .TempTitle

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Options: the general settings the pad reads back after the dialog (RefreshGeneralSettings,
-''' ApplyFonts) or at the next start: tree sort order, startup page, move step, and the fonts of
-''' the notes and of the tree.
+''' ApplyFonts) or at the next start: tree sort order, startup page, move step, the fonts of
+''' the notes and of the tree, and the template Rapid Entry uses.
 ''' </summary>
 Friend Class options
     Inherits System.Windows.Forms.Form
@@ -11,6 +11,8 @@ Friend Class options
     Private ReadOnly _moveStep As New NumericUpDown
     Private ReadOnly _documentFontLabel As New Label
     Private ReadOnly _treeFontLabel As New Label
+    Private ReadOnly _rapidTemplate As New ComboBox
+    Private ReadOnly _rapidTemplateIDs As New List(Of String) From {""}
     Private _documentFont As Font
     Private _documentColour As Color
     Private _treeFont As Font
@@ -25,7 +27,7 @@ Friend Class options
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
         Me.StartPosition = FormStartPosition.CenterParent
-        Me.ClientSize = New Size(400, 230)
+        Me.ClientSize = New Size(400, 260)
 
         _sortBySequence.Text = "Keep branches in their own order (not alphabetical)"
         _sortBySequence.SetBounds(12, 10, 370, 24)
@@ -45,15 +47,25 @@ Friend Class options
         Dim cmdTreeFont As New Button With {.Text = "Font..."}
         cmdTreeFont.SetBounds(310, 132, 75, 24)
         AddHandler cmdTreeFont.Click, AddressOf TreeFontClick
+        Dim lblRapid As New Label With {.Text = "Rapid Entry template:", .Location = New Point(12, 170), .AutoSize = True}
+        _rapidTemplate.SetBounds(150, 166, 150, 21)
+        _rapidTemplate.DropDownStyle = ComboBoxStyle.DropDownList
+        _rapidTemplate.Items.Add("(none)")
+        Dim lobjForms() As IPTemplates._main.resources = Nothing
+        Call New IPTemplates._main().HTMLForms(lobjForms)
+        For Each r As IPTemplates._main.resources In lobjForms
+            _rapidTemplate.Items.Add(r.Title)
+            _rapidTemplateIDs.Add(r.ID)
+        Next
 
         Dim cmdOK As New Button With {.Text = "OK", .DialogResult = DialogResult.OK}
-        cmdOK.SetBounds(230, 194, 75, 24)
+        cmdOK.SetBounds(230, 224, 75, 24)
         AddHandler cmdOK.Click, AddressOf SaveClick
         Dim cmdCancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel}
-        cmdCancel.SetBounds(310, 194, 75, 24)
+        cmdCancel.SetBounds(310, 224, 75, 24)
         Me.AcceptButton = cmdOK
         Me.CancelButton = cmdCancel
-        Me.Controls.AddRange(New Control() {_sortBySequence, _showStartupPage, lblStep, _moveStep, lblDocument, _documentFontLabel, cmdDocumentFont, lblTree, _treeFontLabel, cmdTreeFont, cmdOK, cmdCancel})
+        Me.Controls.AddRange(New Control() {_sortBySequence, _showStartupPage, lblStep, _moveStep, lblDocument, _documentFontLabel, cmdDocumentFont, lblTree, _treeFontLabel, cmdTreeFont, lblRapid, _rapidTemplate, cmdOK, cmdCancel})
     End Sub
 
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
@@ -64,6 +76,7 @@ Friend Class options
         _moveStep.Value = Math.Min(Math.Max(CInt(Val(config.GetValue("Move Branch IncrDecr", "10"))), 1), 1000)
         _documentFont = ReadFont(config, "Document", _documentColour)
         _treeFont = ReadFont(config, "Tree", _treeColour)
+        _rapidTemplate.SelectedIndex = Math.Max(0, _rapidTemplateIDs.IndexOf(TemplateFuncs.GetStandardRapidTemplate()))
         ShowFonts()
     End Sub
 
@@ -136,6 +149,7 @@ Friend Class options
         AppBasic.apphealth.SaveSetting("Tree Sort Order", Base.gstrSortOrder)
         AppBasic.apphealth.SaveSetting("Show Startup Page", CStr(_showStartupPage.Checked).ToUpper)
         AppBasic.apphealth.SaveSetting("Move Branch IncrDecr", CStr(Base.gintMoveBranchIncr))
+        AppBasic.apphealth.SaveSetting("Rapid Entry Template", _rapidTemplateIDs(_rapidTemplate.SelectedIndex))
         If _documentFontChanged Then SaveFont("Document", _documentFont, _documentColour)
         If _treeFontChanged Then SaveFont("Tree", _treeFont, _treeColour)
     End Sub

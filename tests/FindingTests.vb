@@ -106,7 +106,9 @@ Public Class FindingTests
         TestPad.CloseWindow(lfrm)
         lfrm = TestPad.OpenWindow()
         Dim lstrFound As String = ""
+        Dim lstrTemplates As String = ""
         TestPad.Answer(Sub(f)
+                           lstrTemplates = String.Join("|", TestPad.AllControls(f).OfType(Of ComboBox)().First().Items.Cast(Of String)())
                            TestPad.Typed("leeds")(f)
                            Dim llst As ListBox = TestPad.AllControls(f).OfType(Of ListBox)().Single()
                            lstrFound = String.Join("|", llst.Items.Cast(Of String)())
@@ -115,6 +117,7 @@ Public Class FindingTests
                        End Sub)
         lfrm.RedoMenuItem.PerformClick()
         Assert.Equal("Ann - ContactAddress1: Leeds", lstrFound)
+        Assert.Equal("Contact", lstrTemplates)
         Assert.Equal("Ann", lfrm.TreeView1.SelectedNode.Text)
         Assert.Equal("Ann Smith", TestPad.Boxes(lfrm)(0).Text)
         TestPad.CloseWindow(lfrm)

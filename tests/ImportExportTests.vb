@@ -239,13 +239,20 @@ Public Class ImportExportTests
     End Sub
 
     <Fact>
-    Public Sub PrintOfATemplatePagePrintsItsFields()
+    Public Sub ThePagesMenuShowsTheSourceAndPrintsTheFields()
         Dim lstrFile As String = IO.Path.Combine(TestPad.NewPad(), "page.ps")
         Dim lfrm As PadForm = TestPad.OpenWindow()
         AddTopic(lfrm, "Ann")
         Contact(lfrm, "Ann Smith", "Leeds")
+        ' The page's right-click menu, on its text and its boxes.
+        Dim lmnuPage As ContextMenu = Boxes(lfrm)(0).ContextMenu
+        Assert.All(TestPad.AllControls(lfrm.BrowserHost).Where(Function(c) TypeOf c Is Label OrElse TypeOf c Is TextBox), Sub(c) Assert.Same(lfrm.EditContextMenu, c.ContextMenu))
+        lmnuPage.MenuItems(0).PerformClick()
+        Dim lfrmSource As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+        Assert.Contains("value=""Ann Smith""", lfrmSource.Controls(0).Text)
+        lfrmSource.Close()
         TestPad.Answer(PrintTo(lstrFile, False))
-        lfrm.ClickMenuItem29.PerformClick()
+        lmnuPage.MenuItems(1).PerformClick()
         Assert.Equal(Cursors.Default, lfrm.Cursor)
         TestPad.CloseWindow(lfrm)
         Assert.Matches("\[Ann Smith\][\s\S]*\[Leeds\]", PrintedText(lstrFile))

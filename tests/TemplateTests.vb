@@ -1,5 +1,4 @@
 Imports Xunit
-Imports Cfg = AppBasic.InitalXMLConfig
 
 ''' <summary>Startup page, template topics, the template menus, rapid entry and the browser host.</summary>
 Public Class TemplateTests
@@ -63,43 +62,49 @@ Public Class TemplateTests
     End Sub
 
     <Fact>
-    Public Sub TemplateListsFillBothMenusAndOrganiseRemoves()
+    Public Sub ATemplateChosenInSelectTemplateIsOfferedOnceInBothMenusUntilOrganiseRemovesIt()
         Dim lfrm As PadForm = NewRoot("Work")
-        ' The user's lists of templates: the Templates menu's and the tree menu's.
-        For Each t As Cfg.XmlConfigType In {Cfg.XmlConfigType.LocalUserConfig, Cfg.XmlConfigType.User_UserPreferences}
-            Dim lcfg As New Cfg(t, Base.lstrDBID)
-            lcfg.SetValue("ItemCount", "1")
-            For j As Integer = 0 To 1
-                lcfg.SetValue("Name" & j, {"Meeting", "Task"}(j))
-                lcfg.SetValue("FileName" & j, {"SYSTEM:meeting.html", "SYSTEM:task.html"}(j))
-                lcfg.SetValue("ID" & j, {"SYSMEETING", "SYSTASK"}(j))
-            Next
-        Next
+        UseTemplate(lfrm, "Contact", "SUB", TestPad.Typed("Ann"))
+        UseTemplate(lfrm, "Contact", "SUB", TestPad.Typed("Bob"))
+        Assert.StartsWith("SYSCONTACT:", Detail("Bob"))
+        Dim lmnuContact As MenuItem = lfrm.FileMenu.MenuItems(6)
+        Assert.Equal("&1 Contact,-", lmnuContact.Text & "," & lfrm.FileMenu.MenuItems(7).Text)
+
+        ' The tree's menu builds New from Template when it opens.
+        Raise(lfrm.AddGroupContextMenu, "OnPopup", EventArgs.Empty)
+        TestPad.Answer(TestPad.Typed("Call"))
+        lfrm.HelpMenu.MenuItems.Cast(Of MenuItem)().Single().PerformClick()
+        Assert.StartsWith("SYSCONTACT:", Detail("Call"))
+
+        TestPad.Answer(AddressOf TestPad.Accept, TestPad.Typed("Later"))
+        lmnuContact.PerformClick()
+        Assert.StartsWith("SYSCONTACT:", Detail("Later"))
+
         TestPad.Answer(Sub(f)
                            TestPad.AllControls(f).OfType(Of ListView)().First().Items(0).Selected = True
                            TestPad.Clicked("Remove")(f)
                            f.Close()
                        End Sub)
         lfrm.FontSizeMenuItem.PerformClick()
-        Dim lmnuTask As MenuItem = lfrm.FileMenu.MenuItems(6)
-        Assert.Equal("&1 Task,-", lmnuTask.Text & "," & lfrm.FileMenu.MenuItems(7).Text)
-
-        lfrm.HelpMenu.PerformSelect()
-        TestPad.Answer(TestPad.Typed("Call"))
-        lfrm.HelpMenu.MenuItems(1).PerformClick()
-        Assert.Equal("Call", lfrm.TreeView1.Nodes(0).Nodes(0).Text)
-        Assert.StartsWith("SYSTASK:", Detail("Call"))
-
-        TestPad.Answer(AddressOf TestPad.Accept, TestPad.Typed("Later"))
-        lmnuTask.PerformClick()
-        Assert.StartsWith("SYSTASK:", Detail("Later"))
+        Assert.DoesNotContain(lfrm.FileMenu.MenuItems.Cast(Of MenuItem)(), Function(m) m.Text.EndsWith("Contact"))
         TestPad.CloseWindow(lfrm)
     End Sub
 
     <Fact>
-    Public Sub RapidEntryAddsATopicPerLine()
+    Public Sub RapidEntryWarnsUntilOptionsChoosesItsTemplateThenAddsATopicPerLine()
         Dim lfrm As PadForm = NewRoot("Jobs")
-        AppBasic.apphealth.SaveSetting("Rapid Entry Template", "SYSTASK")
+        Dim lstrWarning As String = ""
+        TestPad.Answer(Sub(f)
+                           lstrWarning = CStr(f.GetType().GetField("msgbox_text", Hidden).GetValue(f))
+                           TestPad.Clicked("OK")(f)
+                       End Sub)
+        lfrm.ReadOnlyMenuItem.PerformClick()
+        Assert.Contains("No template is set for Rapid Entry", lstrWarning)
+        TestPad.Answer(Sub(f)
+                           TestPad.AllControls(f).OfType(Of ComboBox)().Single().SelectedItem = "Task"
+                           TestPad.Accept(f)
+                       End Sub)
+        lfrm.ClickMenuItem26.PerformClick()
         TestPad.Answer(Sub(f)
                            TestPad.AllControls(f).OfType(Of TextBox)().First().Text = "One" & vbCrLf & "Two" & vbCrLf & "Three"
                            TestPad.Clicked("Add")(f)

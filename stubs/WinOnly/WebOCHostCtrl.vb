@@ -113,6 +113,13 @@ Public Class WebOCHostCtrl
                 End If
             End If
         Next
+        ' Without the browser's own menu, a right-click on the page or its boxes shows the host's menu.
+        If Not _browserContextMenu Then
+            _page.ContextMenu = ContextMenu
+            For Each c As Control In _page.Controls
+                c.ContextMenu = If(ContextMenu, New ContextMenu)
+            Next
+        End If
         ApplyFontSize()
         _page.ResumeLayout()
     End Sub
@@ -147,7 +154,6 @@ Public Class WebOCHostCtrl
                     Dim size As Integer = CInt(Val(mshtml.HTMLInputElement.GetAttribute(field.Attributes, "size")))
                     If size > 0 Then box.Width = Math.Min(size * 8 + 8, 600)
                 End If
-                If Not _browserContextMenu Then box.ContextMenu = New ContextMenu
                 AddHandler box.Enter, Sub(s As Object, ev As EventArgs) _lastBox = DirectCast(s, TextBoxBase)
                 Return box
             Case "select-one", "select-multiple"
@@ -163,7 +169,7 @@ Public Class WebOCHostCtrl
         _page.Font = New Font(Font.FontFamily, FontSizes(_fontSize))
     End Sub
 
-    ''' <summary>Whether the page's edit boxes have their context menu.</summary>
+    ''' <summary>Whether the page's edit boxes have their own context menu; when False, the host's ContextMenu shows on the page.</summary>
     Public Property BrowserContextMenu() As Boolean
         Get
             Return _browserContextMenu
