@@ -472,7 +472,8 @@ Friend Module HelpLinks
         ' The caret goes to the start first: a selection left past the new text's end breaks the box.
         rtb.Select(0, 0)
         If DialogPadData.IsRtf(strDetail) Then
-            rtb.Rtf = strDetail
+            ' The editor's own Rtf keeps the platform's box from adding a line at each load.
+            If TypeOf rtb Is WinOnly.ExRichTextBox Then CType(rtb, WinOnly.ExRichTextBox).Rtf = strDetail Else rtb.Rtf = strDetail
         Else
             rtb.Text = strDetail.Trim
         End If

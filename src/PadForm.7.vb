@@ -279,7 +279,8 @@ Partial Friend Class PadForm
     ''' <summary>
     ''' Keeps the selection on the node under the pointer while dragging. Within 5 pixels of the
     ''' tree's top edge, it steps the selection up one visible node, so the tree scrolls upward.
-    ''' _suppressRefresh is set here and cleared when the drop menu closes.
+    ''' _suppressRefresh is set here and cleared when the drop menu closes, which then shows the
+    ''' selected topic, so the next save goes to the topic shown.
     ''' </summary>
     Private Sub OnTreeDragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeView1.DragOver
 
@@ -314,6 +315,7 @@ Partial Friend Class PadForm
 
     Private Sub OnDropMenuCollapse(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupContextMenu.Collapse
         _suppressRefresh = False
+        If TreeView1.SelectedNode IsNot Nothing Then OnTreeViewAfterSelect(Nothing, Nothing)
     End Sub
 
     ''' <summary>

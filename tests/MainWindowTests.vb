@@ -41,7 +41,7 @@ Public Class MainWindowTests
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(1)
         Assert.Equal("", lfrm.Editor.Text)
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
-        Assert.Equal("bold words", lfrm.Editor.Text.TrimEnd())
+        Assert.Equal("bold words", lfrm.Editor.Text)
         TestPad.CloseWindow(lfrm)
 
         lfrm = TestPad.OpenWindow()

@@ -106,6 +106,8 @@ Public Class ReorganiseTests
         Drop(lfrm, "C", "B", lfrm.ClickMenuItem31)
         Drop(lfrm, "A", "B\C", lfrm.ClickMenuItem32)
         Drop(lfrm, "A", "B\C", lfrm.ClickMenuItem30)
+        ' The topic shown is the one selected, where the next save goes.
+        Assert.EndsWith(lfrm.TreeView1.SelectedNode.FullPath, lfrm.StatusBarControl.Panels(0).Text)
         Assert.Equal(0L, TestPad.PadValue("SELECT count(*) FROM Topics t LEFT JOIN Topics p ON t.ParentTopicCode = p.TopicCode WHERE t.Level <> ifnull(p.Level, 0) + 1 AND @v = ''", ""))
         TestPad.ClickTopic(lfrm, Find(lfrm, "A\A2"))
         Assert.Equal("two", lfrm.Editor.Text.TrimEnd())
