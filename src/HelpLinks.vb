@@ -468,12 +468,11 @@ Friend Module HelpLinks
     End Function
 
     ''' <summary>Puts stored text into the editor: RTF as RTF, anything else as plain text.</summary>
-    Private Sub SetEditorText(ByVal rtb As RichTextBox, ByVal strDetail As String)
+    Private Sub SetEditorText(ByVal rtb As WinOnly.ExRichTextBox, ByVal strDetail As String)
         ' The caret goes to the start first: a selection left past the new text's end breaks the box.
         rtb.Select(0, 0)
         If DialogPadData.IsRtf(strDetail) Then
-            ' The editor's own Rtf keeps the platform's box from adding a line at each load.
-            If TypeOf rtb Is WinOnly.ExRichTextBox Then CType(rtb, WinOnly.ExRichTextBox).Rtf = strDetail Else rtb.Rtf = strDetail
+            rtb.Rtf = strDetail
         Else
             rtb.Text = strDetail.Trim
         End If
@@ -485,7 +484,7 @@ Friend Module HelpLinks
     ''' the caller to show in the browser and fill once the page has loaded; the browser is shown.
     ''' Returns the topic's LockingFlag.
     ''' </summary>
-    Friend Function UpdateDBToRTFB(ByVal strLinkCode As String, ByVal rtb As RichTextBox, ByVal objBrowser As WinOnly.WebOCHostCtrl, ByVal frm As PadForm, _
+    Friend Function UpdateDBToRTFB(ByVal strLinkCode As String, ByVal rtb As WinOnly.ExRichTextBox, ByVal objBrowser As WinOnly.WebOCHostCtrl, ByVal frm As PadForm, _
                                    ByRef strDocument As String, ByRef bProgramTemplate As Boolean, ByRef strFieldData As String, ByVal lngNodeLevel As Integer) As String
         Dim lDetail As TopicDetailRow = ReadTopicDetail(strLinkCode)
         strDocument = ""
