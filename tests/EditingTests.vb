@@ -56,6 +56,26 @@ Public Class EditingTests
     End Sub
 
     <Fact>
+    Public Sub UndoAfterOpeningAnotherTopicTakesBackOnlyThisTopicsEdit()
+        Dim lfrm As PadForm = OpenTopic("alpha text")
+        Dim led As WinOnly.ExRichTextBox = lfrm.Editor
+        TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(1))
+        led.Focus()
+        led.Text = "beta words"
+        TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(0))
+        led.Focus()
+        led.Select(led.TextLength, 0)
+        led.SelectedText = "X"
+        lfrm.SelectMenuItem01.PerformSelect()
+        lfrm.ClickMenuItem10.PerformClick()
+        Assert.Equal("alpha text", led.Text)
+        TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(1))
+        TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(0))
+        Assert.Equal("alpha text", led.Text)
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
+    <Fact>
     Public Sub FontBandFormatsTheSelectionAndTheTopicKeepsIt()
         Dim lfrm As PadForm = OpenTopic("hello big world" & vbLf & "second line")
         Dim led As WinOnly.ExRichTextBox = lfrm.Editor

@@ -12,7 +12,8 @@ Public Class ExRichTextBox
     ' Undo history kept as whole-text RTF snapshots (the platform box's own undo loses track of
     ' RTF inserts). A change made while the box does not have the focus (a topic being loaded)
     ' starts a fresh history, as loading a document does, unless it was put in through
-    ' SelectedText or SelectedRtf (an insert made from a dialog or a tool bar).
+    ' SelectedText or SelectedRtf (an insert made from a dialog or a tool bar); so does text put
+    ' in through Rtf, other than by Undo and Redo.
     Private ReadOnly _undo As New Stack(Of String)
     Private ReadOnly _redo As New Stack(Of String)
     Private _shownRtf As String
@@ -87,6 +88,7 @@ Public Class ExRichTextBox
         End Get
         Set(ByVal value As String)
             MyBase.Rtf = WithoutClosingPar(value)
+            If Not _restoring Then ClearUndo()
         End Set
     End Property
 
