@@ -75,6 +75,38 @@ Public Class EditingTests
         TestPad.CloseWindow(lfrm)
     End Sub
 
+    ''' <summary>
+    ''' Ctrl+Z pressed in the editor as the main window has it: its shortcuts first, then the box
+    ''' (Mono's reads Ctrl from its own record of the keys held down).
+    ''' </summary>
+    Private Shared Sub PressCtrlZ(ByVal frm As PadForm)
+        Dim lasm As Reflection.Assembly = GetType(Form).Assembly
+        Dim lobjKeyboard As Object = lasm.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Dim lbytHeld() As Byte = CType(lobjKeyboard.GetType.GetField("key_state_table", Hidden).GetValue(lobjKeyboard), Byte())
+        lbytHeld(Keys.ControlKey) = &H80
+        Dim lmsg As Message = Message.Create(frm.Editor.Handle, &H100, New IntPtr(Keys.Z), IntPtr.Zero)
+        If Not frm.Editor.PreProcessMessage(lmsg) Then GetType(RichTextBox).GetMethod("WndProc", Hidden).Invoke(frm.Editor, {lmsg})
+        lbytHeld(Keys.ControlKey) = 0
+    End Sub
+
+    <Fact>
+    Public Sub CtrlZInTheEditorTakesBackOnlyThisTopicsEdits()
+        Dim lfrm As PadForm = OpenTopic("alpha text")
+        Dim led As WinOnly.ExRichTextBox = lfrm.Editor
+        TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(1))
+        led.Focus()
+        led.SelectedText = "zzzz"
+        TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(0))
+        led.Focus()
+        led.Select(led.TextLength, 0)
+        led.SelectedText = "X"
+        PressCtrlZ(lfrm)
+        Assert.Equal("alpha text", led.Text)
+        PressCtrlZ(lfrm)
+        Assert.Equal("alpha text", led.Text)
+        TestPad.CloseWindow(lfrm)
+    End Sub
+
     <Fact>
     Public Sub FontBandFormatsTheSelectionAndTheTopicKeepsIt()
         Dim lfrm As PadForm = OpenTopic("hello big world" & vbLf & "second line")

@@ -38,6 +38,16 @@ Public Class ExRichTextBox
         MyBase.OnTextChanged(e)
     End Sub
 
+    ' Ctrl+Z reaching the box (the Edit menu's Undo is greyed) goes through this history too: the
+    ' platform box's own undo would take back typing from another topic out of the one shown.
+    Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+        If e.KeyData = (Keys.Control Or Keys.Z) Then
+            Undo()
+            e.Handled = True
+        End If
+        MyBase.OnKeyDown(e)
+    End Sub
+
     Public Shadows ReadOnly Property CanUndo() As Boolean
         Get
             Return _undo.Count > 0
