@@ -55,26 +55,6 @@ Public Class EditingTests
         TestPad.CloseWindow(lfrm)
     End Sub
 
-    <Fact>
-    Public Sub UndoAfterOpeningAnotherTopicTakesBackOnlyThisTopicsEdit()
-        Dim lfrm As PadForm = OpenTopic("alpha text")
-        Dim led As WinOnly.ExRichTextBox = lfrm.Editor
-        TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(1))
-        led.Focus()
-        led.Text = "beta words"
-        TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(0))
-        led.Focus()
-        led.Select(led.TextLength, 0)
-        led.SelectedText = "X"
-        lfrm.SelectMenuItem01.PerformSelect()
-        lfrm.ClickMenuItem10.PerformClick()
-        Assert.Equal("alpha text", led.Text)
-        TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(1))
-        TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(0))
-        Assert.Equal("alpha text", led.Text)
-        TestPad.CloseWindow(lfrm)
-    End Sub
-
     ''' <summary>
     ''' Ctrl+Z pressed in the editor as the main window has it: its shortcuts first, then the box
     ''' (Mono's reads Ctrl from its own record of the keys held down).
@@ -90,19 +70,24 @@ Public Class EditingTests
     End Sub
 
     <Fact>
-    Public Sub CtrlZInTheEditorTakesBackOnlyThisTopicsEdits()
+    Public Sub UndoAfterOpeningAnotherTopicTakesBackOnlyThisTopicsEdit()
         Dim lfrm As PadForm = OpenTopic("alpha text")
         Dim led As WinOnly.ExRichTextBox = lfrm.Editor
         TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(1))
         led.Focus()
-        led.SelectedText = "zzzz"
+        led.SelectedText = "beta words"
         TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(0))
         led.Focus()
         led.Select(led.TextLength, 0)
         led.SelectedText = "X"
+        lfrm.SelectMenuItem01.PerformSelect()
+        lfrm.ClickMenuItem10.PerformClick()
+        Assert.Equal("alpha text", led.Text)
+        ' Undo is greyed now, so Ctrl+Z reaches the box.
         PressCtrlZ(lfrm)
         Assert.Equal("alpha text", led.Text)
-        PressCtrlZ(lfrm)
+        TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(1))
+        TestPad.ClickTopic(lfrm, lfrm.TreeView1.Nodes(0))
         Assert.Equal("alpha text", led.Text)
         TestPad.CloseWindow(lfrm)
     End Sub
