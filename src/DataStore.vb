@@ -40,12 +40,12 @@ Friend Module DataStore
         On Error Resume Next
         Dim lstrAppPath As String
 
-        lstrAppPath = Application.ExecutablePath
+        lstrAppPath = Application.StartupPath
         If strman.RightGet(lstrAppPath, 1) <> "\" Then
             lstrAppPath = lstrAppPath & "\"
         End If
 
-        Return System.Reflection.Assembly.GetExecutingAssembly.Location.ToString()
+        Return lstrAppPath
     End Function
 
 #Region " Created "

@@ -163,6 +163,11 @@ Partial Friend Class PadForm
                 Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Copy", FontToolbarButton.Standard)).Enabled = True
                 ClickMenuItem05.Enabled = True
                 ClickMenuItem04.Enabled = True
+            Else
+                Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Cut", FontToolbarButton.Standard)).Enabled = False
+                Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Copy", FontToolbarButton.Standard)).Enabled = False
+                ClickMenuItem05.Enabled = False
+                ClickMenuItem04.Enabled = False
             End If
 
             Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Paste", FontToolbarButton.Standard)).Enabled = True
@@ -389,7 +394,7 @@ Partial Friend Class PadForm
                 End Try
                 ImgIndex = IPIconsPack.ResFuncs.GetImgIdx(CInt(tint))
                 ' The "&n " prefix makes the number an access key. GetSelectedTemplate strips
-                ' exactly these three characters, so "&2 Letter" matches the name "Letter".
+                ' it up to its space, so "&2 Letter" matches the name "Letter".
                 NewMenuItem(menuCnt) = New System.Windows.Forms.MenuItem("&" & (menuCnt + 1).ToString & " " & TmplDesc, handler, Shortcut.None)
                 ToolbarMenu.SetImageIndex(NewMenuItem(menuCnt), ImgIndex + 1000)
                 menuCnt += 1
@@ -442,9 +447,9 @@ Partial Friend Class PadForm
             '
             TmplDesc = objConfig.GetValue("Name" & j.ToString, "")
             If Not TmplDesc = "" Then
-                ' The first three characters are dropped, for example "&2 Letter" becomes
-                ' "Letter". This only lines up with one-digit numbers, 1 to 9.
-                TmpKeyDesc = RightGet(SelectedMenuItem, SelectedMenuItem.Length - 3)
+                ' The characters up to the first space are dropped, for example "&2 Letter" and
+                ' "&10 Letter" both become "Letter".
+                TmpKeyDesc = RightGet(SelectedMenuItem, SelectedMenuItem.Length - InStrGet(SelectedMenuItem, " "))
                 If TmpKeyDesc = TmplDesc Then
                     lstrTemplateName = objConfig.GetValue("FileName" & j.ToString, "")
                     TemplateID = objConfig.GetValue("ID" & j.ToString, "")

@@ -400,7 +400,7 @@ Partial Friend Class PadForm
                     Dim pstrDragDataType As String = GetDataObjectKind(e.Data)
                     Select Case pstrDragDataType
                         Case "BITMAP"
-                            objBMP = System.Windows.Forms.Clipboard.GetDataObject.GetData(System.Windows.Forms.DataFormats.Bitmap)
+                            objBMP = e.Data.GetData(System.Windows.Forms.DataFormats.Bitmap)
                             Editor.InsertImage(objBMP, ProgressIndicator)
                         Case "HTML"
                             ' HTML data is inserted as its plain-text form, so markup is not kept.

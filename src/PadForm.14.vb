@@ -283,8 +283,9 @@ Partial Friend Class PadForm
         oSymbol.ShowDialog()
         If oSymbol.ReturnChar <> "" Then
             ' The symbol's font is set before the character is inserted so the character takes
-            ' that font. It keeps the current size, and the style is forced to Regular.
-            Me.Editor.SelectionFont = New Font(oSymbol.ReturnFont, Me.Editor.SelectionFont.Size, FontStyle.Regular)
+            ' that font. It keeps the current size (the editor's own where the selection spans
+            ' several fonts), and the style is forced to Regular.
+            Me.Editor.SelectionFont = New Font(oSymbol.ReturnFont, If(Me.Editor.SelectionFont, Me.Editor.Font).Size, FontStyle.Regular)
             Me.Editor.SelectedText = oSymbol.ReturnChar
         End If
     End Sub
@@ -307,16 +308,18 @@ Partial Friend Class PadForm
         ' An empty file name means the dialog was cancelled.
         If strFileName = "" Then Exit Sub
 
+        Dim filStream As FileStream = Nothing
         Try
 
             ' The busy cursor is cleared on both the success path and the failure path.
             Me.SetBusyCursor(Me, True)
-            Dim filStream As New FileStream(strFileName, FileMode.Open, FileAccess.Read)
+            filStream = New FileStream(strFileName, FileMode.Open, FileAccess.Read)
             Dim PicToPaste As New Bitmap(filStream)
             filStream.Close()
             Me.Editor.InsertImage(PicToPaste, Me.ProgressIndicator)
             Me.SetBusyCursor(Me, False)
         Catch
+            If filStream IsNot Nothing Then filStream.Close()
             Me.SetBusyCursor(Me, False)
             ' Any failure while opening, decoding or inserting the picture ends here. "[CR2]" in
             ' the resource text becomes a blank line.
@@ -407,8 +410,9 @@ Partial Friend Class PadForm
         AddDebugComment("frmPad.mnuFileImportTXT_Click")
 
         Me.SetBusyCursor(Me, True)
-        ' The selected node's path is passed along, so a node must be selected.
-        GeneralRTFUI.LoadFileToRtb(RichTextBoxStreamType.PlainText, Me.Editor, AppCaption.GetCaption(""), Me.StatusBarControl, TreeView1.SelectedNode.FullPath)
+        ' The selected node's path is passed along; with none selected (a click on the tree's empty
+        ' space) it is empty, and the text still goes into the topic shown.
+        GeneralRTFUI.LoadFileToRtb(RichTextBoxStreamType.PlainText, Me.Editor, AppCaption.GetCaption(""), Me.StatusBarControl, If(TreeView1.SelectedNode Is Nothing, "", TreeView1.SelectedNode.FullPath))
         Me.SetBusyCursor(Me, False)
     End Sub
 

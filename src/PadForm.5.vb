@@ -113,26 +113,22 @@ Partial Friend Class PadForm
         Base.lstrDBID = DataStore.QueryMatchValue("DBID")
         ' The column checks form a chain: each one runs only if the column before it was found.
         ' Once a column is missing, every later one is also flagged missing, so all later upgrade
-        ' blocks run in order. A blank DBID flags everything as missing.
-        If Base.lstrDBID <> "" Then
-            Dim lcnDB As ADODB.Connection
-            lcnDB = New ADODB.Connection
-            lcnDB = New ADODB.Connection  '31/Dec/08 - Change so we can switch between db's 
-            lcnDB.Open(Base.gstrConnectionString)
-            Try
-                lcnDB.Execute("select count(ImgIdx) as ctr From Topics ;")
-            Catch ex As System.Runtime.InteropServices.COMException
-                ' Only this error code marks the column as missing. Any other COM error leaves the
-                ' flag False and the column is treated as present. Exceptions that are not COM
-                ' errors leave Load.
-                If ex.ErrorCode = -2147217904 Then
-                    lbooImgIdxNotFound = True
-                End If
-            End Try
-            lcnDB.Close()
-        Else
-            lbooImgIdxNotFound = True
-        End If
+        ' blocks run in order.
+        Dim lcnDBImg As ADODB.Connection
+        lcnDBImg = New ADODB.Connection
+        lcnDBImg = New ADODB.Connection  '31/Dec/08 - Change so we can switch between db's 
+        lcnDBImg.Open(Base.gstrConnectionString)
+        Try
+            lcnDBImg.Execute("select count(ImgIdx) as ctr From Topics ;")
+        Catch ex As System.Runtime.InteropServices.COMException
+            ' Only this error code marks the column as missing. Any other COM error leaves the
+            ' flag False and the column is treated as present. Exceptions that are not COM
+            ' errors leave Load.
+            If ex.ErrorCode = -2147217904 Then
+                lbooImgIdxNotFound = True
+            End If
+        End Try
+        lcnDBImg.Close()
 
         If lbooImgIdxNotFound = False Then
             Dim lcnDB As ADODB.Connection
@@ -397,6 +393,9 @@ Partial Friend Class PadForm
         ' were made in.
         SaveCurrentRtf()
 
+        With e
+            _lastMouseLocation.Y = .Y : _lastMouseLocation.X = .X
+        End With
         TreeView1.SelectedNode = Me.TreeView1.GetNodeAt(_lastMouseLocation)
         'REM Issue 24.7.2.4
         'REM show node if selected on mouse down
@@ -412,9 +411,6 @@ Partial Friend Class PadForm
         Else
             BugFuncs.AddDebugComment("frmPad.TreeView1_MouseDown - Normal topic")
         End If
-        With e
-            _lastMouseLocation.Y = .Y : _lastMouseLocation.X = .X
-        End With
     End Sub
 
     Private Sub OnTreeViewMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseUp
@@ -460,6 +456,7 @@ Partial Friend Class PadForm
             'Add empty topic 
             Dim lobjIB As New AppBasic.InputBox
             lstrNewTopicName = lobjIB.Display(LangText.GetString("Pad_EnterBranch"), AppCaption.GetCaption(LangText.GetString("Pad_NewSubBranch")), "")
+            lobjIB.Dispose()
 
             ' An empty name, including a cancelled input box, returns False without touching the
             ' tree or the database.
@@ -467,7 +464,6 @@ Partial Friend Class PadForm
                 Exit Function
             End If
             lstrNewTopicName = AppBasic.strman.JetSQLFixup(lstrNewTopicName)
-            lobjIB.Dispose()
 
             'Sub pick up for tilde character
             If AppBasic.strman.InStrGet(lstrNewTopicName, "~") > 0 Then

@@ -441,6 +441,8 @@ Partial Friend Class PadForm
                         Case ".BMP"
                             Dim bm As Bitmap = New Bitmap(s)
                             bm.Save(resumptionPoint, System.Drawing.Imaging.ImageFormat.Bmp)
+                            bm.Dispose()
+                            s.Close()
                         Case Else
                             ' Read as Latin-1 and written through StreamWriter's default UTF-8.
                             ' WriteLine adds a trailing newline.
@@ -469,9 +471,9 @@ Partial Friend Class PadForm
             fs15 = New StreamWriter(resumptionPoint)
             Dim s15 As String = sr.ReadToEnd
             fs15.WriteLine(s15)
-            sr.Close()
             fs15.Close()
         End If
+        sr.Close()
         BrowserHost.Navigate(Application.StartupPath & "\" & gstrStartupHTMLFile)
 
         ShowBrowser()

@@ -133,7 +133,7 @@ Partial Friend Class PadForm
 
     Private Sub OnFontSettingsChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        ApplyFonts("")
+        ApplyFonts(New AppBasic.InitalXMLConfig(AppBasic.InitalXMLConfig.XmlConfigType.AppConfig, "", ""))
 
     End Sub
 
@@ -298,8 +298,8 @@ Partial Friend Class PadForm
             intInitialClickY = ptTargetNode.Y - TreeView1.Location.Y
 
             If intInitialClickY <= 5 Then
-                TreeView1.SelectedNode = TreeView1.SelectedNode.PrevVisibleNode
-                destinationNode = TreeView1.SelectedNode
+                ' With no node above the selection (or none selected) the selection stays.
+                destinationNode = If(TreeView1.SelectedNode Is Nothing, Nothing, TreeView1.SelectedNode.PrevVisibleNode)
             Else
                 ptTargetNode.Y = ptTargetNode.Y - TreeView1.Location.Y
                 destinationNode = TreeView1.GetNodeAt(ptTargetNode)

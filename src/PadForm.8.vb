@@ -658,8 +658,9 @@ Partial Friend Class PadForm
 
         SetBusyCursor(Me, True)
 
-        ' Expects a selected node. Its full path is passed along with the file load.
-        LoadFileToRtb(RichTextBoxStreamType.RichText, Editor, AppCaption.GetCaption(""), StatusBarControl, TreeView1.SelectedNode.FullPath)
+        ' The selected node's full path is passed along with the file load; with none selected it
+        ' is empty, and the text still goes into the topic shown.
+        LoadFileToRtb(RichTextBoxStreamType.RichText, Editor, AppCaption.GetCaption(""), StatusBarControl, If(TreeView1.SelectedNode Is Nothing, "", TreeView1.SelectedNode.FullPath))
 
         SetBusyCursor(Me, False)
     End Sub

@@ -90,8 +90,10 @@ Partial Friend Class PadForm
                         Try 'Most probably a font issue doing this
                             NewFont = New Font(sNewFontTypeface, .Size, .Style)
                         Catch
+                            ' The typeface is kept as it was.
+                            NewFont = Editor.SelectionFont
+                            bFontFamilyFailed = True
                         End Try
-                        bFontFamilyFailed = True
                     End With
                 Case 2 'The size has changed
                     With Editor.SelectionFont
@@ -144,8 +146,10 @@ Partial Friend Class PadForm
                                 NewFont = New Font(sNewFontTypeface, .Size, .Style)
                             Catch
                                 Console.WriteLine("Error")
+                                ' The character keeps its typeface.
+                                NewFont = NoteEditor.SelectionFont
+                                bFontFamilyFailed = True
                             End Try
-                            bFontFamilyFailed = True
                         End With
                     Case 2 'The size has changed
                         With NoteEditor.SelectionFont

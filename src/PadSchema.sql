@@ -1,7 +1,8 @@
 -- A new, empty pad (SQLite), in the form from before the first-run upgrade in OnFormLoad.
--- That upgrade runs because DBID is blank (the column is not there yet): it adds TopicMatches.DBID
--- and DBver, Topics.ImgIdx, TopicDetail.TemplateID, LockingFlag, ByteLen and Options, creates the
--- unique index on Topics.TopicCode and stamps the GUID into the one TopicMatches row below.
+-- That upgrade runs because DBID is blank and the columns are not there yet: it adds
+-- TopicMatches.DBID and DBver, Topics.ImgIdx, TopicDetail.TemplateID, LockingFlag, ByteLen and
+-- Options, creates the unique index on Topics.TopicCode and stamps the GUID into the one
+-- TopicMatches row below.
 CREATE TABLE Topics ([Level] INT, Title text(255), TopicCode text(13), ParentTopicCode text(13), SeqNum INT, InUse bit);
 CREATE TABLE TopicDetail (TopicCode text(13), Detail text);
 -- A to E take the five coded dates that GetMasterCountData writes. The one row carries DBID and

@@ -43,6 +43,8 @@ Public Class ImportExportTests
         TestPad.Answer(FileNamed(lstrRtf))
         lfrm.SaveMenuItem.PerformClick()
         Selected(lfrm, "Plain").Editor.Focus()
+        ' A click on the tree's empty space leaves no topic selected; the topic shown takes the text.
+        lfrm.TreeView1.SelectedNode = Nothing
         TestPad.Answer(FileNamed(lstrTxt))
         lfrm.FileImportTxt.PerformClick()
         Selected(lfrm, "Rich")

@@ -49,6 +49,10 @@ Public Class MainWindowTests
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
         Assert.Equal("bold words", lfrm.Editor.Text.TrimEnd())
         Assert.Contains("\b", lfrm.Editor.Rtf)
+        ' A press on the second topic with no move over the tree before it opens that topic.
+        Dim lnodSecond As TreeNode = lfrm.TreeView1.Nodes(1)
+        Raise(lfrm.TreeView1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, lnodSecond.Bounds.X + 2, lnodSecond.Bounds.Y + 2, 0))
+        Assert.Same(lnodSecond, lfrm.TreeView1.SelectedNode)
         TestPad.CloseWindow(lfrm)
     End Sub
 

@@ -25,6 +25,11 @@ Public Class PadDatabaseTests
 
         TestPad.CloseWindow(TestPad.OpenWindow())
         Assert.Equal(lstrDBID, DataStore.QueryMatchValue("DBID"))
+
+        ' A pad that has every column but no DBID keeps its topics' icons.
+        TestPad.PadValue("INSERT INTO Topics (Title, TopicCode, ParentTopicCode, ImgIdx) VALUES (@v, 'AT000001', '', 3); UPDATE TopicMatches SET DBID = ''", "Icon")
+        TestPad.CloseWindow(TestPad.OpenWindow())
+        Assert.Equal(3L, TestPad.PadValue("SELECT ImgIdx FROM Topics WHERE Title = @v", "Icon"))
     End Sub
 
     <Fact>

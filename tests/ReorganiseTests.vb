@@ -65,6 +65,14 @@ Public Class ReorganiseTests
         Assert.True(Drop(lfrm, "A", "B", lfrm.ClickMenuItem31))
         Assert.True(Drop(lfrm, "C", "B\A\A1", lfrm.ClickMenuItem39))
         Assert.Equal("B(A(A1(C),A2))", Tree(lfrm))
+        ' Dragged over the tree's top edge with the top topic selected, the selection stays on it.
+        lfrm.TreeView1.SelectedNode = Find(lfrm, "B")
+        Dim lptTop As Point = lfrm.PointToScreen(New Point(0, lfrm.TreeView1.Location.Y))
+        For lintOver As Integer = 1 To 2
+            Raise(lfrm.TreeView1, "OnDragOver", New DragEventArgs(New DataObject(Find(lfrm, "B\A\A2")), 0, lptTop.X, lptTop.Y, DragDropEffects.Move, DragDropEffects.Move))
+        Next
+        Assert.Same(Find(lfrm, "B"), lfrm.TreeView1.SelectedNode)
+        Raise(lfrm.PopupContextMenu, "OnCollapse", EventArgs.Empty)
         TestPad.CloseWindow(lfrm)
         lfrm = TestPad.OpenWindow()
         Assert.Equal("B(A(A1(C),A2))", Tree(lfrm))

@@ -80,6 +80,16 @@ Public Class TemplateTests
         lmnuContact.PerformClick()
         Assert.StartsWith("SYSCONTACT:", Detail("Later"))
 
+        ' The tenth entry of New from Template has a two-digit number.
+        Dim lobjList As New AppBasic.InitalXMLConfig(AppBasic.InitalXMLConfig.XmlConfigType.User_UserPreferences, lstrDBID)
+        For lintEntry As Integer = 1 To 9
+            TemplateFuncs.AddToTemplateLists("Contact " & lintEntry, lobjList.GetValue("FileName0", ""), lobjList.GetValue("ID0", ""))
+        Next
+        Raise(lfrm.AddGroupContextMenu, "OnPopup", EventArgs.Empty)
+        TestPad.Answer(TestPad.Typed("Tenth"))
+        lfrm.HelpMenu.MenuItems(9).PerformClick()
+        Assert.StartsWith("SYSCONTACT:", Detail("Tenth"))
+
         TestPad.Answer(Sub(f)
                            TestPad.AllControls(f).OfType(Of ListView)().First().Items(0).Selected = True
                            TestPad.Clicked("Remove")(f)
