@@ -158,17 +158,10 @@ Partial Friend Class PadForm
 
         If Me.Editor.Visible = True Then
 
-            If Me.Editor.SelectionLength > 0 Then
-                Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Cut", FontToolbarButton.Standard)).Enabled = True
-                Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Copy", FontToolbarButton.Standard)).Enabled = True
-                ClickMenuItem05.Enabled = True
-                ClickMenuItem04.Enabled = True
-            Else
-                Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Cut", FontToolbarButton.Standard)).Enabled = False
-                Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Copy", FontToolbarButton.Standard)).Enabled = False
-                ClickMenuItem05.Enabled = False
-                ClickMenuItem04.Enabled = False
-            End If
+            Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Cut", FontToolbarButton.Standard)).Enabled = Me.Editor.SelectionLength > 0
+            Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Copy", FontToolbarButton.Standard)).Enabled = Me.Editor.SelectionLength > 0
+            ClickMenuItem05.Enabled = Me.Editor.SelectionLength > 0
+            ClickMenuItem04.Enabled = Me.Editor.SelectionLength > 0
 
             Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Paste", FontToolbarButton.Standard)).Enabled = True
             ClickMenuItem06.Enabled = True
