@@ -16,7 +16,7 @@ Partial Friend Class PadForm
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub FindTemplateTopic(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RedoMenuItem.Click
+    Private Sub FindTemplateTopic(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuEditFindTemplateTopic.Click
 
         BugFuncs.AddDebugComment("frmPad.mnuEditFindTemplateTopic_Click")
 
@@ -34,7 +34,7 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub ImportWizard(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PasteMenuItem.Click
+    Private Sub ImportWizard(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuFileImportWizard.Click
 
         BugFuncs.AddDebugComment("frmPad.mnuFileImportWizard_Click")
 
@@ -78,7 +78,7 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub ExportTempData(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DeleteMenuItem.Click
+    Private Sub ExportTempData(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuFileExportTempData.Click
 
 
         BugFuncs.AddDebugComment("frmPad.mnuFileExportTempData_Click")
@@ -115,7 +115,7 @@ Partial Friend Class PadForm
         End With
 
     End Sub
-    Private Sub ExportWizard(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SelectAllMenuItem.Click
+    Private Sub ExportWizard(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuFileExportWizard.Click
 
         BugFuncs.AddDebugComment("frmPad.mnuFileExportWizard_Click")
 
@@ -131,11 +131,11 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub ViewSource(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimeDateMenuItem.Click
+    Private Sub ViewSource(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHtmlView.Click
         Me.BrowserHost.ViewSource()
     End Sub
 
-    Private Sub InvokeBetHandler(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomMenuItem.Click
+    Private Sub InvokeBetHandler(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHtmlPrint.Click
         OnFilePrintClick(Nothing, Nothing)
     End Sub
 
@@ -160,19 +160,19 @@ Partial Friend Class PadForm
 
             Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Cut", FontToolbarButton.Standard)).Enabled = Me.Editor.SelectionLength > 0
             Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Copy", FontToolbarButton.Standard)).Enabled = Me.Editor.SelectionLength > 0
-            ClickMenuItem05.Enabled = Me.Editor.SelectionLength > 0
-            ClickMenuItem04.Enabled = Me.Editor.SelectionLength > 0
+            _menuEditCopy.Enabled = Me.Editor.SelectionLength > 0
+            _menuEditCut.Enabled = Me.Editor.SelectionLength > 0
 
             Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Paste", FontToolbarButton.Standard)).Enabled = True
-            ClickMenuItem06.Enabled = True
+            _menuEditPaste.Enabled = True
 
             Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Undo", FontToolbarButton.Standard)).Enabled = Me.Editor.CanUndo
             Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Redo", FontToolbarButton.Standard)).Enabled = Me.Editor.CanRedo
 
-            ClickMenuItem09.Enabled = Me.Editor.CanRedo
-            ClickMenuItem10.Enabled = Me.Editor.CanUndo
+            _menuEditRedo.Enabled = Me.Editor.CanRedo
+            _menuEditUndo.Enabled = Me.Editor.CanUndo
 
-            ClickMenuItem42.Enabled = True
+            _menuEditFindReplace.Enabled = True
             FormatFont.Enabled = True
             Me.ToolCoolbar.Bands(2).Enabled = True
 
@@ -180,20 +180,20 @@ Partial Friend Class PadForm
 
         ElseIf Me.BrowserHost.Visible = True Then
 
-            ClickMenuItem09.Enabled = False
-            ClickMenuItem10.Enabled = False
+            _menuEditRedo.Enabled = False
+            _menuEditUndo.Enabled = False
 
             Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Undo", FontToolbarButton.Standard)).Enabled = False
             Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Redo", FontToolbarButton.Standard)).Enabled = False
 
             Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Cut", FontToolbarButton.Standard)).Enabled = Me.BrowserHost.IsCutEnabled
-            ClickMenuItem04.Enabled = Me.BrowserHost.IsCopyEnabled
+            _menuEditCut.Enabled = Me.BrowserHost.IsCopyEnabled
             Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Copy", FontToolbarButton.Standard)).Enabled = Me.BrowserHost.IsCopyEnabled
-            ClickMenuItem05.Enabled = Me.BrowserHost.IsCopyEnabled
+            _menuEditCopy.Enabled = Me.BrowserHost.IsCopyEnabled
             Me.ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Paste", FontToolbarButton.Standard)).Enabled = Me.BrowserHost.IsPasteEnabled
-            ClickMenuItem06.Enabled = Me.BrowserHost.IsPasteEnabled
+            _menuEditPaste.Enabled = Me.BrowserHost.IsPasteEnabled
 
-            ClickMenuItem42.Enabled = False
+            _menuEditFindReplace.Enabled = False
             FormatFont.Enabled = False
             ' Font formatting applies only to the rich-text editor, so its band and menu are
             ' disabled here.
@@ -265,10 +265,10 @@ Partial Friend Class PadForm
                             Dim DoneSpell As Boolean = False
                             Dim lngTimeOutCount As Long
 
-                            ' EditorTextBox is the buffer handed to the checker, so its previous
+                            ' _fieldLineTextBox is the buffer handed to the checker, so its previous
                             ' text is overwritten for each field.
-                            Me.EditorTextBox.Text = strValue
-                            spell.TextBox = Me.EditorTextBox
+                            Me._fieldLineTextBox.Text = strValue
+                            spell.TextBox = Me._fieldLineTextBox
                             spell.DoingCheck = True 'start the check :)
                             ' The first wait ends once DoingCheck reads True, or after 99999
                             ' message-pump passes at most.
@@ -291,7 +291,7 @@ Partial Friend Class PadForm
                             DoneSpell = False
                             ' The checked text, with any corrections, is written back into the
                             ' same form field.
-                            objForm.elements(k).value = Me.EditorTextBox.Text
+                            objForm.elements(k).value = Me._fieldLineTextBox.Text
                         End If
                     End If
                     PassedAWord = True
@@ -306,18 +306,18 @@ Partial Friend Class PadForm
         Loop
     End Sub
 
-    Private Sub UpdateEditMenuState(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PopupMenuItem01.Popup
+    Private Sub UpdateEditMenuState(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuFile.Popup
         ' Saving and text import are offered only while the rich-text editor is visible.
         If Me.Editor.Visible = True Then
-            SaveMenuItem.Enabled = True
+            _menuFileImportRtf.Enabled = True
             FileImportTxt.Enabled = True
         Else
-            SaveMenuItem.Enabled = False
+            _menuFileImportRtf.Enabled = False
             FileImportTxt.Enabled = False
         End If
     End Sub
 
-    Private Sub OrganiseTemplates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FontSizeMenuItem.Click
+    Private Sub OrganiseTemplates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuTemplatesOrganise.Click
 
         BugFuncs.AddDebugComment("frmPad.mnuTemplatesOrganise_Click")
 
@@ -358,7 +358,7 @@ Partial Friend Class PadForm
         Dim NewMenuItem() As System.Windows.Forms.MenuItem = Nothing
         Dim menuCnt As Integer = 0
         '
-        HelpMenu.MenuItems.Clear()
+        _menuItemTemplate.MenuItems.Clear()
         ' Slots 0 through ItemCount inclusive are read, and slots with an empty Name are skipped.
         ' A non-numeric ItemCount gives 0, so only slot 0 is read.
         For i = 0 To CLng(Val(objConfig.GetValue("ItemCount", "0")))
@@ -389,7 +389,7 @@ Partial Friend Class PadForm
                 ' The "&n " prefix makes the number an access key. GetSelectedTemplate strips
                 ' it up to its space, so "&2 Letter" matches the name "Letter".
                 NewMenuItem(menuCnt) = New System.Windows.Forms.MenuItem("&" & (menuCnt + 1).ToString & " " & TmplDesc, handler, Shortcut.None)
-                ToolbarMenu.SetImageIndex(NewMenuItem(menuCnt), ImgIndex + 1000)
+                _enhancedMenu.SetImageIndex(NewMenuItem(menuCnt), ImgIndex + 1000)
                 menuCnt += 1
                 '
             End If
@@ -397,17 +397,17 @@ Partial Friend Class PadForm
 
         ' When no template is found, one disabled placeholder item with no image is shown instead.
         If boolfound = True Then
-            HelpMenu.MenuItems.AddRange(NewMenuItem)
+            _menuItemTemplate.MenuItems.AddRange(NewMenuItem)
         Else
             Dim tempMenuItem As New System.Windows.Forms.MenuItem
             tempMenuItem.Text = LangText.GetString("Pad_TemplateItemNone")
             tempMenuItem.Enabled = False
-            HelpMenu.MenuItems.Add(tempMenuItem)
-            ToolbarMenu.SetImageIndex(tempMenuItem, -1)
+            _menuItemTemplate.MenuItems.Add(tempMenuItem)
+            _enhancedMenu.SetImageIndex(tempMenuItem, -1)
         End If
     End Sub
 
-    Private Sub OnRefreshTemplateMenu(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles HelpMenu.Select
+    Private Sub OnRefreshTemplateMenu(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuItemTemplate.Select
         RefreshItemTemplateMenu()
     End Sub
     Private Sub OnTemplateItemClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)

@@ -54,7 +54,7 @@ Partial Friend Class PadForm
         ' e.g. "&Standard" becomes "Standard".
         ToolCoolbar.Bands.Item(0).Tag = LangText.GetString("Pad_mnuViewToolbar1").Replace("&", "")
         ToolCoolbar.Bands(0).Width = IPIconsPack.ResFuncs.GetToolbarWidth(0)
-        InsertImageMenuItem.Text = ToolCoolbar.Bands(0).Tag
+        _menuViewToolbar1.Text = ToolCoolbar.Bands(0).Tag
         ToolCoolbar.Bands.Item(0).InitialLocation = IPIconsPack.ResFuncs.GetToolbarIntialLocation(FontToolbarButton.Standard)
         ToolCoolbar.Bands.Item(1).InitialLocation = IPIconsPack.ResFuncs.GetToolbarIntialLocation(FontToolbarButton.Tree)
         ToolCoolbar.Bands.Item(2).InitialLocation = IPIconsPack.ResFuncs.GetToolbarIntialLocation(FontToolbarButton.Font)
@@ -86,7 +86,7 @@ Partial Friend Class PadForm
         ToolCoolbar.Bands.Item(1).Width = IPIconsPack.ResFuncs.GetToolbarWidth(1)
         ToolCoolbar.Bands.Item(1).Name = "Tree"
         ToolCoolbar.Bands.Item(1).Tag = LangText.GetString("Pad_mnuViewToolbar2").Replace("&", "")
-        InsertTableMenuItem.Text = ToolCoolbar.Bands(1).Tag
+        _menuViewToolbar2.Text = ToolCoolbar.Bands(1).Tag
         ToolCoolbar.Bands.Item(1).Buttons.AddRange( _
                                New System.Windows.Forms.ToolBarButton() _
                                  {CreateButton("", -1, "", ToolBarButtonStyle.Separator, Nothing), _
@@ -102,7 +102,7 @@ Partial Friend Class PadForm
 
         ToolCoolbar.Bands.Item(2).Name = "Fonts"
         ToolCoolbar.Bands.Item(2).Tag = LangText.GetString("Pad_mnuViewToolbar3").Replace("&", "")
-        InsertLinkMenuItem.Text = ToolCoolbar.Bands(2).Tag
+        _menuViewToolbar3.Text = ToolCoolbar.Bands(2).Tag
 
         With ToolCoolbar.Bands.Item(2)
             .Buttons.AddRange( _
@@ -127,7 +127,7 @@ Partial Friend Class PadForm
                                   CreateButton(LangText.GetString("Pad_TlbrTipFontItalics"), 17, "Font Italics", ToolBarButtonStyle.PushButton, Nothing), _
                                   CreateButton(LangText.GetString("Pad_TlbrTipFontUnderlined"), 18, "Font Underlined", ToolBarButtonStyle.PushButton, Nothing), _
                                   CreateButton(LangText.GetString("Pad_TlbrTipFontColour"), 19, "Font Colour", ToolBarButtonStyle.PushButton, Nothing), _
-                                  CreateButton(LangText.GetString("Pad_TlbrTipHighlight"), iconres.ilToolButtons256.Images.Count - 1, "Highlight", ToolBarButtonStyle.DropDownButton, TrayContextMenu), _
+                                  CreateButton(LangText.GetString("Pad_TlbrTipHighlight"), iconres.ilToolButtons256.Images.Count - 1, "Highlight", ToolBarButtonStyle.DropDownButton, _contextMenuHighlight), _
                                   CreateButton("", -1, "", ToolBarButtonStyle.Separator, Nothing), _
                                   CreateButton(LangText.GetString("Pad_TlbrTipAlignLeft"), 8, "Align Left", ToolBarButtonStyle.PushButton, Nothing), _
                                   CreateButton(LangText.GetString("Pad_TlbrTipAlignCentre"), 9, "Align Centre", ToolBarButtonStyle.PushButton, Nothing), _
@@ -157,12 +157,12 @@ Partial Friend Class PadForm
         ToolCoolbar.Bands.Item(2).Width = IPIconsPack.ResFuncs.GetToolbarWidth(2)
         ToolCoolbar.Bands.Item(3).Name = "Search"
         ToolCoolbar.Bands.Item(3).Tag = LangText.GetString("Pad_mnuViewToolbar4").Replace("&", "")
-        InsertHorizontalRuleMenuItem.Text = ToolCoolbar.Bands(3).Tag
+        _menuViewToolbar4.Text = ToolCoolbar.Bands(3).Tag
         With ToolCoolbar.Bands.Item(3)
             .Buttons.AddRange( _
                                  New System.Windows.Forms.ToolBarButton() _
                                    {CreateButton("", -1, "", ToolBarButtonStyle.Separator, Nothing)})
-            ' These spacers make room for LanguageComboBox, in the same way as the font band.
+            ' These spacers make room for _searchComboBox, in the same way as the font band.
             For tl As Integer = 0 To GetToolbarNumOfSearchComboSpacers() - 1
 
                 .Buttons.AddRange( _
@@ -175,10 +175,10 @@ Partial Friend Class PadForm
                                 New System.Windows.Forms.ToolBarButton() _
                                   {CreateButton(LangText.GetString("Pad_mnuViewToolbar4").Replace("&", ""), 29, "Search", ToolBarButtonStyle.PushButton, Nothing)})
 
-            .Controls.Add(LanguageComboBox)
-            LanguageComboBox.Top = GetToolbarComboTop()
-            LanguageComboBox.Left = 10
-            LanguageComboBox.Width = GetToolbarSearchTextComboWidth()
+            .Controls.Add(_searchComboBox)
+            _searchComboBox.Top = GetToolbarComboTop()
+            _searchComboBox.Left = 10
+            _searchComboBox.Width = GetToolbarSearchTextComboWidth()
         End With
         ToolCoolbar.Bands.Item(3).Width = IPIconsPack.ResFuncs.GetToolbarWidth(3)
         ' Every band takes its height from the Standard band plus 3 pixels, so the Standard
@@ -191,7 +191,7 @@ Partial Friend Class PadForm
 
 #Region " Miscellaneous Menu Subs "
 
-    Private Sub OnSetStartupTopicClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportMenuItem.Click
+    Private Sub OnSetStartupTopicClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuItemSetAsStartup.Click
         SaveSetting("Show Startup Page", "FALSE", AppBasic.InitalXMLConfig.XmlConfigType.Standard, "", "")
         ' A node must be selected, or SelectedNode is Nothing and this throws. The node's Tag
         ' holds its topic ID. The startup page is turned off first so that this topic is the
@@ -209,11 +209,11 @@ Partial Friend Class PadForm
         End Try
     End Sub
 
-    Private Sub OnHelpContentsClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportMenuItem.Click
+    Private Sub OnHelpContentsClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHelpTopics.Click
         Help.ShowHelp(Me, GetThisHelpFilePath(), HelpLinks.GetHelpIndex(HelpLinks.HelpTopic.Contents))
     End Sub
 
-    Private Sub OnExportRtfClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles PreferencesMenuItem.Click
+    Private Sub OnExportRtfClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuFileExportRtf.Click
         AddDebugComment("frmPad.mnuFileExportRTF_Click")
         ' The current page is saved first so the export includes unsaved edits to it.
         SaveCurrentRtf()
@@ -239,7 +239,7 @@ Partial Friend Class PadForm
         sprtfr.ShowDialog()
     End Sub
 
-    Private Sub OnRapidEntryClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadOnlyMenuItem.Click
+    Private Sub OnRapidEntryClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuTemplatesRapidEntry.Click
         DoRapidEntry("")
     End Sub
 
@@ -279,7 +279,7 @@ Partial Friend Class PadForm
         RefreshTree(Nothing, Nothing)
     End Sub
 
-    Private Sub OnSubscribeClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LineNumbersMenuItem.Click
+    Private Sub OnSubscribeClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHelpSubscribe.Click
         AddDebugComment("frmPad.mnuHelpSubscribe_Click")
         ' The resource text is a mailto URL, with "[Program]" replaced by the program name.
         Dim MailToURL As String = LangText.GetString("Pad_NewsBody").Replace("[Program]", Base.gProgName)
@@ -296,7 +296,7 @@ Partial Friend Class PadForm
         End Try
     End Sub
 
-    Private Sub OnEnterCodeClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StatusBarMenuItem.Click
+    Private Sub OnEnterCodeClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHelpEnterCode.Click
         ' This names the True result of EnterAndValidadeCodes for readability. It is never
         ' changed.
         Dim Unlocked As Boolean = True
@@ -336,22 +336,22 @@ Partial Friend Class PadForm
 #End Region
 
 #Region " Font Size Change Subs "
-    Private Sub OnIncreaseFontClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomInMenuItem.Click
+    Private Sub OnIncreaseFontClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuTemplateTextSizeLarger.Click
         BrowserHost.IncreaseFontSize()
     End Sub
 
-    Private Sub OnDecreaseFontClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomOutMenuItem.Click
+    Private Sub OnDecreaseFontClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuTemplateTextSizeSmaller.Click
         BrowserHost.DecreaseFontSize()
     End Sub
 
 #End Region
-    Private Sub OnPrimaryActionClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BoldMenuItem.Click
+    Private Sub OnPrimaryActionClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuRtfInsertGraphics.Click
         ' Passes Nothing for sender and e, so InsertGraphic must not rely on either.
         InsertGraphic(Nothing, Nothing)
     End Sub
 
 
-    Private Sub OnSecondaryActionClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ItalicMenuItem.Click
+    Private Sub OnSecondaryActionClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuRtfBullets.Click
         ' Passes Nothing for sender and e, so ToggleBullets must not rely on either.
         ToggleBullets(Nothing, Nothing)
     End Sub

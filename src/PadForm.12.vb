@@ -26,65 +26,65 @@ Partial Friend Class PadForm
         AddDebugComment("frmPad.SetMenusText")
 
         'Text box context menu
-        ClickMenuItem12.Text = LangText.GetString("Pad_mnuRTFUndo")
-        ' Image indices point into the ToolbarMenu image list. Items that share an index share an
+        _menuRtfUndo.Text = LangText.GetString("Pad_mnuRTFUndo")
+        ' Image indices point into the _enhancedMenu image list. Items that share an index share an
         ' icon, such as 6 for both Undo items.
-        ToolbarMenu.SetImageIndex(ClickMenuItem12, 6)
+        _enhancedMenu.SetImageIndex(_menuRtfUndo, 6)
         ' A caption of "-" makes the item a separator line.
-        PlainMenuItem05.Text = "-"
-        ClickMenuItem13.Text = LangText.GetString("Pad_mnuRTFCut")
-        ToolbarMenu.SetImageIndex(ClickMenuItem13, 3)
-        ClickMenuItem14.Text = LangText.GetString("Pad_mnuRTFCopy")
-        ToolbarMenu.SetImageIndex(ClickMenuItem14, 4)
-        ClickMenuItem15.Text = LangText.GetString("Pad_mnuRTFPaste")
-        ToolbarMenu.SetImageIndex(ClickMenuItem15, 5)
-        ClickMenuItem17.Text = LangText.GetString("Pad_mnuRTFDelete")
-        PlainMenuItem06.Text = "-"
-        ClickMenuItem28.Text = LangText.GetString("Pad_mnuRTFFont")
-        ToolbarMenu.SetImageIndex(ClickMenuItem28, 11)
-        ItalicMenuItem.Text = LangText.GetString("Pad_mnuRTFBullets")
-        ToolbarMenu.SetImageIndex(ItalicMenuItem, 21)
-        FindMenuItem.Text = LangText.GetString("Pad_mnuRTFImportRTF")
-        BoldMenuItem.Text = LangText.GetString("Pad_mnuRTFInsertGrpahics")
-        ToolbarMenu.SetImageIndex(BoldMenuItem, 20)
-        ClickMenuItem16.Text = LangText.GetString("Pad_mnuRTFSelectAll")
+        _menuRtfSeparator.Text = "-"
+        _menuRtfCut.Text = LangText.GetString("Pad_mnuRTFCut")
+        _enhancedMenu.SetImageIndex(_menuRtfCut, 3)
+        _menuRtfCopy.Text = LangText.GetString("Pad_mnuRTFCopy")
+        _enhancedMenu.SetImageIndex(_menuRtfCopy, 4)
+        _menuRtfPaste.Text = LangText.GetString("Pad_mnuRTFPaste")
+        _enhancedMenu.SetImageIndex(_menuRtfPaste, 5)
+        _menuRtfDelete.Text = LangText.GetString("Pad_mnuRTFDelete")
+        _menuRtfSeparatorTwo.Text = "-"
+        _menuRtfFont.Text = LangText.GetString("Pad_mnuRTFFont")
+        _enhancedMenu.SetImageIndex(_menuRtfFont, 11)
+        _menuRtfBullets.Text = LangText.GetString("Pad_mnuRTFBullets")
+        _enhancedMenu.SetImageIndex(_menuRtfBullets, 21)
+        _menuRtfImportRtf.Text = LangText.GetString("Pad_mnuRTFImportRTF")
+        _menuRtfInsertGraphics.Text = LangText.GetString("Pad_mnuRTFInsertGrpahics")
+        _enhancedMenu.SetImageIndex(_menuRtfInsertGraphics, 20)
+        _menuRtfSelectAll.Text = LangText.GetString("Pad_mnuRTFSelectAll")
 
         'tree view contect
         AddItemMenu.Text = LangText.GetString("Pad_mnuItemAdd")
-        HelpMenu.Text = LangText.GetString("Pad_mnuItemTemplate")
-        ClickMenuItem01.Text = LangText.GetString("Pad_mnuItemRename")
-        ClickMenuItem11.Text = LangText.GetString("Pad_mnuItemDelete")
-        ClickMenuItem37.Text = LangText.GetString("Pad_mnuItemDeleteBranches")
-        AlignLeftMenuItem.Text = LangText.GetString("Pad_mnuItemMoveToRoot")
-        GoToLineMenuItem.Text = LangText.GetString("Pad_TlbrExtraTipMoveBranchUp")
-        ToolbarMenu.SetImageIndex(GoToLineMenuItem, 22)
-        ReplaceMenuItem.Text = LangText.GetString("Pad_TlbrExtraTipMoveBranchDown")
-        ToolbarMenu.SetImageIndex(ReplaceMenuItem, 23)
-        InsertDateMenuItem.Text = LangText.GetString("Pad_TlbrExtraTipMoveBranchTop")
-        ToolbarMenu.SetImageIndex(InsertDateMenuItem, 24)
-        DocumentStatsMenuItem.Text = LangText.GetString("Pad_TlbrExtraTipMoveBranchBottom")
-        ToolbarMenu.SetImageIndex(DocumentStatsMenuItem, 25)
-        PlainMenuItem14.Text = "-"
-        PrintMenuItem.Text = LangText.GetString("Pad_mnuItemAddBookmark")
-        ExportMenuItem.Text = LangText.GetString("Pad_mnuItemSetAsStartup")
-        ViewSeparatorMenuItem.Text = "-"
-        ClickMenuItem33.Text = LangText.GetString("Pad_mnuItemProperties")
-        ToolbarMenu.SetImageIndex(ClickMenuItem33, 14)
+        _menuItemTemplate.Text = LangText.GetString("Pad_mnuItemTemplate")
+        _menuItemRename.Text = LangText.GetString("Pad_mnuItemRename")
+        _menuItemDelete.Text = LangText.GetString("Pad_mnuItemDelete")
+        _menuItemDeleteBranches.Text = LangText.GetString("Pad_mnuItemDeleteBranches")
+        _menuItemMoveToRoot.Text = LangText.GetString("Pad_mnuItemMoveToRoot")
+        _menuItemMoveBranchUp.Text = LangText.GetString("Pad_TlbrExtraTipMoveBranchUp")
+        _enhancedMenu.SetImageIndex(_menuItemMoveBranchUp, 22)
+        _menuItemMoveBranchDown.Text = LangText.GetString("Pad_TlbrExtraTipMoveBranchDown")
+        _enhancedMenu.SetImageIndex(_menuItemMoveBranchDown, 23)
+        MoveBranchTopItem.Text = LangText.GetString("Pad_TlbrExtraTipMoveBranchTop")
+        _enhancedMenu.SetImageIndex(MoveBranchTopItem, 24)
+        MoveBranchBottomItem.Text = LangText.GetString("Pad_TlbrExtraTipMoveBranchBottom")
+        _enhancedMenu.SetImageIndex(MoveBranchBottomItem, 25)
+        _menuItemSeparator.Text = "-"
+        _menuItemAddBookmark.Text = LangText.GetString("Pad_mnuItemAddBookmark")
+        _menuItemSetAsStartup.Text = LangText.GetString("Pad_mnuItemSetAsStartup")
+        _menuItemSeparatorThree.Text = "-"
+        _menuItemProperties.Text = LangText.GetString("Pad_mnuItemProperties")
+        _enhancedMenu.SetImageIndex(_menuItemProperties, 14)
 
         'Main menus
         'file menue
-        PopupMenuItem01.Text = LangText.GetString("Pad_mnuFile")
-        ClickMenuItem19.Text = LangText.GetString("Pad_mnuFileNewRoot")
-        ToolbarMenu.SetImageIndex(ClickMenuItem19, 1)
-        ClickMenuItem27.Text = LangText.GetString("Pad_mnuFileNewBranch")
-        ToolbarMenu.SetImageIndex(ClickMenuItem27, 2)
-        PlainMenuItem07.Text = "-"
-        CutSeparator.Text = LangText.GetString("Pad_mnuFileImport")
-        SaveMenuItem.Text = StandTextResources.GetString("StandText_RTFCaption")
+        _menuFile.Text = LangText.GetString("Pad_mnuFile")
+        _menuFileNewRoot.Text = LangText.GetString("Pad_mnuFileNewRoot")
+        _enhancedMenu.SetImageIndex(_menuFileNewRoot, 1)
+        _menuFileNewBranch.Text = LangText.GetString("Pad_mnuFileNewBranch")
+        _enhancedMenu.SetImageIndex(_menuFileNewBranch, 2)
+        _menuFileSeparatorTwo.Text = "-"
+        _menuFileImport.Text = LangText.GetString("Pad_mnuFileImport")
+        _menuFileImportRtf.Text = StandTextResources.GetString("StandText_RTFCaption")
         FileImportTxt.Text = StandTextResources.GetString("StandText_TXTCaption")
-        PasteMenuItem.Text = LangText.GetString("Pad_mnuFileImportWizard")
-        CopySeparator.Text = LangText.GetString("Pad_mnuFileExport")
-        DeleteMenuItem.Text = LangText.GetString("Pad_mnuFileExportTempData")
+        _menuFileImportWizard.Text = LangText.GetString("Pad_mnuFileImportWizard")
+        _menuFileExport.Text = LangText.GetString("Pad_mnuFileExport")
+        _menuFileExportTempData.Text = LangText.GetString("Pad_mnuFileExportTempData")
         ' Ampersands are stripped first, then "*.txt" becomes "*.x&ml", so "m" is the access key.
         ' "Export &Temp Data (*.txt)" becomes "Export Temp Data (*.x&ml)". If a translation lacks
         ' "*.txt", only the ampersands are removed.
@@ -92,69 +92,69 @@ Partial Friend Class PadForm
         ' The leading space in " (*.txt)" must match the resource text exactly, or the RTF label
         ' is not added.
         FileExportTempRtfData.Text = LangText.GetString("Pad_mnuFileExportTempData").Replace("&", "").Replace(" (*.txt)", " / RTF (*.x&ml)")
-        PreferencesMenuItem.Text = StandTextResources.GetString("StandText_RTFCaption")
+        _menuFileExportRtf.Text = StandTextResources.GetString("StandText_RTFCaption")
         FileExportTxt.Text = StandTextResources.GetString("StandText_TXTCaption")
-        SelectAllMenuItem.Text = LangText.GetString("Pad_mnuFileExportWizard")
-        EditSeparatorMenuItem.Text = "-"
-        ClickMenuItem38.Text = LangText.GetString("Pad_mnuFilePageSetup")
-        ClickMenuItem29.Text = LangText.GetString("Pad_mnuFilePrint")
-        ToolbarMenu.SetImageIndex(ClickMenuItem29, 0)
-        ClickMenuItem02.Text = LangText.GetString("Pad_mnuFileSelectivePrint")
-        PlainMenuItem01.Text = "-"
-        ClickMenuItem03.Text = LangText.GetString("Pad_mnuFileExit")
+        _menuFileExportWizard.Text = LangText.GetString("Pad_mnuFileExportWizard")
+        _menuFileSeparatorThree.Text = "-"
+        _menuFilePageSetup.Text = LangText.GetString("Pad_mnuFilePageSetup")
+        _menuFilePrint.Text = LangText.GetString("Pad_mnuFilePrint")
+        _enhancedMenu.SetImageIndex(_menuFilePrint, 0)
+        _menuFileSelectivePrint.Text = LangText.GetString("Pad_mnuFileSelectivePrint")
+        _menuFileSeparator.Text = "-"
+        _menuFileExit.Text = LangText.GetString("Pad_mnuFileExit")
 
         'Edit
-        SelectMenuItem01.Text = LangText.GetString("Pad_mnuEdit")
-        ClickMenuItem10.Text = LangText.GetString("Pad_mnuEditUndo")
-        ToolbarMenu.SetImageIndex(ClickMenuItem10, 6)
-        ClickMenuItem09.Text = LangText.GetString("Pad_mnuEditRedo")
-        ToolbarMenu.SetImageIndex(ClickMenuItem09, 7)
-        PlainMenuItem04.Text = "-"
-        ClickMenuItem04.Text = LangText.GetString("Pad_mnuEditCut")
-        ToolbarMenu.SetImageIndex(ClickMenuItem04, 3)
-        ClickMenuItem05.Text = LangText.GetString("Pad_mnuEditCopy")
-        ToolbarMenu.SetImageIndex(ClickMenuItem05, 4)
-        ClickMenuItem06.Text = LangText.GetString("Pad_mnuEditPaste")
-        ToolbarMenu.SetImageIndex(ClickMenuItem06, 5)
-        PlainMenuItem03.Text = "-"
-        ClickMenuItem08.Text = LangText.GetString("Pad_mnuEditSelectAll")
-        PlainMenuItem17.Text = "-"
-        ClickMenuItem42.Text = LangText.GetString("Pad_mnuEditFindReplace")
-        FontMenuItem.Text = LangText.GetString("Pad_mnuEditFindTopic")
-        RedoMenuItem.Text = LangText.GetString("Pad_mnuEditFindTemplateTopic")
+        _menuEdit.Text = LangText.GetString("Pad_mnuEdit")
+        _menuEditUndo.Text = LangText.GetString("Pad_mnuEditUndo")
+        _enhancedMenu.SetImageIndex(_menuEditUndo, 6)
+        _menuEditRedo.Text = LangText.GetString("Pad_mnuEditRedo")
+        _enhancedMenu.SetImageIndex(_menuEditRedo, 7)
+        _menuEditSeparatorTwo.Text = "-"
+        _menuEditCut.Text = LangText.GetString("Pad_mnuEditCut")
+        _enhancedMenu.SetImageIndex(_menuEditCut, 3)
+        _menuEditCopy.Text = LangText.GetString("Pad_mnuEditCopy")
+        _enhancedMenu.SetImageIndex(_menuEditCopy, 4)
+        _menuEditPaste.Text = LangText.GetString("Pad_mnuEditPaste")
+        _enhancedMenu.SetImageIndex(_menuEditPaste, 5)
+        _menuEditSeparator.Text = "-"
+        _menuEditSelectAll.Text = LangText.GetString("Pad_mnuEditSelectAll")
+        _menuEditSeparatorThree.Text = "-"
+        _menuEditFindReplace.Text = LangText.GetString("Pad_mnuEditFindReplace")
+        _menuEditFindTopic.Text = LangText.GetString("Pad_mnuEditFindTopic")
+        _menuEditFindTemplateTopic.Text = LangText.GetString("Pad_mnuEditFindTemplateTopic")
         ' The control names do not follow the captions. The resource key alone decides what each
         ' item shows.
-        StrikethroughMenuItem.Text = LangText.GetString("Pad_mnuRTFDelete")
+        _menuEditDelete.Text = LangText.GetString("Pad_mnuRTFDelete")
 
         'View Menu
-        TemplatesMenu.Text = LangText.GetString("Pad_mnuView")
-        TemplatesSeparator.Text = LangText.GetString("Pad_mnuViewToolbars")
-        InsertImageMenuItem.Text = LangText.GetString("Pad_mnuViewToolbar1")
-        InsertTableMenuItem.Text = LangText.GetString("Pad_mnuViewToolbar2")
-        InsertLinkMenuItem.Text = LangText.GetString("Pad_mnuViewToolbar3")
-        InsertHorizontalRuleMenuItem.Text = LangText.GetString("Pad_mnuViewToolbar4")
-        SpellCheckMenuItem.Text = LangText.GetString("mnuViewToolbarReset")
-        CloseMenuItem.Text = LangText.GetString("Pad_mnuViewWordWrap")
-        ToolbarMenu.SetImageIndex(CloseMenuItem, 13)
+        _menuView.Text = LangText.GetString("Pad_mnuView")
+        _menuViewToolbars.Text = LangText.GetString("Pad_mnuViewToolbars")
+        _menuViewToolbar1.Text = LangText.GetString("Pad_mnuViewToolbar1")
+        _menuViewToolbar2.Text = LangText.GetString("Pad_mnuViewToolbar2")
+        _menuViewToolbar3.Text = LangText.GetString("Pad_mnuViewToolbar3")
+        _menuViewToolbar4.Text = LangText.GetString("Pad_mnuViewToolbar4")
+        _menuViewToolbarReset.Text = LangText.GetString("mnuViewToolbarReset")
+        _menuViewWordWrap.Text = LangText.GetString("Pad_mnuViewWordWrap")
+        _enhancedMenu.SetImageIndex(_menuViewWordWrap, 13)
         ViewAlwaysOnTop.Text = LangText.GetString("Pad_mnuViewAlwaysOnTop")
 
         'Insert Menu
-        ReopenMenu.Text = LangText.GetString("Pad_mnuInsert")
+        _menuInsert.Text = LangText.GetString("Pad_mnuInsert")
         InsertDateTime.Text = LangText.GetString("Pad_mnuInsertDateTime")
         InsertSymbol.Text = LangText.GetString("Pad_mnuInsertSymbol")
         InsertBullets.Text = LangText.GetString("Pad_mnuInsertBullets")
-        ToolbarMenu.SetImageIndex(InsertBullets, 21)
+        _enhancedMenu.SetImageIndex(InsertBullets, 21)
         InsertGraphics.Text = LangText.GetString("Pad_mnuInsertGraphics")
-        ToolbarMenu.SetImageIndex(InsertGraphics, 20)
+        _enhancedMenu.SetImageIndex(InsertGraphics, 20)
         InsertLinkToFile.Text = LangText.GetString("Pad_mnuInsertLinkToFile")
         InsertHyperlink.Text = LangText.GetString("Pad_mnuInsertHyperlink")
         InsertQuickLink.Text = LangText.GetString("Pad_mnuInsertQuickLink")
 
         'Format
-        LayoutMenu.Text = LangText.GetString("Pad_mnuFormat")
+        _menuFormat.Text = LangText.GetString("Pad_mnuFormat")
         FormatFont.Text = LangText.GetString("Pad_mnuFormatFont")
         FormatBackground.Text = LangText.GetString("Pad_mnuFormatBackground")
-        ToolbarMenu.SetImageIndex(FormatBackground, 26)
+        _enhancedMenu.SetImageIndex(FormatBackground, 26)
         FormatChangeCase.Text = LangText.GetString("Pad_mnuFormatChangeCase")
         FormatChangeCaseUpper.Text = LangText.GetString("Pad_mnuFormatChangeCaseUpper")
         FormatChangeCaseLower.Text = LangText.GetString("Pad_mnuFormatChangeCaseLower")
@@ -162,77 +162,77 @@ Partial Friend Class PadForm
         FormatChangeCaseToggle.Text = LangText.GetString("Pad_mnuFormatChangeCaseToggle")
 
         'Bookmarks Menu
-        PlainMenuItem18.Text = LangText.GetString("Pad_mnuBookmarks")
+        _menuBookmarks.Text = LangText.GetString("Pad_mnuBookmarks")
 
         'Templates
-        FileMenu.Text = LangText.GetString("Pad_mnuTemplates")
-        AboutMenuItem.Text = LangText.GetString("Pad_mnuTemplatesSelect")
-        FontSizeMenuItem.Text = LangText.GetString("Pad_mnuTemplatesOrganise")
-        ReadOnlyMenuItem.Text = LangText.GetString("Pad_mnuTemplatesRapidEntry")
-        ToolbarMenu.SetImageIndex(ReadOnlyMenuItem, 15)
-        UndoMenuItem.Text = LangText.GetString("Pad_mnuTemplateToRTF")
-        ToggleSeparator.Text = LangText.GetString("Pad_mnuTemplateTextSize")
-        ZoomInMenuItem.Text = LangText.GetString("Pad_mnuTemplateTextSizeLarger")
-        ZoomOutMenuItem.Text = LangText.GetString("Pad_mnuTemplateTextSizeSmaller")
-        ToolsSeparator.Text = "-"
+        _menuTemplates.Text = LangText.GetString("Pad_mnuTemplates")
+        _menuTemplatesSelect.Text = LangText.GetString("Pad_mnuTemplatesSelect")
+        _menuTemplatesOrganise.Text = LangText.GetString("Pad_mnuTemplatesOrganise")
+        _menuTemplatesRapidEntry.Text = LangText.GetString("Pad_mnuTemplatesRapidEntry")
+        _enhancedMenu.SetImageIndex(_menuTemplatesRapidEntry, 15)
+        _menuTemplateToRtf.Text = LangText.GetString("Pad_mnuTemplateToRTF")
+        _menuTemplateTextSize.Text = LangText.GetString("Pad_mnuTemplateTextSize")
+        _menuTemplateTextSizeLarger.Text = LangText.GetString("Pad_mnuTemplateTextSizeLarger")
+        _menuTemplateTextSizeSmaller.Text = LangText.GetString("Pad_mnuTemplateTextSizeSmaller")
+        _menuTemplatesSeparator.Text = "-"
 
         'Tools menu
-        PlainMenuItem11.Text = LangText.GetString("Pad_mnuTools")
-        WordWrapMenuItem.Text = LangText.GetString("Pad_mnuToolsSpelling")
-        ToolbarMenu.SetImageIndex(WordWrapMenuItem, 12)
-        RecentFilesSeparator.Text = "-"
-        ClickMenuItem34.Text = LangText.GetString("Pad_mnuToolsRefresh")
-        ClickMenuItem40.Text = LangText.GetString("Pad_mnuToolsExpandAll")
-        ToolbarMenu.SetImageIndex(ClickMenuItem40, 27)
-        ClickMenuItem41.Text = LangText.GetString("Pad_mnuToolsCollapseAll")
-        ToolbarMenu.SetImageIndex(ClickMenuItem41, 28)
-        PlainMenuItem15.Text = "-"
-        ClickMenuItem26.Text = LangText.GetString("Pad_mnuToolsOptions")
+        _menuTools.Text = LangText.GetString("Pad_mnuTools")
+        _menuToolsSpelling.Text = LangText.GetString("Pad_mnuToolsSpelling")
+        _enhancedMenu.SetImageIndex(_menuToolsSpelling, 12)
+        _menuToolsSeparatorTwo.Text = "-"
+        _menuToolsRefresh.Text = LangText.GetString("Pad_mnuToolsRefresh")
+        _menuToolsExpandAll.Text = LangText.GetString("Pad_mnuToolsExpandAll")
+        _enhancedMenu.SetImageIndex(_menuToolsExpandAll, 27)
+        _menuToolsCollapseAll.Text = LangText.GetString("Pad_mnuToolsCollapseAll")
+        _enhancedMenu.SetImageIndex(_menuToolsCollapseAll, 28)
+        _menuToolsSeparator.Text = "-"
+        _menuToolsOptions.Text = LangText.GetString("Pad_mnuToolsOptions")
 
         'Help menu
-        PlainMenuItem02.Text = LangText.GetString("Pad_mnuHelp")
-        ImportMenuItem.Text = LangText.GetString("Pad_mnuHelpTopics")
-        ClickMenuItem20.Text = LangText.GetString("Pad_mnuHelpGettingStarted")
-        PlainMenuItem08.Text = "-"
-        ClickMenuItem21.Text = LangText.GetString("Pad_mnuHelpStartup")
-        ClickMenuItem24.Text = LangText.GetString("Pad_mnuHelpCFU")
-        ClickMenuItem23.Text = LangText.GetString("Pad_mnuHelpSupport")
-        PlainMenuItem10.Text = "-"
+        _menuHelp.Text = LangText.GetString("Pad_mnuHelp")
+        _menuHelpTopics.Text = LangText.GetString("Pad_mnuHelpTopics")
+        _menuHelpGettingStarted.Text = LangText.GetString("Pad_mnuHelpGettingStarted")
+        _menuHelpSeparatorTwo.Text = "-"
+        _menuHelpStartup.Text = LangText.GetString("Pad_mnuHelpStartup")
+        _menuHelpCheckForUpdates.Text = LangText.GetString("Pad_mnuHelpCFU")
+        _menuHelpSupport.Text = LangText.GetString("Pad_mnuHelpSupport")
+        _menuHelpSeparator.Text = "-"
         ' "[Program]" in the resource text is replaced with the program name. The same applies to
         ' the install-pack caption.
-        ClickMenuItem18.Text = LangText.GetString("Pad_mnuHelpBuy").Replace("[Program]", Base.gProgName)
-        ClickMenuItem25.Text = LangText.GetString("Pad_mnuHelpTipDay")
-        LineNumbersMenuItem.Text = LangText.GetString("Pad_mnuHelpSubscribe")
-        StatusBarMenuItem.Text = LangText.GetString("Pad_mnuHelpEnterCode")
-        PlainMenuItem09.Text = "-"
-        ClickMenuItem22.Text = LangText.GetString("Pad_mnuHelpLicense")
-        ClickMenuItem07.Text = LangText.GetString("Pad_mnuHelpAbout")
+        _menuHelpBuy.Text = LangText.GetString("Pad_mnuHelpBuy").Replace("[Program]", Base.gProgName)
+        _menuHelpTipOfDay.Text = LangText.GetString("Pad_mnuHelpTipDay")
+        _menuHelpSubscribe.Text = LangText.GetString("Pad_mnuHelpSubscribe")
+        _menuHelpEnterCode.Text = LangText.GetString("Pad_mnuHelpEnterCode")
+        _menuHelpSeparatorThree.Text = "-"
+        _menuHelpLicense.Text = LangText.GetString("Pad_mnuHelpLicense")
+        _menuHelpAbout.Text = LangText.GetString("Pad_mnuHelpAbout")
 
         'Bookmarks
-        ClickMenuItem43.Text = LangText.GetString("Pad_mnuBookmarksAdd")
-        NewPageMenuItem.Text = LangText.GetString("Pad_mnuBookmarksRemove")
-        FileSeparatorMenuItem.Text = "-"
+        _menuBookmarksAdd.Text = LangText.GetString("Pad_mnuBookmarksAdd")
+        _menuBookmarksRemove.Text = LangText.GetString("Pad_mnuBookmarksRemove")
+        _menuBookmarksSeparator.Text = "-"
 
         'New item
-        ClickMenuItem30.Text = LangText.GetString("Pad_ctmNDCopyHere")
-        ClickMenuItem31.Text = LangText.GetString("Pad_ctmNDMoveHere")
-        ClickMenuItem32.Text = LangText.GetString("Pad_ctmNDLinkHere")
-        PlainMenuItem16.Text = "-"
-        ClickMenuItem35.Text = LangText.GetString("Pad_ctmNDCopyBranchHere")
-        ClickMenuItem39.Text = LangText.GetString("Pad_ctmNDMoveBranchHere")
-        ClickMenuItem36.Text = LangText.GetString("Pad_ctmNDLinkBranchHere")
-        PlainMenuItem12.Text = "-"
-        PlainMenuItem13.Text = LangText.GetString("Pad_ctmNDCancel")
+        _menuNodeCopyHere.Text = LangText.GetString("Pad_ctmNDCopyHere")
+        _menuNodeMoveHere.Text = LangText.GetString("Pad_ctmNDMoveHere")
+        _menuNodeLinkHere.Text = LangText.GetString("Pad_ctmNDLinkHere")
+        _menuNodeSeparatorTwo.Text = "-"
+        _menuCopyBranchHere.Text = LangText.GetString("Pad_ctmNDCopyBranchHere")
+        _menuMoveBranchHere.Text = LangText.GetString("Pad_ctmNDMoveBranchHere")
+        _menuLinkBranchHere.Text = LangText.GetString("Pad_ctmNDLinkBranchHere")
+        _menuNodeSeparator.Text = "-"
+        _menuNodeCancel.Text = LangText.GetString("Pad_ctmNDCancel")
 
         'Context menus
-        TimeDateMenuItem.Text = LangText.GetString("Pad_ContextMenuHTMLView")
-        ZoomMenuItem.Text = LangText.GetString("Pad_ContextMenuHTMLPrint")
+        _menuHtmlView.Text = LangText.GetString("Pad_ContextMenuHTMLView")
+        _menuHtmlPrint.Text = LangText.GetString("Pad_ContextMenuHTMLPrint")
 
-        UnderlineMenuItem.Text = LangText.GetString("Pad_mnuHelpInstallPack").Replace("[Program]", Base.gProgName)
+        _menuHelpInstallPack.Text = LangText.GetString("Pad_mnuHelpInstallPack").Replace("[Program]", Base.gProgName)
 
     End Sub
 
-    Private Sub InstallPackClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles UnderlineMenuItem.Click
+    Private Sub InstallPackClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuHelpInstallPack.Click
 
         Dim LangText As System.Resources.ResourceManager
 
@@ -498,7 +498,7 @@ Partial Friend Class PadForm
         UpdateToolbarState()
     End Sub
 
-    Private Sub OnRefreshRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles StrikethroughMenuItem.Click
+    Private Sub OnRefreshRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuEditDelete.Click
         ' The menu item passes Nothing for both arguments, so ClearSelection must not use them.
         ClearSelection(Nothing, Nothing)
     End Sub

@@ -18,7 +18,7 @@ Imports ProbHand
 Partial Friend Class PadForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnMoveToRootClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AlignLeftMenuItem.Click
+    Private Sub OnMoveToRootClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuItemMoveToRoot.Click
         Dim intResultOfDlg As System.Windows.Forms.DialogResult = MessageBox.Show(LangText.GetString("Pad_mnuItemMoveToRoot").Replace("&", "") & ": '" & TreeView1.SelectedNode.Text & "'", "", MessageBoxButtons.YesNo)
         If intResultOfDlg <> System.Windows.Forms.DialogResult.Yes Then Exit Sub
         AddDebugComment("frmPad.mnuItemMoveToRoot_Click")
@@ -116,11 +116,11 @@ Partial Friend Class PadForm
             Dim objboxret As String
             Dim Bug_Reporting As BugReport
             ' Select Case True runs the first case that matches. The ProgressIndicator and
-            ' CaretPositionPanel cases are empty, so only EncodingPanel opens the prompt.
+            ' _systemStatusPanel cases are empty, so only _rightMostStatusPanel opens the prompt.
             Select Case True
                 Case _clockPanel Is ProgressIndicator
-                Case _clockPanel Is CaretPositionPanel
-                Case _clockPanel Is EncodingPanel
+                Case _clockPanel Is _systemStatusPanel
+                Case _clockPanel Is _rightMostStatusPanel
                     objIPBox = New AppBasic.InputBox
                     HelpLinks.AddPadDetailsToDebugLog()
                     Application.DoEvents()
@@ -140,7 +140,7 @@ Partial Friend Class PadForm
         _isHighlighted = True
     End Sub
 
-    Private Sub OnHighlightPopup(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles TrayContextMenu.Popup
+    Private Sub OnHighlightPopup(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles _contextMenuHighlight.Popup
         AddDebugComment("frmPad.ctmHighlight_Popup")
         Dim intReturnCode As System.Windows.Forms.DialogResult
         With ColorPickerDialog
@@ -153,7 +153,7 @@ Partial Friend Class PadForm
                 UpdateHighlightButton()
                 LockWindowUpdate(Me.Handle)
                 Try
-                    SelectionBackColor(NoteEditor, _highlightColor, CHARFORMATRANGE.SCF_SELECTION, Editor)
+                    SelectionBackColor(_secondaryEditor, _highlightColor, CHARFORMATRANGE.SCF_SELECTION, Editor)
                 Catch
                 End Try
                 ' This unlock sits outside the Try so the window is redrawn even when
@@ -239,14 +239,14 @@ Partial Friend Class PadForm
         Editor.Focus()
     End Sub
 
-    Private Sub OnMoveBranchDownClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles GoToLineMenuItem.Click
+    Private Sub OnMoveBranchDownClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuItemMoveBranchUp.Click
         ' Sequence moves only make sense under SEQNUM order, and a refusal here leaves the tree
         ' untouched.
         If ConfirmSortOrderChange() = False Then Exit Sub
         ChangeTopicSeqNum((TreeView1.SelectedNode.Tag), gintMoveBranchIncr, True)
     End Sub
 
-    Private Sub OnMoveBranchUpClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ReplaceMenuItem.Click
+    Private Sub OnMoveBranchUpClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuItemMoveBranchDown.Click
         If ConfirmSortOrderChange() = False Then Exit Sub
         ChangeTopicSeqNum((TreeView1.SelectedNode.Tag), gintMoveBranchIncr, False)
     End Sub
@@ -342,12 +342,12 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub OnMoveTopicToTopClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles InsertDateMenuItem.Click
+    Private Sub OnMoveTopicToTopClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MoveBranchTopItem.Click
         If ConfirmSortOrderChange() = False Then Exit Sub
         SetTopicSeqAtEnd((TreeView1.SelectedNode.Tag), True)
     End Sub
 
-    Private Sub OnMoveTopicToBottomClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DocumentStatsMenuItem.Click
+    Private Sub OnMoveTopicToBottomClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MoveBranchBottomItem.Click
         If ConfirmSortOrderChange() = False Then Exit Sub
         SetTopicSeqAtEnd((TreeView1.SelectedNode.Tag), False)
     End Sub

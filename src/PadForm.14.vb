@@ -83,7 +83,7 @@ Partial Friend Class PadForm
                             Editor.SelectionColor = .Color
                         End With
                     Case "Highlight"
-                        SelectionBackColor(NoteEditor, _highlightColor, CHARFORMATRANGE.SCF_SELECTION, Editor)
+                        SelectionBackColor(_secondaryEditor, _highlightColor, CHARFORMATRANGE.SCF_SELECTION, Editor)
                     Case "Align Left"
                         Editor.SelectionAlignment = HorizontalAlignment.Left
                         Editor.Focus()
@@ -112,7 +112,7 @@ Partial Friend Class PadForm
                         ' PerformSearch sets this to 2 once both searches return. Here cancel sets
                         ' it to 1.
                         gintThreadEnd = 1
-                        LanguageComboBox.Enabled = True
+                        _searchComboBox.Enabled = True
                     Case "Search"
                         PerformSearch()
                 End Select
@@ -123,8 +123,8 @@ Partial Friend Class PadForm
     ''' <summary>
     ''' Stops before changing any UI if the search box rejects the click.
     ''' </summary>
-    Private Sub PerformSearch() Handles FontMenuItem.Click
-        If _searchBox.ButtonClick(LanguageComboBox) = False Then Exit Sub
+    Private Sub PerformSearch() Handles _menuEditFindTopic.Click
+        If _searchBox.ButtonClick(_searchComboBox) = False Then Exit Sub
 
         ' The caption is saved here so it can be restored after the button has shown the Cancel
         ' text.
@@ -132,15 +132,15 @@ Partial Friend Class PadForm
         Me.ToolCoolbar.Bands(3).Buttons(5).Text = StandTextResources.GetString("StandText_Cancel")
         Me.ToolCoolbar.Bands(3).Buttons(5).Tag = "CancelSearch"
         ' The query box is disabled so the search text cannot change while a search runs.
-        LanguageComboBox.Enabled = False
+        _searchComboBox.Enabled = False
         Busy(Me, True)
 
         Dim oFinding As New Finding
         Dim oFindResults As New FindResults
 
         ' get Title searches and content searches
-        oFinding.TitleSearch(oFindResults.TreeView1, LanguageComboBox.Text)
-        oFinding.DetailsSearch(oFindResults.TreeView1, Me.ProgressIndicator, LanguageComboBox.Text)
+        oFinding.TitleSearch(oFindResults.TreeView1, _searchComboBox.Text)
+        oFinding.DetailsSearch(oFindResults.TreeView1, Me.ProgressIndicator, _searchComboBox.Text)
 
         gintThreadEnd = 2
 
@@ -178,7 +178,7 @@ Partial Friend Class PadForm
 
         Me.ToolCoolbar.Bands(3).Buttons(5).Text = strText
         Me.ToolCoolbar.Bands(3).Buttons(5).Tag = "Search"
-        LanguageComboBox.Enabled = True
+        _searchComboBox.Enabled = True
 
 
     End Sub
@@ -186,31 +186,31 @@ Partial Friend Class PadForm
     ''' The menu item's Checked flag is the source of truth. The band's visibility copies it, and
     ''' the same applies to bands 1 to 3 below.
     ''' </summary>
-    Private Sub ToggleBand0Visible(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertImageMenuItem.Click
-        Me.InsertImageMenuItem.Checked = Not Me.InsertImageMenuItem.Checked
-        Me.ToolCoolbar.Bands(0).Visible = Me.InsertImageMenuItem.Checked
+    Private Sub ToggleBand0Visible(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuViewToolbar1.Click
+        Me._menuViewToolbar1.Checked = Not Me._menuViewToolbar1.Checked
+        Me.ToolCoolbar.Bands(0).Visible = Me._menuViewToolbar1.Checked
         Me.ToolCoolbar.Invalidate()
     End Sub
 
-    Private Sub ToggleBand1Visible(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertTableMenuItem.Click
-        Me.InsertTableMenuItem.Checked = Not Me.InsertTableMenuItem.Checked
-        Me.ToolCoolbar.Bands(1).Visible = Me.InsertTableMenuItem.Checked
+    Private Sub ToggleBand1Visible(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuViewToolbar2.Click
+        Me._menuViewToolbar2.Checked = Not Me._menuViewToolbar2.Checked
+        Me.ToolCoolbar.Bands(1).Visible = Me._menuViewToolbar2.Checked
         Me.ToolCoolbar.Invalidate()
     End Sub
 
-    Private Sub ToggleBand2Visible(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertLinkMenuItem.Click
-        Me.InsertLinkMenuItem.Checked = Not Me.InsertLinkMenuItem.Checked
-        Me.ToolCoolbar.Bands(2).Visible = Me.InsertLinkMenuItem.Checked
+    Private Sub ToggleBand2Visible(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuViewToolbar3.Click
+        Me._menuViewToolbar3.Checked = Not Me._menuViewToolbar3.Checked
+        Me.ToolCoolbar.Bands(2).Visible = Me._menuViewToolbar3.Checked
         Me.ToolCoolbar.Invalidate()
     End Sub
 
-    Private Sub ToggleBand3Visible(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertHorizontalRuleMenuItem.Click
-        Me.InsertHorizontalRuleMenuItem.Checked = Not Me.InsertHorizontalRuleMenuItem.Checked
-        Me.ToolCoolbar.Bands(3).Visible = Me.InsertHorizontalRuleMenuItem.Checked
+    Private Sub ToggleBand3Visible(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuViewToolbar4.Click
+        Me._menuViewToolbar4.Checked = Not Me._menuViewToolbar4.Checked
+        Me.ToolCoolbar.Bands(3).Visible = Me._menuViewToolbar4.Checked
 
         Me.ToolCoolbar.Invalidate()
     End Sub
-    Private Sub ResetBandLayout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpellCheckMenuItem.Click
+    Private Sub ResetBandLayout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuViewToolbarReset.Click
         Me.ToolCoolbar.ResetBandPositions()
         Me.ToolCoolbar.Invalidate()
     End Sub
@@ -218,7 +218,7 @@ Partial Friend Class PadForm
     ''' Formatting items are enabled only when the editor is visible and the pad is in Normal
     ''' layout. The same rule is used for the Insert and View menus.
     ''' </summary>
-    Private Sub UpdateEditCommands(ByVal sender As Object, ByVal e As System.EventArgs) Handles LayoutMenu.Popup
+    Private Sub UpdateEditCommands(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuFormat.Popup
         Dim bln As Boolean = True
         Dim bln1 As Boolean
         If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then bln1 = True Else bln1 = False
@@ -229,7 +229,7 @@ Partial Friend Class PadForm
         Me.FormatChangeCaseLower.Enabled = bln1
         Me.FormatChangeCaseProper.Enabled = bln1
     End Sub
-    Private Sub UpdateFormatCommands(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReopenMenu.Popup
+    Private Sub UpdateFormatCommands(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuInsert.Popup
         Dim bln As Boolean = True
         Dim bln1 As Boolean
         If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then bln1 = True Else bln1 = False
@@ -242,21 +242,21 @@ Partial Friend Class PadForm
         Me.InsertHyperlink.Enabled = bln1
         Me.InsertQuickLink.Enabled = bln1
     End Sub
-    Private Sub UpdateViewMenu(ByVal sender As Object, ByVal e As System.EventArgs) Handles TemplatesMenu.Popup
+    Private Sub UpdateViewMenu(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuView.Popup
         Dim bln As Boolean = True
-        ' CloseMenuItem carries the word-wrap check state. Its click is handled by ToggleWordWrap.
-        Me.CloseMenuItem.Checked = _documentWordWrap
+        ' _menuViewWordWrap carries the word-wrap check state. Its click is handled by ToggleWordWrap.
+        Me._menuViewWordWrap.Checked = _documentWordWrap
         Me.ViewAlwaysOnTop.Checked = Me._alwaysOnTop
 
         Dim bln1 As Boolean
         If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then bln1 = True Else bln1 = False
-        Me.CloseMenuItem.Enabled = bln1
+        Me._menuViewWordWrap.Enabled = bln1
     End Sub
     ''' <summary>
     ''' This is also called from the toolbar, which does not use the menu's enabled state, so the
     ''' same visibility and layout check is repeated here.
     ''' </summary>
-    Private Sub ToggleWordWrap(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseMenuItem.Click
+    Private Sub ToggleWordWrap(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuViewWordWrap.Click
         Dim bln As Boolean = True
         If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then
             If _documentWordWrap = bln Then _documentWordWrap = False Else _documentWordWrap = True
@@ -375,22 +375,22 @@ Partial Friend Class PadForm
     End Sub
     Private Sub ApplyUpperCase(ByVal sender As Object, ByVal e As System.EventArgs) Handles FormatChangeCaseUpper.Click
         Application.DoEvents()
-        GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.Uppercase, NoteEditor)
+        GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.Uppercase, _secondaryEditor)
     End Sub
 
     Private Sub ApplyLowerCase(ByVal sender As Object, ByVal e As System.EventArgs) Handles FormatChangeCaseLower.Click
         Application.DoEvents()
-        GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.Lowercase, NoteEditor)
+        GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.Lowercase, _secondaryEditor)
     End Sub
 
     Private Sub ApplyTitleCase(ByVal sender As Object, ByVal e As System.EventArgs) Handles FormatChangeCaseProper.Click
         Application.DoEvents()
-        GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.Capitalise, NoteEditor)
+        GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.Capitalise, _secondaryEditor)
     End Sub
 
     Private Sub ApplySentenceCase(ByVal sender As Object, ByVal e As System.EventArgs) Handles FormatChangeCaseToggle.Click
         Application.DoEvents()
-        GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.SentenceCase, NoteEditor)
+        GeneralRTFUI.CaseChange(Me.Editor, GeneralRTFUI.CaseType.SentenceCase, _secondaryEditor)
     End Sub
 
     Private Sub ExportText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileExportTxt.Click
@@ -417,10 +417,10 @@ Partial Friend Class PadForm
     End Sub
 
 
-    Private Sub SearchKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles LanguageComboBox.KeyDown
+    Private Sub SearchKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _searchComboBox.KeyDown
         ' The placeholder text is cleared on the first key press so it is never searched as a
         ' query.
-        If LanguageComboBox.Text = _searchBox.DefaultText Then LanguageComboBox.Text = ""
+        If _searchComboBox.Text = _searchBox.DefaultText Then _searchComboBox.Text = ""
 
         If e.KeyCode = Keys.Enter Then PerformSearch()
     End Sub

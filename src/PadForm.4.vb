@@ -7,175 +7,175 @@ Partial Friend Class PadForm
         Me.components = New System.ComponentModel.Container
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(PadForm))
         Me.Editor = New WinOnly.ExRichTextBox
-        Me.PadContextMenu = New System.Windows.Forms.ContextMenu
-        Me.ClickMenuItem12 = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem05 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem13 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem14 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem15 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem17 = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem06 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem28 = New System.Windows.Forms.MenuItem
-        Me.ItalicMenuItem = New System.Windows.Forms.MenuItem
-        Me.FindMenuItem = New System.Windows.Forms.MenuItem
-        Me.BoldMenuItem = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem16 = New System.Windows.Forms.MenuItem
+        Me._contextMenuRtf = New System.Windows.Forms.ContextMenu
+        Me._menuRtfUndo = New System.Windows.Forms.MenuItem
+        Me._menuRtfSeparator = New System.Windows.Forms.MenuItem
+        Me._menuRtfCut = New System.Windows.Forms.MenuItem
+        Me._menuRtfCopy = New System.Windows.Forms.MenuItem
+        Me._menuRtfPaste = New System.Windows.Forms.MenuItem
+        Me._menuRtfDelete = New System.Windows.Forms.MenuItem
+        Me._menuRtfSeparatorTwo = New System.Windows.Forms.MenuItem
+        Me._menuRtfFont = New System.Windows.Forms.MenuItem
+        Me._menuRtfBullets = New System.Windows.Forms.MenuItem
+        Me._menuRtfImportRtf = New System.Windows.Forms.MenuItem
+        Me._menuRtfInsertGraphics = New System.Windows.Forms.MenuItem
+        Me._menuRtfSelectAll = New System.Windows.Forms.MenuItem
         Me.TreeView1 = New System.Windows.Forms.TreeView
         Me.AddGroupContextMenu = New System.Windows.Forms.ContextMenu
         Me.AddItemMenu = New System.Windows.Forms.MenuItem
-        Me.HelpMenu = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem01 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem11 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem37 = New System.Windows.Forms.MenuItem
-        Me.AlignLeftMenuItem = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem14 = New System.Windows.Forms.MenuItem
-        Me.InsertDateMenuItem = New System.Windows.Forms.MenuItem
-        Me.GoToLineMenuItem = New System.Windows.Forms.MenuItem
-        Me.ReplaceMenuItem = New System.Windows.Forms.MenuItem
-        Me.DocumentStatsMenuItem = New System.Windows.Forms.MenuItem
-        Me.HeaderSeparator = New System.Windows.Forms.MenuItem
-        Me.PrintMenuItem = New System.Windows.Forms.MenuItem
-        Me.ExportMenuItem = New System.Windows.Forms.MenuItem
-        Me.ViewSeparatorMenuItem = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem33 = New System.Windows.Forms.MenuItem
+        Me._menuItemTemplate = New System.Windows.Forms.MenuItem
+        Me._menuItemRename = New System.Windows.Forms.MenuItem
+        Me._menuItemDelete = New System.Windows.Forms.MenuItem
+        Me._menuItemDeleteBranches = New System.Windows.Forms.MenuItem
+        Me._menuItemMoveToRoot = New System.Windows.Forms.MenuItem
+        Me._menuItemSeparator = New System.Windows.Forms.MenuItem
+        Me.MoveBranchTopItem = New System.Windows.Forms.MenuItem
+        Me._menuItemMoveBranchUp = New System.Windows.Forms.MenuItem
+        Me._menuItemMoveBranchDown = New System.Windows.Forms.MenuItem
+        Me.MoveBranchBottomItem = New System.Windows.Forms.MenuItem
+        Me._menuItemSeparatorTwo = New System.Windows.Forms.MenuItem
+        Me._menuItemAddBookmark = New System.Windows.Forms.MenuItem
+        Me._menuItemSetAsStartup = New System.Windows.Forms.MenuItem
+        Me._menuItemSeparatorThree = New System.Windows.Forms.MenuItem
+        Me._menuItemProperties = New System.Windows.Forms.MenuItem
         Me.FontChooser = New System.Windows.Forms.FontDialog
         Me.MenuBar = New System.Windows.Forms.MainMenu
-        Me.PopupMenuItem01 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem19 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem27 = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem07 = New System.Windows.Forms.MenuItem
-        Me.CutSeparator = New System.Windows.Forms.MenuItem
-        Me.SaveMenuItem = New System.Windows.Forms.MenuItem
+        Me._menuFile = New System.Windows.Forms.MenuItem
+        Me._menuFileNewRoot = New System.Windows.Forms.MenuItem
+        Me._menuFileNewBranch = New System.Windows.Forms.MenuItem
+        Me._menuFileSeparatorTwo = New System.Windows.Forms.MenuItem
+        Me._menuFileImport = New System.Windows.Forms.MenuItem
+        Me._menuFileImportRtf = New System.Windows.Forms.MenuItem
         Me.FileImportTxt = New System.Windows.Forms.MenuItem
-        Me.PasteMenuItem = New System.Windows.Forms.MenuItem
-        Me.CopySeparator = New System.Windows.Forms.MenuItem
+        Me._menuFileImportWizard = New System.Windows.Forms.MenuItem
+        Me._menuFileExport = New System.Windows.Forms.MenuItem
         Me.FileExportTempRtfData = New System.Windows.Forms.MenuItem
-        Me.DeleteMenuItem = New System.Windows.Forms.MenuItem
+        Me._menuFileExportTempData = New System.Windows.Forms.MenuItem
         Me.FileExportTempDataXml = New System.Windows.Forms.MenuItem
-        Me.PreferencesMenuItem = New System.Windows.Forms.MenuItem
+        Me._menuFileExportRtf = New System.Windows.Forms.MenuItem
         Me.FileExportTxt = New System.Windows.Forms.MenuItem
-        Me.SelectAllMenuItem = New System.Windows.Forms.MenuItem
-        Me.EditSeparatorMenuItem = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem38 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem29 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem02 = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem01 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem03 = New System.Windows.Forms.MenuItem
-        Me.SelectMenuItem01 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem10 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem09 = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem04 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem04 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem05 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem06 = New System.Windows.Forms.MenuItem
-        Me.StrikethroughMenuItem = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem03 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem08 = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem17 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem42 = New System.Windows.Forms.MenuItem
-        Me.FontMenuItem = New System.Windows.Forms.MenuItem
-        Me.RedoMenuItem = New System.Windows.Forms.MenuItem
-        Me.TemplatesMenu = New System.Windows.Forms.MenuItem
-        Me.TemplatesSeparator = New System.Windows.Forms.MenuItem
-        Me.InsertImageMenuItem = New System.Windows.Forms.MenuItem
-        Me.InsertTableMenuItem = New System.Windows.Forms.MenuItem
-        Me.InsertLinkMenuItem = New System.Windows.Forms.MenuItem
-        Me.InsertHorizontalRuleMenuItem = New System.Windows.Forms.MenuItem
-        Me.SpellCheckSeparator = New System.Windows.Forms.MenuItem
-        Me.SpellCheckMenuItem = New System.Windows.Forms.MenuItem
-        Me.LayoutSeparator = New System.Windows.Forms.MenuItem
-        Me.CloseMenuItem = New System.Windows.Forms.MenuItem
-        Me.ViewExtra = New System.Windows.Forms.MenuItem
+        Me._menuFileExportWizard = New System.Windows.Forms.MenuItem
+        Me._menuFileSeparatorThree = New System.Windows.Forms.MenuItem
+        Me._menuFilePageSetup = New System.Windows.Forms.MenuItem
+        Me._menuFilePrint = New System.Windows.Forms.MenuItem
+        Me._menuFileSelectivePrint = New System.Windows.Forms.MenuItem
+        Me._menuFileSeparator = New System.Windows.Forms.MenuItem
+        Me._menuFileExit = New System.Windows.Forms.MenuItem
+        Me._menuEdit = New System.Windows.Forms.MenuItem
+        Me._menuEditUndo = New System.Windows.Forms.MenuItem
+        Me._menuEditRedo = New System.Windows.Forms.MenuItem
+        Me._menuEditSeparatorTwo = New System.Windows.Forms.MenuItem
+        Me._menuEditCut = New System.Windows.Forms.MenuItem
+        Me._menuEditCopy = New System.Windows.Forms.MenuItem
+        Me._menuEditPaste = New System.Windows.Forms.MenuItem
+        Me._menuEditDelete = New System.Windows.Forms.MenuItem
+        Me._menuEditSeparator = New System.Windows.Forms.MenuItem
+        Me._menuEditSelectAll = New System.Windows.Forms.MenuItem
+        Me._menuEditSeparatorThree = New System.Windows.Forms.MenuItem
+        Me._menuEditFindReplace = New System.Windows.Forms.MenuItem
+        Me._menuEditFindTopic = New System.Windows.Forms.MenuItem
+        Me._menuEditFindTemplateTopic = New System.Windows.Forms.MenuItem
+        Me._menuView = New System.Windows.Forms.MenuItem
+        Me._menuViewToolbars = New System.Windows.Forms.MenuItem
+        Me._menuViewToolbar1 = New System.Windows.Forms.MenuItem
+        Me._menuViewToolbar2 = New System.Windows.Forms.MenuItem
+        Me._menuViewToolbar3 = New System.Windows.Forms.MenuItem
+        Me._menuViewToolbar4 = New System.Windows.Forms.MenuItem
+        Me._menuViewToolbarsSeparator = New System.Windows.Forms.MenuItem
+        Me._menuViewToolbarReset = New System.Windows.Forms.MenuItem
+        Me._menuViewSeparator = New System.Windows.Forms.MenuItem
+        Me._menuViewWordWrap = New System.Windows.Forms.MenuItem
+        Me._menuViewSeparatorTwo = New System.Windows.Forms.MenuItem
         Me.ViewAlwaysOnTop = New System.Windows.Forms.MenuItem
-        Me.ReopenMenu = New System.Windows.Forms.MenuItem
+        Me._menuInsert = New System.Windows.Forms.MenuItem
         Me.InsertDateTime = New System.Windows.Forms.MenuItem
         Me.InsertSymbol = New System.Windows.Forms.MenuItem
         Me.InsertSeparator = New System.Windows.Forms.MenuItem
         Me.InsertBullets = New System.Windows.Forms.MenuItem
         Me.InsertGraphics = New System.Windows.Forms.MenuItem
-        Me.FormatDivider = New System.Windows.Forms.MenuItem
+        Me.InsertDivider = New System.Windows.Forms.MenuItem
         Me.InsertLinkToFile = New System.Windows.Forms.MenuItem
         Me.InsertQuickLink = New System.Windows.Forms.MenuItem
         Me.InsertHyperlink = New System.Windows.Forms.MenuItem
-        Me.LayoutMenu = New System.Windows.Forms.MenuItem
+        Me._menuFormat = New System.Windows.Forms.MenuItem
         Me.FormatFont = New System.Windows.Forms.MenuItem
-        Me.InsertDivider = New System.Windows.Forms.MenuItem
+        Me.FormatDivider = New System.Windows.Forms.MenuItem
         Me.FormatChangeCase = New System.Windows.Forms.MenuItem
         Me.FormatChangeCaseUpper = New System.Windows.Forms.MenuItem
         Me.FormatChangeCaseLower = New System.Windows.Forms.MenuItem
         Me.FormatChangeCaseProper = New System.Windows.Forms.MenuItem
         Me.FormatChangeCaseToggle = New System.Windows.Forms.MenuItem
         Me.FormatBackground = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem18 = New System.Windows.Forms.MenuItem
-        Me.FileMenu = New System.Windows.Forms.MenuItem
-        Me.AboutMenuItem = New System.Windows.Forms.MenuItem
-        Me.FontSizeMenuItem = New System.Windows.Forms.MenuItem
-        Me.ReadOnlyMenuItem = New System.Windows.Forms.MenuItem
-        Me.UndoMenuItem = New System.Windows.Forms.MenuItem
-        Me.ToggleSeparator = New System.Windows.Forms.MenuItem
-        Me.ZoomInMenuItem = New System.Windows.Forms.MenuItem
-        Me.ZoomOutMenuItem = New System.Windows.Forms.MenuItem
-        Me.ToolsSeparator = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem11 = New System.Windows.Forms.MenuItem
-        Me.WordWrapMenuItem = New System.Windows.Forms.MenuItem
-        Me.RecentFilesSeparator = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem34 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem40 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem41 = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem15 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem26 = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem02 = New System.Windows.Forms.MenuItem
-        Me.ImportMenuItem = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem20 = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem08 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem21 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem24 = New System.Windows.Forms.MenuItem
-        Me.UnderlineMenuItem = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem23 = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem10 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem18 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem25 = New System.Windows.Forms.MenuItem
-        Me.LineNumbersMenuItem = New System.Windows.Forms.MenuItem
-        Me.StatusBarMenuItem = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem09 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem22 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem07 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem43 = New System.Windows.Forms.MenuItem
-        Me.NewPageMenuItem = New System.Windows.Forms.MenuItem
-        Me.FileSeparatorMenuItem = New System.Windows.Forms.MenuItem
-        Me.PrintSetupDialog = New System.Windows.Forms.PrintDialog
+        Me._menuBookmarks = New System.Windows.Forms.MenuItem
+        Me._menuTemplates = New System.Windows.Forms.MenuItem
+        Me._menuTemplatesSelect = New System.Windows.Forms.MenuItem
+        Me._menuTemplatesOrganise = New System.Windows.Forms.MenuItem
+        Me._menuTemplatesRapidEntry = New System.Windows.Forms.MenuItem
+        Me._menuTemplateToRtf = New System.Windows.Forms.MenuItem
+        Me._menuTemplateTextSize = New System.Windows.Forms.MenuItem
+        Me._menuTemplateTextSizeLarger = New System.Windows.Forms.MenuItem
+        Me._menuTemplateTextSizeSmaller = New System.Windows.Forms.MenuItem
+        Me._menuTemplatesSeparator = New System.Windows.Forms.MenuItem
+        Me._menuTools = New System.Windows.Forms.MenuItem
+        Me._menuToolsSpelling = New System.Windows.Forms.MenuItem
+        Me._menuToolsSeparatorTwo = New System.Windows.Forms.MenuItem
+        Me._menuToolsRefresh = New System.Windows.Forms.MenuItem
+        Me._menuToolsExpandAll = New System.Windows.Forms.MenuItem
+        Me._menuToolsCollapseAll = New System.Windows.Forms.MenuItem
+        Me._menuToolsSeparator = New System.Windows.Forms.MenuItem
+        Me._menuToolsOptions = New System.Windows.Forms.MenuItem
+        Me._menuHelp = New System.Windows.Forms.MenuItem
+        Me._menuHelpTopics = New System.Windows.Forms.MenuItem
+        Me._menuHelpGettingStarted = New System.Windows.Forms.MenuItem
+        Me._menuHelpSeparatorTwo = New System.Windows.Forms.MenuItem
+        Me._menuHelpStartup = New System.Windows.Forms.MenuItem
+        Me._menuHelpCheckForUpdates = New System.Windows.Forms.MenuItem
+        Me._menuHelpInstallPack = New System.Windows.Forms.MenuItem
+        Me._menuHelpSupport = New System.Windows.Forms.MenuItem
+        Me._menuHelpSeparator = New System.Windows.Forms.MenuItem
+        Me._menuHelpBuy = New System.Windows.Forms.MenuItem
+        Me._menuHelpTipOfDay = New System.Windows.Forms.MenuItem
+        Me._menuHelpSubscribe = New System.Windows.Forms.MenuItem
+        Me._menuHelpEnterCode = New System.Windows.Forms.MenuItem
+        Me._menuHelpSeparatorThree = New System.Windows.Forms.MenuItem
+        Me._menuHelpLicense = New System.Windows.Forms.MenuItem
+        Me._menuHelpAbout = New System.Windows.Forms.MenuItem
+        Me._menuBookmarksAdd = New System.Windows.Forms.MenuItem
+        Me._menuBookmarksRemove = New System.Windows.Forms.MenuItem
+        Me._menuBookmarksSeparator = New System.Windows.Forms.MenuItem
+        Me._printDialog = New System.Windows.Forms.PrintDialog
         Me.PaneSplitter = New System.Windows.Forms.Splitter
-        Me.AutoSaveTimer = New System.Windows.Forms.Timer(Me.components)
+        Me._timer = New System.Windows.Forms.Timer(Me.components)
         Me.HintToolTip = New System.Windows.Forms.ToolTip(Me.components)
-        Me.NoteEditor = New WinOnly.ExRichTextBox
+        Me._secondaryEditor = New WinOnly.ExRichTextBox
         Me.StatusBarControl = New AppBasic.ProgressStatusBar
-        Me.CaretPositionPanel = New System.Windows.Forms.StatusBarPanel
+        Me._systemStatusPanel = New System.Windows.Forms.StatusBarPanel
         Me.BrowserHost = New WinOnly.WebOCHostCtrl
-        Me.EditorTextBox = New System.Windows.Forms.TextBox
+        Me._fieldLineTextBox = New System.Windows.Forms.TextBox
         Me.FontFamilyComboBox = New System.Windows.Forms.ComboBox
         Me.FontSizeComboBox = New System.Windows.Forms.ComboBox
         Me.ToolCoolbar = New AppBasic.Coolbar
-        Me.LanguageComboBox = New System.Windows.Forms.ComboBox
-        Me.PopupContextMenu = New System.Windows.Forms.ContextMenu
-        Me.ClickMenuItem30 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem31 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem32 = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem16 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem35 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem39 = New System.Windows.Forms.MenuItem
-        Me.ClickMenuItem36 = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem12 = New System.Windows.Forms.MenuItem
-        Me.PlainMenuItem13 = New System.Windows.Forms.MenuItem
+        Me._searchComboBox = New System.Windows.Forms.ComboBox
+        Me._contextMenuNodeDrag = New System.Windows.Forms.ContextMenu
+        Me._menuNodeCopyHere = New System.Windows.Forms.MenuItem
+        Me._menuNodeMoveHere = New System.Windows.Forms.MenuItem
+        Me._menuNodeLinkHere = New System.Windows.Forms.MenuItem
+        Me._menuNodeSeparatorTwo = New System.Windows.Forms.MenuItem
+        Me._menuCopyBranchHere = New System.Windows.Forms.MenuItem
+        Me._menuMoveBranchHere = New System.Windows.Forms.MenuItem
+        Me._menuLinkBranchHere = New System.Windows.Forms.MenuItem
+        Me._menuNodeSeparator = New System.Windows.Forms.MenuItem
+        Me._menuNodeCancel = New System.Windows.Forms.MenuItem
         Me.FileOpenDialog = New System.Windows.Forms.OpenFileDialog
-        Me.BoldToolButton = New System.Windows.Forms.ToolBarButton
-        Me.ItalicToolButton = New System.Windows.Forms.ToolBarButton
-        Me.EditContextMenu = New System.Windows.Forms.ContextMenu
-        Me.TimeDateMenuItem = New System.Windows.Forms.MenuItem
-        Me.ZoomMenuItem = New System.Windows.Forms.MenuItem
+        Me._toolBarNewBranch = New System.Windows.Forms.ToolBarButton
+        Me._toolBarRedo = New System.Windows.Forms.ToolBarButton
+        Me._contextMenuHtml = New System.Windows.Forms.ContextMenu
+        Me._menuHtmlView = New System.Windows.Forms.MenuItem
+        Me._menuHtmlPrint = New System.Windows.Forms.MenuItem
         Me.ColorPickerDialog = New System.Windows.Forms.ColorDialog
-        Me.TrayContextMenu = New System.Windows.Forms.ContextMenu
-        Me.ToolbarMenu = New WinOnly.EnhancedMenu(Me.components)
-        CType(Me.CaretPositionPanel, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me._contextMenuHighlight = New System.Windows.Forms.ContextMenu
+        Me._enhancedMenu = New WinOnly.EnhancedMenu(Me.components)
+        CType(Me._systemStatusPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'Editor
@@ -189,7 +189,7 @@ Partial Friend Class PadForm
         Me.Editor.AutoWordSelection = True
         Me.Editor.BackgroundImage = CType(resources.GetObject("RichTextBox1.BackgroundImage"), System.Drawing.Image)
         Me.Editor.BulletIndent = CType(resources.GetObject("RichTextBox1.BulletIndent"), Integer)
-        Me.Editor.ContextMenu = Me.PadContextMenu
+        Me.Editor.ContextMenu = Me._contextMenuRtf
         Me.Editor.Dock = CType(resources.GetObject("RichTextBox1.Dock"), System.Windows.Forms.DockStyle)
         Me.Editor.Enabled = CType(resources.GetObject("RichTextBox1.Enabled"), Boolean)
         Me.Editor.Font = CType(resources.GetObject("RichTextBox1.Font"), System.Drawing.Font)
@@ -210,142 +210,142 @@ Partial Friend Class PadForm
         Me.Editor.WordWrap = CType(resources.GetObject("RichTextBox1.WordWrap"), Boolean)
         Me.Editor.ZoomFactor = CType(resources.GetObject("RichTextBox1.ZoomFactor"), Single)
         '
-        'PadContextMenu
+        '_contextMenuRtf
         '
-        Me.PadContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.ClickMenuItem12, Me.PlainMenuItem05, Me.ClickMenuItem13, Me.ClickMenuItem14, Me.ClickMenuItem15, Me.ClickMenuItem17, Me.PlainMenuItem06, Me.ClickMenuItem28, Me.ItalicMenuItem, Me.FindMenuItem, Me.BoldMenuItem, Me.ClickMenuItem16})
-        Me.PadContextMenu.RightToLeft = CType(resources.GetObject("ContextMenuRTFRightClick.RightToLeft"), System.Windows.Forms.RightToLeft)
+        Me._contextMenuRtf.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me._menuRtfUndo, Me._menuRtfSeparator, Me._menuRtfCut, Me._menuRtfCopy, Me._menuRtfPaste, Me._menuRtfDelete, Me._menuRtfSeparatorTwo, Me._menuRtfFont, Me._menuRtfBullets, Me._menuRtfImportRtf, Me._menuRtfInsertGraphics, Me._menuRtfSelectAll})
+        Me._contextMenuRtf.RightToLeft = CType(resources.GetObject("ContextMenuRTFRightClick.RightToLeft"), System.Windows.Forms.RightToLeft)
         '
-        'ClickMenuItem12
+        '_menuRtfUndo
         '
-        Me.ClickMenuItem12.Enabled = CType(resources.GetObject("mnuRTFUndo.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem12, -1)
-        Me.ClickMenuItem12.Index = 0
-        Me.ClickMenuItem12.OwnerDraw = True
-        Me.ClickMenuItem12.Shortcut = CType(resources.GetObject("mnuRTFUndo.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem12.ShowShortcut = CType(resources.GetObject("mnuRTFUndo.ShowShortcut"), Boolean)
-        Me.ClickMenuItem12.Text = resources.GetString("mnuRTFUndo.Text")
-        Me.ClickMenuItem12.Visible = CType(resources.GetObject("mnuRTFUndo.Visible"), Boolean)
+        Me._menuRtfUndo.Enabled = CType(resources.GetObject("mnuRTFUndo.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuRtfUndo, -1)
+        Me._menuRtfUndo.Index = 0
+        Me._menuRtfUndo.OwnerDraw = True
+        Me._menuRtfUndo.Shortcut = CType(resources.GetObject("mnuRTFUndo.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuRtfUndo.ShowShortcut = CType(resources.GetObject("mnuRTFUndo.ShowShortcut"), Boolean)
+        Me._menuRtfUndo.Text = resources.GetString("mnuRTFUndo.Text")
+        Me._menuRtfUndo.Visible = CType(resources.GetObject("mnuRTFUndo.Visible"), Boolean)
         '
-        'PlainMenuItem05
+        '_menuRtfSeparator
         '
-        Me.PlainMenuItem05.Enabled = CType(resources.GetObject("MenuItem2.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem05, -1)
-        Me.PlainMenuItem05.Index = 1
-        Me.PlainMenuItem05.OwnerDraw = True
-        Me.PlainMenuItem05.Shortcut = CType(resources.GetObject("MenuItem2.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem05.ShowShortcut = CType(resources.GetObject("MenuItem2.ShowShortcut"), Boolean)
-        Me.PlainMenuItem05.Text = resources.GetString("MenuItem2.Text")
-        Me.PlainMenuItem05.Visible = CType(resources.GetObject("MenuItem2.Visible"), Boolean)
+        Me._menuRtfSeparator.Enabled = CType(resources.GetObject("MenuItem2.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuRtfSeparator, -1)
+        Me._menuRtfSeparator.Index = 1
+        Me._menuRtfSeparator.OwnerDraw = True
+        Me._menuRtfSeparator.Shortcut = CType(resources.GetObject("MenuItem2.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuRtfSeparator.ShowShortcut = CType(resources.GetObject("MenuItem2.ShowShortcut"), Boolean)
+        Me._menuRtfSeparator.Text = resources.GetString("MenuItem2.Text")
+        Me._menuRtfSeparator.Visible = CType(resources.GetObject("MenuItem2.Visible"), Boolean)
         '
-        'ClickMenuItem13
+        '_menuRtfCut
         '
-        Me.ClickMenuItem13.Enabled = CType(resources.GetObject("mnuRTFCut.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem13, -1)
-        Me.ClickMenuItem13.Index = 2
-        Me.ClickMenuItem13.OwnerDraw = True
-        Me.ClickMenuItem13.Shortcut = CType(resources.GetObject("mnuRTFCut.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem13.ShowShortcut = CType(resources.GetObject("mnuRTFCut.ShowShortcut"), Boolean)
-        Me.ClickMenuItem13.Text = resources.GetString("mnuRTFCut.Text")
-        Me.ClickMenuItem13.Visible = CType(resources.GetObject("mnuRTFCut.Visible"), Boolean)
+        Me._menuRtfCut.Enabled = CType(resources.GetObject("mnuRTFCut.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuRtfCut, -1)
+        Me._menuRtfCut.Index = 2
+        Me._menuRtfCut.OwnerDraw = True
+        Me._menuRtfCut.Shortcut = CType(resources.GetObject("mnuRTFCut.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuRtfCut.ShowShortcut = CType(resources.GetObject("mnuRTFCut.ShowShortcut"), Boolean)
+        Me._menuRtfCut.Text = resources.GetString("mnuRTFCut.Text")
+        Me._menuRtfCut.Visible = CType(resources.GetObject("mnuRTFCut.Visible"), Boolean)
         '
-        'ClickMenuItem14
+        '_menuRtfCopy
         '
-        Me.ClickMenuItem14.Enabled = CType(resources.GetObject("mnuRTFCopy.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem14, -1)
-        Me.ClickMenuItem14.Index = 3
-        Me.ClickMenuItem14.OwnerDraw = True
-        Me.ClickMenuItem14.Shortcut = CType(resources.GetObject("mnuRTFCopy.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem14.ShowShortcut = CType(resources.GetObject("mnuRTFCopy.ShowShortcut"), Boolean)
-        Me.ClickMenuItem14.Text = resources.GetString("mnuRTFCopy.Text")
-        Me.ClickMenuItem14.Visible = CType(resources.GetObject("mnuRTFCopy.Visible"), Boolean)
+        Me._menuRtfCopy.Enabled = CType(resources.GetObject("mnuRTFCopy.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuRtfCopy, -1)
+        Me._menuRtfCopy.Index = 3
+        Me._menuRtfCopy.OwnerDraw = True
+        Me._menuRtfCopy.Shortcut = CType(resources.GetObject("mnuRTFCopy.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuRtfCopy.ShowShortcut = CType(resources.GetObject("mnuRTFCopy.ShowShortcut"), Boolean)
+        Me._menuRtfCopy.Text = resources.GetString("mnuRTFCopy.Text")
+        Me._menuRtfCopy.Visible = CType(resources.GetObject("mnuRTFCopy.Visible"), Boolean)
         '
-        'ClickMenuItem15
+        '_menuRtfPaste
         '
-        Me.ClickMenuItem15.Enabled = CType(resources.GetObject("mnuRTFPaste.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem15, -1)
-        Me.ClickMenuItem15.Index = 4
-        Me.ClickMenuItem15.OwnerDraw = True
-        Me.ClickMenuItem15.Shortcut = CType(resources.GetObject("mnuRTFPaste.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem15.ShowShortcut = CType(resources.GetObject("mnuRTFPaste.ShowShortcut"), Boolean)
-        Me.ClickMenuItem15.Text = resources.GetString("mnuRTFPaste.Text")
-        Me.ClickMenuItem15.Visible = CType(resources.GetObject("mnuRTFPaste.Visible"), Boolean)
+        Me._menuRtfPaste.Enabled = CType(resources.GetObject("mnuRTFPaste.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuRtfPaste, -1)
+        Me._menuRtfPaste.Index = 4
+        Me._menuRtfPaste.OwnerDraw = True
+        Me._menuRtfPaste.Shortcut = CType(resources.GetObject("mnuRTFPaste.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuRtfPaste.ShowShortcut = CType(resources.GetObject("mnuRTFPaste.ShowShortcut"), Boolean)
+        Me._menuRtfPaste.Text = resources.GetString("mnuRTFPaste.Text")
+        Me._menuRtfPaste.Visible = CType(resources.GetObject("mnuRTFPaste.Visible"), Boolean)
         '
-        'ClickMenuItem17
+        '_menuRtfDelete
         '
-        Me.ClickMenuItem17.Enabled = CType(resources.GetObject("mnuRTFDelete.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem17, -1)
-        Me.ClickMenuItem17.Index = 5
-        Me.ClickMenuItem17.OwnerDraw = True
-        Me.ClickMenuItem17.Shortcut = CType(resources.GetObject("mnuRTFDelete.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem17.ShowShortcut = CType(resources.GetObject("mnuRTFDelete.ShowShortcut"), Boolean)
-        Me.ClickMenuItem17.Text = resources.GetString("mnuRTFDelete.Text")
-        Me.ClickMenuItem17.Visible = CType(resources.GetObject("mnuRTFDelete.Visible"), Boolean)
+        Me._menuRtfDelete.Enabled = CType(resources.GetObject("mnuRTFDelete.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuRtfDelete, -1)
+        Me._menuRtfDelete.Index = 5
+        Me._menuRtfDelete.OwnerDraw = True
+        Me._menuRtfDelete.Shortcut = CType(resources.GetObject("mnuRTFDelete.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuRtfDelete.ShowShortcut = CType(resources.GetObject("mnuRTFDelete.ShowShortcut"), Boolean)
+        Me._menuRtfDelete.Text = resources.GetString("mnuRTFDelete.Text")
+        Me._menuRtfDelete.Visible = CType(resources.GetObject("mnuRTFDelete.Visible"), Boolean)
         '
-        'PlainMenuItem06
+        '_menuRtfSeparatorTwo
         '
-        Me.PlainMenuItem06.Enabled = CType(resources.GetObject("MenuItem12.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem06, -1)
-        Me.PlainMenuItem06.Index = 6
-        Me.PlainMenuItem06.OwnerDraw = True
-        Me.PlainMenuItem06.Shortcut = CType(resources.GetObject("MenuItem12.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem06.ShowShortcut = CType(resources.GetObject("MenuItem12.ShowShortcut"), Boolean)
-        Me.PlainMenuItem06.Text = resources.GetString("MenuItem12.Text")
-        Me.PlainMenuItem06.Visible = CType(resources.GetObject("MenuItem12.Visible"), Boolean)
+        Me._menuRtfSeparatorTwo.Enabled = CType(resources.GetObject("MenuItem12.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuRtfSeparatorTwo, -1)
+        Me._menuRtfSeparatorTwo.Index = 6
+        Me._menuRtfSeparatorTwo.OwnerDraw = True
+        Me._menuRtfSeparatorTwo.Shortcut = CType(resources.GetObject("MenuItem12.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuRtfSeparatorTwo.ShowShortcut = CType(resources.GetObject("MenuItem12.ShowShortcut"), Boolean)
+        Me._menuRtfSeparatorTwo.Text = resources.GetString("MenuItem12.Text")
+        Me._menuRtfSeparatorTwo.Visible = CType(resources.GetObject("MenuItem12.Visible"), Boolean)
         '
-        'ClickMenuItem28
+        '_menuRtfFont
         '
-        Me.ClickMenuItem28.Enabled = CType(resources.GetObject("mnuRTFFont.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem28, -1)
-        Me.ClickMenuItem28.Index = 7
-        Me.ClickMenuItem28.OwnerDraw = True
-        Me.ClickMenuItem28.Shortcut = CType(resources.GetObject("mnuRTFFont.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem28.ShowShortcut = CType(resources.GetObject("mnuRTFFont.ShowShortcut"), Boolean)
-        Me.ClickMenuItem28.Text = resources.GetString("mnuRTFFont.Text")
-        Me.ClickMenuItem28.Visible = CType(resources.GetObject("mnuRTFFont.Visible"), Boolean)
+        Me._menuRtfFont.Enabled = CType(resources.GetObject("mnuRTFFont.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuRtfFont, -1)
+        Me._menuRtfFont.Index = 7
+        Me._menuRtfFont.OwnerDraw = True
+        Me._menuRtfFont.Shortcut = CType(resources.GetObject("mnuRTFFont.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuRtfFont.ShowShortcut = CType(resources.GetObject("mnuRTFFont.ShowShortcut"), Boolean)
+        Me._menuRtfFont.Text = resources.GetString("mnuRTFFont.Text")
+        Me._menuRtfFont.Visible = CType(resources.GetObject("mnuRTFFont.Visible"), Boolean)
         '
-        'ItalicMenuItem
+        '_menuRtfBullets
         '
-        Me.ItalicMenuItem.Enabled = CType(resources.GetObject("mnuRTFBullets.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ItalicMenuItem, -1)
-        Me.ItalicMenuItem.Index = 8
-        Me.ItalicMenuItem.OwnerDraw = True
-        Me.ItalicMenuItem.Shortcut = CType(resources.GetObject("mnuRTFBullets.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ItalicMenuItem.ShowShortcut = CType(resources.GetObject("mnuRTFBullets.ShowShortcut"), Boolean)
-        Me.ItalicMenuItem.Text = resources.GetString("mnuRTFBullets.Text")
-        Me.ItalicMenuItem.Visible = CType(resources.GetObject("mnuRTFBullets.Visible"), Boolean)
+        Me._menuRtfBullets.Enabled = CType(resources.GetObject("mnuRTFBullets.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuRtfBullets, -1)
+        Me._menuRtfBullets.Index = 8
+        Me._menuRtfBullets.OwnerDraw = True
+        Me._menuRtfBullets.Shortcut = CType(resources.GetObject("mnuRTFBullets.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuRtfBullets.ShowShortcut = CType(resources.GetObject("mnuRTFBullets.ShowShortcut"), Boolean)
+        Me._menuRtfBullets.Text = resources.GetString("mnuRTFBullets.Text")
+        Me._menuRtfBullets.Visible = CType(resources.GetObject("mnuRTFBullets.Visible"), Boolean)
         '
-        'FindMenuItem
+        '_menuRtfImportRtf
         '
-        Me.FindMenuItem.Enabled = CType(resources.GetObject("mnuRTFImportRTF.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FindMenuItem, -1)
-        Me.FindMenuItem.Index = 9
-        Me.FindMenuItem.OwnerDraw = True
-        Me.FindMenuItem.Shortcut = CType(resources.GetObject("mnuRTFImportRTF.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.FindMenuItem.ShowShortcut = CType(resources.GetObject("mnuRTFImportRTF.ShowShortcut"), Boolean)
-        Me.FindMenuItem.Text = resources.GetString("mnuRTFImportRTF.Text")
-        Me.FindMenuItem.Visible = CType(resources.GetObject("mnuRTFImportRTF.Visible"), Boolean)
+        Me._menuRtfImportRtf.Enabled = CType(resources.GetObject("mnuRTFImportRTF.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuRtfImportRtf, -1)
+        Me._menuRtfImportRtf.Index = 9
+        Me._menuRtfImportRtf.OwnerDraw = True
+        Me._menuRtfImportRtf.Shortcut = CType(resources.GetObject("mnuRTFImportRTF.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuRtfImportRtf.ShowShortcut = CType(resources.GetObject("mnuRTFImportRTF.ShowShortcut"), Boolean)
+        Me._menuRtfImportRtf.Text = resources.GetString("mnuRTFImportRTF.Text")
+        Me._menuRtfImportRtf.Visible = CType(resources.GetObject("mnuRTFImportRTF.Visible"), Boolean)
         '
-        'BoldMenuItem
+        '_menuRtfInsertGraphics
         '
-        Me.BoldMenuItem.Enabled = CType(resources.GetObject("mnuRTFInsertGrpahics.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.BoldMenuItem, -1)
-        Me.BoldMenuItem.Index = 10
-        Me.BoldMenuItem.OwnerDraw = True
-        Me.BoldMenuItem.Shortcut = CType(resources.GetObject("mnuRTFInsertGrpahics.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.BoldMenuItem.ShowShortcut = CType(resources.GetObject("mnuRTFInsertGrpahics.ShowShortcut"), Boolean)
-        Me.BoldMenuItem.Text = resources.GetString("mnuRTFInsertGrpahics.Text")
-        Me.BoldMenuItem.Visible = CType(resources.GetObject("mnuRTFInsertGrpahics.Visible"), Boolean)
+        Me._menuRtfInsertGraphics.Enabled = CType(resources.GetObject("mnuRTFInsertGrpahics.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuRtfInsertGraphics, -1)
+        Me._menuRtfInsertGraphics.Index = 10
+        Me._menuRtfInsertGraphics.OwnerDraw = True
+        Me._menuRtfInsertGraphics.Shortcut = CType(resources.GetObject("mnuRTFInsertGrpahics.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuRtfInsertGraphics.ShowShortcut = CType(resources.GetObject("mnuRTFInsertGrpahics.ShowShortcut"), Boolean)
+        Me._menuRtfInsertGraphics.Text = resources.GetString("mnuRTFInsertGrpahics.Text")
+        Me._menuRtfInsertGraphics.Visible = CType(resources.GetObject("mnuRTFInsertGrpahics.Visible"), Boolean)
         '
-        'ClickMenuItem16
+        '_menuRtfSelectAll
         '
-        Me.ClickMenuItem16.Enabled = CType(resources.GetObject("mnuRTFSelectAll.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem16, -1)
-        Me.ClickMenuItem16.Index = 11
-        Me.ClickMenuItem16.OwnerDraw = True
-        Me.ClickMenuItem16.Shortcut = CType(resources.GetObject("mnuRTFSelectAll.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem16.ShowShortcut = CType(resources.GetObject("mnuRTFSelectAll.ShowShortcut"), Boolean)
-        Me.ClickMenuItem16.Text = resources.GetString("mnuRTFSelectAll.Text")
-        Me.ClickMenuItem16.Visible = CType(resources.GetObject("mnuRTFSelectAll.Visible"), Boolean)
+        Me._menuRtfSelectAll.Enabled = CType(resources.GetObject("mnuRTFSelectAll.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuRtfSelectAll, -1)
+        Me._menuRtfSelectAll.Index = 11
+        Me._menuRtfSelectAll.OwnerDraw = True
+        Me._menuRtfSelectAll.Shortcut = CType(resources.GetObject("mnuRTFSelectAll.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuRtfSelectAll.ShowShortcut = CType(resources.GetObject("mnuRTFSelectAll.ShowShortcut"), Boolean)
+        Me._menuRtfSelectAll.Text = resources.GetString("mnuRTFSelectAll.Text")
+        Me._menuRtfSelectAll.Visible = CType(resources.GetObject("mnuRTFSelectAll.Visible"), Boolean)
         '
         'TreeView1
         '
@@ -375,13 +375,13 @@ Partial Friend Class PadForm
         '
         'AddGroupContextMenu
         '
-        Me.AddGroupContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.AddItemMenu, Me.HelpMenu, Me.ClickMenuItem01, Me.ClickMenuItem11, Me.ClickMenuItem37, Me.AlignLeftMenuItem, Me.PlainMenuItem14, Me.InsertDateMenuItem, Me.GoToLineMenuItem, Me.ReplaceMenuItem, Me.DocumentStatsMenuItem, Me.HeaderSeparator, Me.PrintMenuItem, Me.ExportMenuItem, Me.ViewSeparatorMenuItem, Me.ClickMenuItem33})
+        Me.AddGroupContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.AddItemMenu, Me._menuItemTemplate, Me._menuItemRename, Me._menuItemDelete, Me._menuItemDeleteBranches, Me._menuItemMoveToRoot, Me._menuItemSeparator, Me.MoveBranchTopItem, Me._menuItemMoveBranchUp, Me._menuItemMoveBranchDown, Me.MoveBranchBottomItem, Me._menuItemSeparatorTwo, Me._menuItemAddBookmark, Me._menuItemSetAsStartup, Me._menuItemSeparatorThree, Me._menuItemProperties})
         Me.AddGroupContextMenu.RightToLeft = CType(resources.GetObject("ContextMenuAddGroup.RightToLeft"), System.Windows.Forms.RightToLeft)
         '
         'AddItemMenu
         '
         Me.AddItemMenu.Enabled = CType(resources.GetObject("mnuItemAdd.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.AddItemMenu, -1)
+        Me._enhancedMenu.SetImageIndex(Me.AddItemMenu, -1)
         Me.AddItemMenu.Index = 0
         Me.AddItemMenu.OwnerDraw = True
         Me.AddItemMenu.Shortcut = CType(resources.GetObject("mnuItemAdd.Shortcut"), System.Windows.Forms.Shortcut)
@@ -389,248 +389,248 @@ Partial Friend Class PadForm
         Me.AddItemMenu.Text = resources.GetString("mnuItemAdd.Text")
         Me.AddItemMenu.Visible = CType(resources.GetObject("mnuItemAdd.Visible"), Boolean)
         '
-        'HelpMenu
+        '_menuItemTemplate
         '
-        Me.HelpMenu.Enabled = CType(resources.GetObject("mnuItemTemplate.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.HelpMenu, -1)
-        Me.HelpMenu.Index = 1
-        Me.HelpMenu.OwnerDraw = True
-        Me.HelpMenu.Shortcut = CType(resources.GetObject("mnuItemTemplate.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.HelpMenu.ShowShortcut = CType(resources.GetObject("mnuItemTemplate.ShowShortcut"), Boolean)
-        Me.HelpMenu.Text = resources.GetString("mnuItemTemplate.Text")
-        Me.HelpMenu.Visible = CType(resources.GetObject("mnuItemTemplate.Visible"), Boolean)
+        Me._menuItemTemplate.Enabled = CType(resources.GetObject("mnuItemTemplate.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemTemplate, -1)
+        Me._menuItemTemplate.Index = 1
+        Me._menuItemTemplate.OwnerDraw = True
+        Me._menuItemTemplate.Shortcut = CType(resources.GetObject("mnuItemTemplate.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemTemplate.ShowShortcut = CType(resources.GetObject("mnuItemTemplate.ShowShortcut"), Boolean)
+        Me._menuItemTemplate.Text = resources.GetString("mnuItemTemplate.Text")
+        Me._menuItemTemplate.Visible = CType(resources.GetObject("mnuItemTemplate.Visible"), Boolean)
         '
-        'ClickMenuItem01
+        '_menuItemRename
         '
-        Me.ClickMenuItem01.Enabled = CType(resources.GetObject("mnuItemRename.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem01, -1)
-        Me.ClickMenuItem01.Index = 2
-        Me.ClickMenuItem01.OwnerDraw = True
-        Me.ClickMenuItem01.Shortcut = CType(resources.GetObject("mnuItemRename.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem01.ShowShortcut = CType(resources.GetObject("mnuItemRename.ShowShortcut"), Boolean)
-        Me.ClickMenuItem01.Text = resources.GetString("mnuItemRename.Text")
-        Me.ClickMenuItem01.Visible = CType(resources.GetObject("mnuItemRename.Visible"), Boolean)
+        Me._menuItemRename.Enabled = CType(resources.GetObject("mnuItemRename.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemRename, -1)
+        Me._menuItemRename.Index = 2
+        Me._menuItemRename.OwnerDraw = True
+        Me._menuItemRename.Shortcut = CType(resources.GetObject("mnuItemRename.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemRename.ShowShortcut = CType(resources.GetObject("mnuItemRename.ShowShortcut"), Boolean)
+        Me._menuItemRename.Text = resources.GetString("mnuItemRename.Text")
+        Me._menuItemRename.Visible = CType(resources.GetObject("mnuItemRename.Visible"), Boolean)
         '
-        'ClickMenuItem11
+        '_menuItemDelete
         '
-        Me.ClickMenuItem11.Enabled = CType(resources.GetObject("mnuItemDelete.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem11, -1)
-        Me.ClickMenuItem11.Index = 3
-        Me.ClickMenuItem11.OwnerDraw = True
-        Me.ClickMenuItem11.Shortcut = CType(resources.GetObject("mnuItemDelete.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem11.ShowShortcut = CType(resources.GetObject("mnuItemDelete.ShowShortcut"), Boolean)
-        Me.ClickMenuItem11.Text = resources.GetString("mnuItemDelete.Text")
-        Me.ClickMenuItem11.Visible = CType(resources.GetObject("mnuItemDelete.Visible"), Boolean)
+        Me._menuItemDelete.Enabled = CType(resources.GetObject("mnuItemDelete.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemDelete, -1)
+        Me._menuItemDelete.Index = 3
+        Me._menuItemDelete.OwnerDraw = True
+        Me._menuItemDelete.Shortcut = CType(resources.GetObject("mnuItemDelete.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemDelete.ShowShortcut = CType(resources.GetObject("mnuItemDelete.ShowShortcut"), Boolean)
+        Me._menuItemDelete.Text = resources.GetString("mnuItemDelete.Text")
+        Me._menuItemDelete.Visible = CType(resources.GetObject("mnuItemDelete.Visible"), Boolean)
         '
-        'ClickMenuItem37
+        '_menuItemDeleteBranches
         '
-        Me.ClickMenuItem37.Enabled = CType(resources.GetObject("mnuItemDeleteBranches.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem37, -1)
-        Me.ClickMenuItem37.Index = 4
-        Me.ClickMenuItem37.OwnerDraw = True
-        Me.ClickMenuItem37.Shortcut = CType(resources.GetObject("mnuItemDeleteBranches.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem37.ShowShortcut = CType(resources.GetObject("mnuItemDeleteBranches.ShowShortcut"), Boolean)
-        Me.ClickMenuItem37.Text = resources.GetString("mnuItemDeleteBranches.Text")
-        Me.ClickMenuItem37.Visible = CType(resources.GetObject("mnuItemDeleteBranches.Visible"), Boolean)
+        Me._menuItemDeleteBranches.Enabled = CType(resources.GetObject("mnuItemDeleteBranches.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemDeleteBranches, -1)
+        Me._menuItemDeleteBranches.Index = 4
+        Me._menuItemDeleteBranches.OwnerDraw = True
+        Me._menuItemDeleteBranches.Shortcut = CType(resources.GetObject("mnuItemDeleteBranches.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemDeleteBranches.ShowShortcut = CType(resources.GetObject("mnuItemDeleteBranches.ShowShortcut"), Boolean)
+        Me._menuItemDeleteBranches.Text = resources.GetString("mnuItemDeleteBranches.Text")
+        Me._menuItemDeleteBranches.Visible = CType(resources.GetObject("mnuItemDeleteBranches.Visible"), Boolean)
         '
-        'AlignLeftMenuItem
+        '_menuItemMoveToRoot
         '
-        Me.AlignLeftMenuItem.Enabled = CType(resources.GetObject("mnuItemMoveToRoot.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.AlignLeftMenuItem, -1)
-        Me.AlignLeftMenuItem.Index = 5
-        Me.AlignLeftMenuItem.OwnerDraw = True
-        Me.AlignLeftMenuItem.Shortcut = CType(resources.GetObject("mnuItemMoveToRoot.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.AlignLeftMenuItem.ShowShortcut = CType(resources.GetObject("mnuItemMoveToRoot.ShowShortcut"), Boolean)
-        Me.AlignLeftMenuItem.Text = resources.GetString("mnuItemMoveToRoot.Text")
-        Me.AlignLeftMenuItem.Visible = CType(resources.GetObject("mnuItemMoveToRoot.Visible"), Boolean)
+        Me._menuItemMoveToRoot.Enabled = CType(resources.GetObject("mnuItemMoveToRoot.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemMoveToRoot, -1)
+        Me._menuItemMoveToRoot.Index = 5
+        Me._menuItemMoveToRoot.OwnerDraw = True
+        Me._menuItemMoveToRoot.Shortcut = CType(resources.GetObject("mnuItemMoveToRoot.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemMoveToRoot.ShowShortcut = CType(resources.GetObject("mnuItemMoveToRoot.ShowShortcut"), Boolean)
+        Me._menuItemMoveToRoot.Text = resources.GetString("mnuItemMoveToRoot.Text")
+        Me._menuItemMoveToRoot.Visible = CType(resources.GetObject("mnuItemMoveToRoot.Visible"), Boolean)
         '
-        'PlainMenuItem14
+        '_menuItemSeparator
         '
-        Me.PlainMenuItem14.Enabled = CType(resources.GetObject("MenuItem10.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem14, -1)
-        Me.PlainMenuItem14.Index = 6
-        Me.PlainMenuItem14.OwnerDraw = True
-        Me.PlainMenuItem14.Shortcut = CType(resources.GetObject("MenuItem10.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem14.ShowShortcut = CType(resources.GetObject("MenuItem10.ShowShortcut"), Boolean)
-        Me.PlainMenuItem14.Text = resources.GetString("MenuItem10.Text")
-        Me.PlainMenuItem14.Visible = CType(resources.GetObject("MenuItem10.Visible"), Boolean)
+        Me._menuItemSeparator.Enabled = CType(resources.GetObject("MenuItem10.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemSeparator, -1)
+        Me._menuItemSeparator.Index = 6
+        Me._menuItemSeparator.OwnerDraw = True
+        Me._menuItemSeparator.Shortcut = CType(resources.GetObject("MenuItem10.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemSeparator.ShowShortcut = CType(resources.GetObject("MenuItem10.ShowShortcut"), Boolean)
+        Me._menuItemSeparator.Text = resources.GetString("MenuItem10.Text")
+        Me._menuItemSeparator.Visible = CType(resources.GetObject("MenuItem10.Visible"), Boolean)
         '
-        'InsertDateMenuItem
+        'MoveBranchTopItem
         '
-        Me.InsertDateMenuItem.Enabled = CType(resources.GetObject("mnuItemMoveBranchTop.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertDateMenuItem, -1)
-        Me.InsertDateMenuItem.Index = 7
-        Me.InsertDateMenuItem.OwnerDraw = True
-        Me.InsertDateMenuItem.Shortcut = CType(resources.GetObject("mnuItemMoveBranchTop.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.InsertDateMenuItem.ShowShortcut = CType(resources.GetObject("mnuItemMoveBranchTop.ShowShortcut"), Boolean)
-        Me.InsertDateMenuItem.Text = resources.GetString("mnuItemMoveBranchTop.Text")
-        Me.InsertDateMenuItem.Visible = CType(resources.GetObject("mnuItemMoveBranchTop.Visible"), Boolean)
+        Me.MoveBranchTopItem.Enabled = CType(resources.GetObject("mnuItemMoveBranchTop.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me.MoveBranchTopItem, -1)
+        Me.MoveBranchTopItem.Index = 7
+        Me.MoveBranchTopItem.OwnerDraw = True
+        Me.MoveBranchTopItem.Shortcut = CType(resources.GetObject("mnuItemMoveBranchTop.Shortcut"), System.Windows.Forms.Shortcut)
+        Me.MoveBranchTopItem.ShowShortcut = CType(resources.GetObject("mnuItemMoveBranchTop.ShowShortcut"), Boolean)
+        Me.MoveBranchTopItem.Text = resources.GetString("mnuItemMoveBranchTop.Text")
+        Me.MoveBranchTopItem.Visible = CType(resources.GetObject("mnuItemMoveBranchTop.Visible"), Boolean)
         '
-        'GoToLineMenuItem
+        '_menuItemMoveBranchUp
         '
-        Me.GoToLineMenuItem.Enabled = CType(resources.GetObject("mnuItemMoveBranchUp.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.GoToLineMenuItem, -1)
-        Me.GoToLineMenuItem.Index = 8
-        Me.GoToLineMenuItem.OwnerDraw = True
-        Me.GoToLineMenuItem.Shortcut = CType(resources.GetObject("mnuItemMoveBranchUp.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.GoToLineMenuItem.ShowShortcut = CType(resources.GetObject("mnuItemMoveBranchUp.ShowShortcut"), Boolean)
-        Me.GoToLineMenuItem.Text = resources.GetString("mnuItemMoveBranchUp.Text")
-        Me.GoToLineMenuItem.Visible = CType(resources.GetObject("mnuItemMoveBranchUp.Visible"), Boolean)
+        Me._menuItemMoveBranchUp.Enabled = CType(resources.GetObject("mnuItemMoveBranchUp.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemMoveBranchUp, -1)
+        Me._menuItemMoveBranchUp.Index = 8
+        Me._menuItemMoveBranchUp.OwnerDraw = True
+        Me._menuItemMoveBranchUp.Shortcut = CType(resources.GetObject("mnuItemMoveBranchUp.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemMoveBranchUp.ShowShortcut = CType(resources.GetObject("mnuItemMoveBranchUp.ShowShortcut"), Boolean)
+        Me._menuItemMoveBranchUp.Text = resources.GetString("mnuItemMoveBranchUp.Text")
+        Me._menuItemMoveBranchUp.Visible = CType(resources.GetObject("mnuItemMoveBranchUp.Visible"), Boolean)
         '
-        'ReplaceMenuItem
+        '_menuItemMoveBranchDown
         '
-        Me.ReplaceMenuItem.Enabled = CType(resources.GetObject("mnuItemMoveBranchDown.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ReplaceMenuItem, -1)
-        Me.ReplaceMenuItem.Index = 9
-        Me.ReplaceMenuItem.OwnerDraw = True
-        Me.ReplaceMenuItem.Shortcut = CType(resources.GetObject("mnuItemMoveBranchDown.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ReplaceMenuItem.ShowShortcut = CType(resources.GetObject("mnuItemMoveBranchDown.ShowShortcut"), Boolean)
-        Me.ReplaceMenuItem.Text = resources.GetString("mnuItemMoveBranchDown.Text")
-        Me.ReplaceMenuItem.Visible = CType(resources.GetObject("mnuItemMoveBranchDown.Visible"), Boolean)
+        Me._menuItemMoveBranchDown.Enabled = CType(resources.GetObject("mnuItemMoveBranchDown.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemMoveBranchDown, -1)
+        Me._menuItemMoveBranchDown.Index = 9
+        Me._menuItemMoveBranchDown.OwnerDraw = True
+        Me._menuItemMoveBranchDown.Shortcut = CType(resources.GetObject("mnuItemMoveBranchDown.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemMoveBranchDown.ShowShortcut = CType(resources.GetObject("mnuItemMoveBranchDown.ShowShortcut"), Boolean)
+        Me._menuItemMoveBranchDown.Text = resources.GetString("mnuItemMoveBranchDown.Text")
+        Me._menuItemMoveBranchDown.Visible = CType(resources.GetObject("mnuItemMoveBranchDown.Visible"), Boolean)
         '
-        'DocumentStatsMenuItem
+        'MoveBranchBottomItem
         '
-        Me.DocumentStatsMenuItem.Enabled = CType(resources.GetObject("mnuItemMoveBranchBottom.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.DocumentStatsMenuItem, -1)
-        Me.DocumentStatsMenuItem.Index = 10
-        Me.DocumentStatsMenuItem.OwnerDraw = True
-        Me.DocumentStatsMenuItem.Shortcut = CType(resources.GetObject("mnuItemMoveBranchBottom.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.DocumentStatsMenuItem.ShowShortcut = CType(resources.GetObject("mnuItemMoveBranchBottom.ShowShortcut"), Boolean)
-        Me.DocumentStatsMenuItem.Text = resources.GetString("mnuItemMoveBranchBottom.Text")
-        Me.DocumentStatsMenuItem.Visible = CType(resources.GetObject("mnuItemMoveBranchBottom.Visible"), Boolean)
+        Me.MoveBranchBottomItem.Enabled = CType(resources.GetObject("mnuItemMoveBranchBottom.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me.MoveBranchBottomItem, -1)
+        Me.MoveBranchBottomItem.Index = 10
+        Me.MoveBranchBottomItem.OwnerDraw = True
+        Me.MoveBranchBottomItem.Shortcut = CType(resources.GetObject("mnuItemMoveBranchBottom.Shortcut"), System.Windows.Forms.Shortcut)
+        Me.MoveBranchBottomItem.ShowShortcut = CType(resources.GetObject("mnuItemMoveBranchBottom.ShowShortcut"), Boolean)
+        Me.MoveBranchBottomItem.Text = resources.GetString("mnuItemMoveBranchBottom.Text")
+        Me.MoveBranchBottomItem.Visible = CType(resources.GetObject("mnuItemMoveBranchBottom.Visible"), Boolean)
         '
-        'HeaderSeparator
+        '_menuItemSeparatorTwo
         '
-        Me.HeaderSeparator.Enabled = CType(resources.GetObject("MenuItem22.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.HeaderSeparator, -1)
-        Me.HeaderSeparator.Index = 11
-        Me.HeaderSeparator.OwnerDraw = True
-        Me.HeaderSeparator.Shortcut = CType(resources.GetObject("MenuItem22.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.HeaderSeparator.ShowShortcut = CType(resources.GetObject("MenuItem22.ShowShortcut"), Boolean)
-        Me.HeaderSeparator.Text = resources.GetString("MenuItem22.Text")
-        Me.HeaderSeparator.Visible = CType(resources.GetObject("MenuItem22.Visible"), Boolean)
+        Me._menuItemSeparatorTwo.Enabled = CType(resources.GetObject("MenuItem22.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemSeparatorTwo, -1)
+        Me._menuItemSeparatorTwo.Index = 11
+        Me._menuItemSeparatorTwo.OwnerDraw = True
+        Me._menuItemSeparatorTwo.Shortcut = CType(resources.GetObject("MenuItem22.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemSeparatorTwo.ShowShortcut = CType(resources.GetObject("MenuItem22.ShowShortcut"), Boolean)
+        Me._menuItemSeparatorTwo.Text = resources.GetString("MenuItem22.Text")
+        Me._menuItemSeparatorTwo.Visible = CType(resources.GetObject("MenuItem22.Visible"), Boolean)
         '
-        'PrintMenuItem
+        '_menuItemAddBookmark
         '
-        Me.PrintMenuItem.Enabled = CType(resources.GetObject("mnuItemAddBookmark.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PrintMenuItem, -1)
-        Me.PrintMenuItem.Index = 12
-        Me.PrintMenuItem.OwnerDraw = True
-        Me.PrintMenuItem.Shortcut = CType(resources.GetObject("mnuItemAddBookmark.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PrintMenuItem.ShowShortcut = CType(resources.GetObject("mnuItemAddBookmark.ShowShortcut"), Boolean)
-        Me.PrintMenuItem.Text = resources.GetString("mnuItemAddBookmark.Text")
-        Me.PrintMenuItem.Visible = CType(resources.GetObject("mnuItemAddBookmark.Visible"), Boolean)
+        Me._menuItemAddBookmark.Enabled = CType(resources.GetObject("mnuItemAddBookmark.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemAddBookmark, -1)
+        Me._menuItemAddBookmark.Index = 12
+        Me._menuItemAddBookmark.OwnerDraw = True
+        Me._menuItemAddBookmark.Shortcut = CType(resources.GetObject("mnuItemAddBookmark.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemAddBookmark.ShowShortcut = CType(resources.GetObject("mnuItemAddBookmark.ShowShortcut"), Boolean)
+        Me._menuItemAddBookmark.Text = resources.GetString("mnuItemAddBookmark.Text")
+        Me._menuItemAddBookmark.Visible = CType(resources.GetObject("mnuItemAddBookmark.Visible"), Boolean)
         '
-        'ExportMenuItem
+        '_menuItemSetAsStartup
         '
-        Me.ExportMenuItem.Enabled = CType(resources.GetObject("mnuItemSetAsStartup.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ExportMenuItem, -1)
-        Me.ExportMenuItem.Index = 13
-        Me.ExportMenuItem.OwnerDraw = True
-        Me.ExportMenuItem.Shortcut = CType(resources.GetObject("mnuItemSetAsStartup.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ExportMenuItem.ShowShortcut = CType(resources.GetObject("mnuItemSetAsStartup.ShowShortcut"), Boolean)
-        Me.ExportMenuItem.Text = resources.GetString("mnuItemSetAsStartup.Text")
-        Me.ExportMenuItem.Visible = CType(resources.GetObject("mnuItemSetAsStartup.Visible"), Boolean)
+        Me._menuItemSetAsStartup.Enabled = CType(resources.GetObject("mnuItemSetAsStartup.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemSetAsStartup, -1)
+        Me._menuItemSetAsStartup.Index = 13
+        Me._menuItemSetAsStartup.OwnerDraw = True
+        Me._menuItemSetAsStartup.Shortcut = CType(resources.GetObject("mnuItemSetAsStartup.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemSetAsStartup.ShowShortcut = CType(resources.GetObject("mnuItemSetAsStartup.ShowShortcut"), Boolean)
+        Me._menuItemSetAsStartup.Text = resources.GetString("mnuItemSetAsStartup.Text")
+        Me._menuItemSetAsStartup.Visible = CType(resources.GetObject("mnuItemSetAsStartup.Visible"), Boolean)
         '
-        'ViewSeparatorMenuItem
+        '_menuItemSeparatorThree
         '
-        Me.ViewSeparatorMenuItem.Enabled = CType(resources.GetObject("MenuItem18.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ViewSeparatorMenuItem, -1)
-        Me.ViewSeparatorMenuItem.Index = 14
-        Me.ViewSeparatorMenuItem.OwnerDraw = True
-        Me.ViewSeparatorMenuItem.Shortcut = CType(resources.GetObject("MenuItem18.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ViewSeparatorMenuItem.ShowShortcut = CType(resources.GetObject("MenuItem18.ShowShortcut"), Boolean)
-        Me.ViewSeparatorMenuItem.Text = resources.GetString("MenuItem18.Text")
-        Me.ViewSeparatorMenuItem.Visible = CType(resources.GetObject("MenuItem18.Visible"), Boolean)
+        Me._menuItemSeparatorThree.Enabled = CType(resources.GetObject("MenuItem18.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemSeparatorThree, -1)
+        Me._menuItemSeparatorThree.Index = 14
+        Me._menuItemSeparatorThree.OwnerDraw = True
+        Me._menuItemSeparatorThree.Shortcut = CType(resources.GetObject("MenuItem18.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemSeparatorThree.ShowShortcut = CType(resources.GetObject("MenuItem18.ShowShortcut"), Boolean)
+        Me._menuItemSeparatorThree.Text = resources.GetString("MenuItem18.Text")
+        Me._menuItemSeparatorThree.Visible = CType(resources.GetObject("MenuItem18.Visible"), Boolean)
         '
-        'ClickMenuItem33
+        '_menuItemProperties
         '
-        Me.ClickMenuItem33.Enabled = CType(resources.GetObject("mnuItemProperties.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem33, -1)
-        Me.ClickMenuItem33.Index = 15
-        Me.ClickMenuItem33.OwnerDraw = True
-        Me.ClickMenuItem33.Shortcut = CType(resources.GetObject("mnuItemProperties.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem33.ShowShortcut = CType(resources.GetObject("mnuItemProperties.ShowShortcut"), Boolean)
-        Me.ClickMenuItem33.Text = resources.GetString("mnuItemProperties.Text")
-        Me.ClickMenuItem33.Visible = CType(resources.GetObject("mnuItemProperties.Visible"), Boolean)
+        Me._menuItemProperties.Enabled = CType(resources.GetObject("mnuItemProperties.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemProperties, -1)
+        Me._menuItemProperties.Index = 15
+        Me._menuItemProperties.OwnerDraw = True
+        Me._menuItemProperties.Shortcut = CType(resources.GetObject("mnuItemProperties.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemProperties.ShowShortcut = CType(resources.GetObject("mnuItemProperties.ShowShortcut"), Boolean)
+        Me._menuItemProperties.Text = resources.GetString("mnuItemProperties.Text")
+        Me._menuItemProperties.Visible = CType(resources.GetObject("mnuItemProperties.Visible"), Boolean)
         '
         'MenuBar
         '
-        Me.MenuBar.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.PopupMenuItem01, Me.SelectMenuItem01, Me.TemplatesMenu, Me.ReopenMenu, Me.LayoutMenu, Me.PlainMenuItem18, Me.FileMenu, Me.PlainMenuItem11, Me.PlainMenuItem02})
+        Me.MenuBar.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me._menuFile, Me._menuEdit, Me._menuView, Me._menuInsert, Me._menuFormat, Me._menuBookmarks, Me._menuTemplates, Me._menuTools, Me._menuHelp})
         Me.MenuBar.RightToLeft = CType(resources.GetObject("MainMenu1.RightToLeft"), System.Windows.Forms.RightToLeft)
         '
-        'PopupMenuItem01
+        '_menuFile
         '
-        Me.PopupMenuItem01.Enabled = CType(resources.GetObject("mnuFile.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PopupMenuItem01, -1)
-        Me.PopupMenuItem01.Index = 0
-        Me.PopupMenuItem01.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.ClickMenuItem19, Me.ClickMenuItem27, Me.PlainMenuItem07, Me.CutSeparator, Me.CopySeparator, Me.EditSeparatorMenuItem, Me.ClickMenuItem38, Me.ClickMenuItem29, Me.ClickMenuItem02, Me.PlainMenuItem01, Me.ClickMenuItem03})
-        Me.PopupMenuItem01.OwnerDraw = True
-        Me.PopupMenuItem01.Shortcut = CType(resources.GetObject("mnuFile.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PopupMenuItem01.ShowShortcut = CType(resources.GetObject("mnuFile.ShowShortcut"), Boolean)
-        Me.PopupMenuItem01.Text = resources.GetString("mnuFile.Text")
-        Me.PopupMenuItem01.Visible = CType(resources.GetObject("mnuFile.Visible"), Boolean)
+        Me._menuFile.Enabled = CType(resources.GetObject("mnuFile.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFile, -1)
+        Me._menuFile.Index = 0
+        Me._menuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me._menuFileNewRoot, Me._menuFileNewBranch, Me._menuFileSeparatorTwo, Me._menuFileImport, Me._menuFileExport, Me._menuFileSeparatorThree, Me._menuFilePageSetup, Me._menuFilePrint, Me._menuFileSelectivePrint, Me._menuFileSeparator, Me._menuFileExit})
+        Me._menuFile.OwnerDraw = True
+        Me._menuFile.Shortcut = CType(resources.GetObject("mnuFile.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFile.ShowShortcut = CType(resources.GetObject("mnuFile.ShowShortcut"), Boolean)
+        Me._menuFile.Text = resources.GetString("mnuFile.Text")
+        Me._menuFile.Visible = CType(resources.GetObject("mnuFile.Visible"), Boolean)
         '
-        'ClickMenuItem19
+        '_menuFileNewRoot
         '
-        Me.ClickMenuItem19.Enabled = CType(resources.GetObject("mnuFileNewRoot.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem19, -1)
-        Me.ClickMenuItem19.Index = 0
-        Me.ClickMenuItem19.OwnerDraw = True
-        Me.ClickMenuItem19.Shortcut = CType(resources.GetObject("mnuFileNewRoot.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem19.ShowShortcut = CType(resources.GetObject("mnuFileNewRoot.ShowShortcut"), Boolean)
-        Me.ClickMenuItem19.Text = resources.GetString("mnuFileNewRoot.Text")
-        Me.ClickMenuItem19.Visible = CType(resources.GetObject("mnuFileNewRoot.Visible"), Boolean)
+        Me._menuFileNewRoot.Enabled = CType(resources.GetObject("mnuFileNewRoot.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileNewRoot, -1)
+        Me._menuFileNewRoot.Index = 0
+        Me._menuFileNewRoot.OwnerDraw = True
+        Me._menuFileNewRoot.Shortcut = CType(resources.GetObject("mnuFileNewRoot.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileNewRoot.ShowShortcut = CType(resources.GetObject("mnuFileNewRoot.ShowShortcut"), Boolean)
+        Me._menuFileNewRoot.Text = resources.GetString("mnuFileNewRoot.Text")
+        Me._menuFileNewRoot.Visible = CType(resources.GetObject("mnuFileNewRoot.Visible"), Boolean)
         '
-        'ClickMenuItem27
+        '_menuFileNewBranch
         '
-        Me.ClickMenuItem27.Enabled = CType(resources.GetObject("mnuFileNewBranch.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem27, -1)
-        Me.ClickMenuItem27.Index = 1
-        Me.ClickMenuItem27.OwnerDraw = True
-        Me.ClickMenuItem27.Shortcut = CType(resources.GetObject("mnuFileNewBranch.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem27.ShowShortcut = CType(resources.GetObject("mnuFileNewBranch.ShowShortcut"), Boolean)
-        Me.ClickMenuItem27.Text = resources.GetString("mnuFileNewBranch.Text")
-        Me.ClickMenuItem27.Visible = CType(resources.GetObject("mnuFileNewBranch.Visible"), Boolean)
+        Me._menuFileNewBranch.Enabled = CType(resources.GetObject("mnuFileNewBranch.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileNewBranch, -1)
+        Me._menuFileNewBranch.Index = 1
+        Me._menuFileNewBranch.OwnerDraw = True
+        Me._menuFileNewBranch.Shortcut = CType(resources.GetObject("mnuFileNewBranch.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileNewBranch.ShowShortcut = CType(resources.GetObject("mnuFileNewBranch.ShowShortcut"), Boolean)
+        Me._menuFileNewBranch.Text = resources.GetString("mnuFileNewBranch.Text")
+        Me._menuFileNewBranch.Visible = CType(resources.GetObject("mnuFileNewBranch.Visible"), Boolean)
         '
-        'PlainMenuItem07
+        '_menuFileSeparatorTwo
         '
-        Me.PlainMenuItem07.Enabled = CType(resources.GetObject("MenuItem5.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem07, -1)
-        Me.PlainMenuItem07.Index = 2
-        Me.PlainMenuItem07.OwnerDraw = True
-        Me.PlainMenuItem07.Shortcut = CType(resources.GetObject("MenuItem5.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem07.ShowShortcut = CType(resources.GetObject("MenuItem5.ShowShortcut"), Boolean)
-        Me.PlainMenuItem07.Text = resources.GetString("MenuItem5.Text")
-        Me.PlainMenuItem07.Visible = CType(resources.GetObject("MenuItem5.Visible"), Boolean)
+        Me._menuFileSeparatorTwo.Enabled = CType(resources.GetObject("MenuItem5.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileSeparatorTwo, -1)
+        Me._menuFileSeparatorTwo.Index = 2
+        Me._menuFileSeparatorTwo.OwnerDraw = True
+        Me._menuFileSeparatorTwo.Shortcut = CType(resources.GetObject("MenuItem5.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileSeparatorTwo.ShowShortcut = CType(resources.GetObject("MenuItem5.ShowShortcut"), Boolean)
+        Me._menuFileSeparatorTwo.Text = resources.GetString("MenuItem5.Text")
+        Me._menuFileSeparatorTwo.Visible = CType(resources.GetObject("MenuItem5.Visible"), Boolean)
         '
-        'CutSeparator
+        '_menuFileImport
         '
-        Me.CutSeparator.Enabled = CType(resources.GetObject("mnuFileImport.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.CutSeparator, -1)
-        Me.CutSeparator.Index = 3
-        Me.CutSeparator.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.SaveMenuItem, Me.FileImportTxt, Me.PasteMenuItem})
-        Me.CutSeparator.OwnerDraw = True
-        Me.CutSeparator.Shortcut = CType(resources.GetObject("mnuFileImport.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.CutSeparator.ShowShortcut = CType(resources.GetObject("mnuFileImport.ShowShortcut"), Boolean)
-        Me.CutSeparator.Text = resources.GetString("mnuFileImport.Text")
-        Me.CutSeparator.Visible = CType(resources.GetObject("mnuFileImport.Visible"), Boolean)
+        Me._menuFileImport.Enabled = CType(resources.GetObject("mnuFileImport.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileImport, -1)
+        Me._menuFileImport.Index = 3
+        Me._menuFileImport.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me._menuFileImportRtf, Me.FileImportTxt, Me._menuFileImportWizard})
+        Me._menuFileImport.OwnerDraw = True
+        Me._menuFileImport.Shortcut = CType(resources.GetObject("mnuFileImport.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileImport.ShowShortcut = CType(resources.GetObject("mnuFileImport.ShowShortcut"), Boolean)
+        Me._menuFileImport.Text = resources.GetString("mnuFileImport.Text")
+        Me._menuFileImport.Visible = CType(resources.GetObject("mnuFileImport.Visible"), Boolean)
         '
-        'SaveMenuItem
+        '_menuFileImportRtf
         '
-        Me.SaveMenuItem.Enabled = CType(resources.GetObject("mnuFileImportRTF.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.SaveMenuItem, -1)
-        Me.SaveMenuItem.Index = 0
-        Me.SaveMenuItem.OwnerDraw = True
-        Me.SaveMenuItem.Shortcut = CType(resources.GetObject("mnuFileImportRTF.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.SaveMenuItem.ShowShortcut = CType(resources.GetObject("mnuFileImportRTF.ShowShortcut"), Boolean)
-        Me.SaveMenuItem.Text = resources.GetString("mnuFileImportRTF.Text")
-        Me.SaveMenuItem.Visible = CType(resources.GetObject("mnuFileImportRTF.Visible"), Boolean)
+        Me._menuFileImportRtf.Enabled = CType(resources.GetObject("mnuFileImportRTF.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileImportRtf, -1)
+        Me._menuFileImportRtf.Index = 0
+        Me._menuFileImportRtf.OwnerDraw = True
+        Me._menuFileImportRtf.Shortcut = CType(resources.GetObject("mnuFileImportRTF.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileImportRtf.ShowShortcut = CType(resources.GetObject("mnuFileImportRTF.ShowShortcut"), Boolean)
+        Me._menuFileImportRtf.Text = resources.GetString("mnuFileImportRTF.Text")
+        Me._menuFileImportRtf.Visible = CType(resources.GetObject("mnuFileImportRTF.Visible"), Boolean)
         '
         'FileImportTxt
         '
         Me.FileImportTxt.Enabled = CType(resources.GetObject("mnuFileImportTXT.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FileImportTxt, -1)
+        Me._enhancedMenu.SetImageIndex(Me.FileImportTxt, -1)
         Me.FileImportTxt.Index = 1
         Me.FileImportTxt.OwnerDraw = True
         Me.FileImportTxt.Shortcut = CType(resources.GetObject("mnuFileImportTXT.Shortcut"), System.Windows.Forms.Shortcut)
@@ -638,33 +638,33 @@ Partial Friend Class PadForm
         Me.FileImportTxt.Text = resources.GetString("mnuFileImportTXT.Text")
         Me.FileImportTxt.Visible = CType(resources.GetObject("mnuFileImportTXT.Visible"), Boolean)
         '
-        'PasteMenuItem
+        '_menuFileImportWizard
         '
-        Me.PasteMenuItem.Enabled = CType(resources.GetObject("mnuFileImportWizard.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PasteMenuItem, -1)
-        Me.PasteMenuItem.Index = 2
-        Me.PasteMenuItem.OwnerDraw = True
-        Me.PasteMenuItem.Shortcut = CType(resources.GetObject("mnuFileImportWizard.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PasteMenuItem.ShowShortcut = CType(resources.GetObject("mnuFileImportWizard.ShowShortcut"), Boolean)
-        Me.PasteMenuItem.Text = resources.GetString("mnuFileImportWizard.Text")
-        Me.PasteMenuItem.Visible = CType(resources.GetObject("mnuFileImportWizard.Visible"), Boolean)
+        Me._menuFileImportWizard.Enabled = CType(resources.GetObject("mnuFileImportWizard.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileImportWizard, -1)
+        Me._menuFileImportWizard.Index = 2
+        Me._menuFileImportWizard.OwnerDraw = True
+        Me._menuFileImportWizard.Shortcut = CType(resources.GetObject("mnuFileImportWizard.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileImportWizard.ShowShortcut = CType(resources.GetObject("mnuFileImportWizard.ShowShortcut"), Boolean)
+        Me._menuFileImportWizard.Text = resources.GetString("mnuFileImportWizard.Text")
+        Me._menuFileImportWizard.Visible = CType(resources.GetObject("mnuFileImportWizard.Visible"), Boolean)
         '
-        'CopySeparator
+        '_menuFileExport
         '
-        Me.CopySeparator.Enabled = CType(resources.GetObject("mnuFileExport.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.CopySeparator, -1)
-        Me.CopySeparator.Index = 4
-        Me.CopySeparator.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.FileExportTempRtfData, Me.DeleteMenuItem, Me.FileExportTempDataXml, Me.PreferencesMenuItem, Me.FileExportTxt, Me.SelectAllMenuItem})
-        Me.CopySeparator.OwnerDraw = True
-        Me.CopySeparator.Shortcut = CType(resources.GetObject("mnuFileExport.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.CopySeparator.ShowShortcut = CType(resources.GetObject("mnuFileExport.ShowShortcut"), Boolean)
-        Me.CopySeparator.Text = resources.GetString("mnuFileExport.Text")
-        Me.CopySeparator.Visible = CType(resources.GetObject("mnuFileExport.Visible"), Boolean)
+        Me._menuFileExport.Enabled = CType(resources.GetObject("mnuFileExport.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileExport, -1)
+        Me._menuFileExport.Index = 4
+        Me._menuFileExport.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.FileExportTempRtfData, Me._menuFileExportTempData, Me.FileExportTempDataXml, Me._menuFileExportRtf, Me.FileExportTxt, Me._menuFileExportWizard})
+        Me._menuFileExport.OwnerDraw = True
+        Me._menuFileExport.Shortcut = CType(resources.GetObject("mnuFileExport.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileExport.ShowShortcut = CType(resources.GetObject("mnuFileExport.ShowShortcut"), Boolean)
+        Me._menuFileExport.Text = resources.GetString("mnuFileExport.Text")
+        Me._menuFileExport.Visible = CType(resources.GetObject("mnuFileExport.Visible"), Boolean)
         '
         'FileExportTempRtfData
         '
         Me.FileExportTempRtfData.Enabled = CType(resources.GetObject("mnuFileExportTempNRtfData.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FileExportTempRtfData, -1)
+        Me._enhancedMenu.SetImageIndex(Me.FileExportTempRtfData, -1)
         Me.FileExportTempRtfData.Index = 0
         Me.FileExportTempRtfData.OwnerDraw = True
         Me.FileExportTempRtfData.Shortcut = CType(resources.GetObject("mnuFileExportTempNRtfData.Shortcut"), System.Windows.Forms.Shortcut)
@@ -672,21 +672,21 @@ Partial Friend Class PadForm
         Me.FileExportTempRtfData.Text = resources.GetString("mnuFileExportTempNRtfData.Text")
         Me.FileExportTempRtfData.Visible = CType(resources.GetObject("mnuFileExportTempNRtfData.Visible"), Boolean)
         '
-        'DeleteMenuItem
+        '_menuFileExportTempData
         '
-        Me.DeleteMenuItem.Enabled = CType(resources.GetObject("mnuFileExportTempData.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.DeleteMenuItem, -1)
-        Me.DeleteMenuItem.Index = 1
-        Me.DeleteMenuItem.OwnerDraw = True
-        Me.DeleteMenuItem.Shortcut = CType(resources.GetObject("mnuFileExportTempData.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.DeleteMenuItem.ShowShortcut = CType(resources.GetObject("mnuFileExportTempData.ShowShortcut"), Boolean)
-        Me.DeleteMenuItem.Text = resources.GetString("mnuFileExportTempData.Text")
-        Me.DeleteMenuItem.Visible = CType(resources.GetObject("mnuFileExportTempData.Visible"), Boolean)
+        Me._menuFileExportTempData.Enabled = CType(resources.GetObject("mnuFileExportTempData.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileExportTempData, -1)
+        Me._menuFileExportTempData.Index = 1
+        Me._menuFileExportTempData.OwnerDraw = True
+        Me._menuFileExportTempData.Shortcut = CType(resources.GetObject("mnuFileExportTempData.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileExportTempData.ShowShortcut = CType(resources.GetObject("mnuFileExportTempData.ShowShortcut"), Boolean)
+        Me._menuFileExportTempData.Text = resources.GetString("mnuFileExportTempData.Text")
+        Me._menuFileExportTempData.Visible = CType(resources.GetObject("mnuFileExportTempData.Visible"), Boolean)
         '
         'FileExportTempDataXml
         '
         Me.FileExportTempDataXml.Enabled = CType(resources.GetObject("mnuFileExportTempDataXML.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FileExportTempDataXml, -1)
+        Me._enhancedMenu.SetImageIndex(Me.FileExportTempDataXml, -1)
         Me.FileExportTempDataXml.Index = 2
         Me.FileExportTempDataXml.OwnerDraw = True
         Me.FileExportTempDataXml.Shortcut = CType(resources.GetObject("mnuFileExportTempDataXML.Shortcut"), System.Windows.Forms.Shortcut)
@@ -694,21 +694,21 @@ Partial Friend Class PadForm
         Me.FileExportTempDataXml.Text = resources.GetString("mnuFileExportTempDataXML.Text")
         Me.FileExportTempDataXml.Visible = CType(resources.GetObject("mnuFileExportTempDataXML.Visible"), Boolean)
         '
-        'PreferencesMenuItem
+        '_menuFileExportRtf
         '
-        Me.PreferencesMenuItem.Enabled = CType(resources.GetObject("mnuFileExportRTF.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PreferencesMenuItem, -1)
-        Me.PreferencesMenuItem.Index = 3
-        Me.PreferencesMenuItem.OwnerDraw = True
-        Me.PreferencesMenuItem.Shortcut = CType(resources.GetObject("mnuFileExportRTF.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PreferencesMenuItem.ShowShortcut = CType(resources.GetObject("mnuFileExportRTF.ShowShortcut"), Boolean)
-        Me.PreferencesMenuItem.Text = resources.GetString("mnuFileExportRTF.Text")
-        Me.PreferencesMenuItem.Visible = CType(resources.GetObject("mnuFileExportRTF.Visible"), Boolean)
+        Me._menuFileExportRtf.Enabled = CType(resources.GetObject("mnuFileExportRTF.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileExportRtf, -1)
+        Me._menuFileExportRtf.Index = 3
+        Me._menuFileExportRtf.OwnerDraw = True
+        Me._menuFileExportRtf.Shortcut = CType(resources.GetObject("mnuFileExportRTF.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileExportRtf.ShowShortcut = CType(resources.GetObject("mnuFileExportRTF.ShowShortcut"), Boolean)
+        Me._menuFileExportRtf.Text = resources.GetString("mnuFileExportRTF.Text")
+        Me._menuFileExportRtf.Visible = CType(resources.GetObject("mnuFileExportRTF.Visible"), Boolean)
         '
         'FileExportTxt
         '
         Me.FileExportTxt.Enabled = CType(resources.GetObject("mnuFileExportTXT.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FileExportTxt, -1)
+        Me._enhancedMenu.SetImageIndex(Me.FileExportTxt, -1)
         Me.FileExportTxt.Index = 4
         Me.FileExportTxt.OwnerDraw = True
         Me.FileExportTxt.Shortcut = CType(resources.GetObject("mnuFileExportTXT.Shortcut"), System.Windows.Forms.Shortcut)
@@ -716,365 +716,365 @@ Partial Friend Class PadForm
         Me.FileExportTxt.Text = resources.GetString("mnuFileExportTXT.Text")
         Me.FileExportTxt.Visible = CType(resources.GetObject("mnuFileExportTXT.Visible"), Boolean)
         '
-        'SelectAllMenuItem
+        '_menuFileExportWizard
         '
-        Me.SelectAllMenuItem.Enabled = CType(resources.GetObject("mnuFileExportWizard.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.SelectAllMenuItem, -1)
-        Me.SelectAllMenuItem.Index = 5
-        Me.SelectAllMenuItem.OwnerDraw = True
-        Me.SelectAllMenuItem.Shortcut = CType(resources.GetObject("mnuFileExportWizard.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.SelectAllMenuItem.ShowShortcut = CType(resources.GetObject("mnuFileExportWizard.ShowShortcut"), Boolean)
-        Me.SelectAllMenuItem.Text = resources.GetString("mnuFileExportWizard.Text")
-        Me.SelectAllMenuItem.Visible = CType(resources.GetObject("mnuFileExportWizard.Visible"), Boolean)
+        Me._menuFileExportWizard.Enabled = CType(resources.GetObject("mnuFileExportWizard.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileExportWizard, -1)
+        Me._menuFileExportWizard.Index = 5
+        Me._menuFileExportWizard.OwnerDraw = True
+        Me._menuFileExportWizard.Shortcut = CType(resources.GetObject("mnuFileExportWizard.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileExportWizard.ShowShortcut = CType(resources.GetObject("mnuFileExportWizard.ShowShortcut"), Boolean)
+        Me._menuFileExportWizard.Text = resources.GetString("mnuFileExportWizard.Text")
+        Me._menuFileExportWizard.Visible = CType(resources.GetObject("mnuFileExportWizard.Visible"), Boolean)
         '
-        'EditSeparatorMenuItem
+        '_menuFileSeparatorThree
         '
-        Me.EditSeparatorMenuItem.Enabled = CType(resources.GetObject("MenuItem16.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.EditSeparatorMenuItem, -1)
-        Me.EditSeparatorMenuItem.Index = 5
-        Me.EditSeparatorMenuItem.OwnerDraw = True
-        Me.EditSeparatorMenuItem.Shortcut = CType(resources.GetObject("MenuItem16.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.EditSeparatorMenuItem.ShowShortcut = CType(resources.GetObject("MenuItem16.ShowShortcut"), Boolean)
-        Me.EditSeparatorMenuItem.Text = resources.GetString("MenuItem16.Text")
-        Me.EditSeparatorMenuItem.Visible = CType(resources.GetObject("MenuItem16.Visible"), Boolean)
+        Me._menuFileSeparatorThree.Enabled = CType(resources.GetObject("MenuItem16.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileSeparatorThree, -1)
+        Me._menuFileSeparatorThree.Index = 5
+        Me._menuFileSeparatorThree.OwnerDraw = True
+        Me._menuFileSeparatorThree.Shortcut = CType(resources.GetObject("MenuItem16.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileSeparatorThree.ShowShortcut = CType(resources.GetObject("MenuItem16.ShowShortcut"), Boolean)
+        Me._menuFileSeparatorThree.Text = resources.GetString("MenuItem16.Text")
+        Me._menuFileSeparatorThree.Visible = CType(resources.GetObject("MenuItem16.Visible"), Boolean)
         '
-        'ClickMenuItem38
+        '_menuFilePageSetup
         '
-        Me.ClickMenuItem38.Enabled = CType(resources.GetObject("mnuFilePageSetup.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem38, -1)
-        Me.ClickMenuItem38.Index = 6
-        Me.ClickMenuItem38.OwnerDraw = True
-        Me.ClickMenuItem38.Shortcut = CType(resources.GetObject("mnuFilePageSetup.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem38.ShowShortcut = CType(resources.GetObject("mnuFilePageSetup.ShowShortcut"), Boolean)
-        Me.ClickMenuItem38.Text = resources.GetString("mnuFilePageSetup.Text")
-        Me.ClickMenuItem38.Visible = CType(resources.GetObject("mnuFilePageSetup.Visible"), Boolean)
+        Me._menuFilePageSetup.Enabled = CType(resources.GetObject("mnuFilePageSetup.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFilePageSetup, -1)
+        Me._menuFilePageSetup.Index = 6
+        Me._menuFilePageSetup.OwnerDraw = True
+        Me._menuFilePageSetup.Shortcut = CType(resources.GetObject("mnuFilePageSetup.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFilePageSetup.ShowShortcut = CType(resources.GetObject("mnuFilePageSetup.ShowShortcut"), Boolean)
+        Me._menuFilePageSetup.Text = resources.GetString("mnuFilePageSetup.Text")
+        Me._menuFilePageSetup.Visible = CType(resources.GetObject("mnuFilePageSetup.Visible"), Boolean)
         '
-        'ClickMenuItem29
+        '_menuFilePrint
         '
-        Me.ClickMenuItem29.Enabled = CType(resources.GetObject("mnuFilePrint.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem29, -1)
-        Me.ClickMenuItem29.Index = 7
-        Me.ClickMenuItem29.OwnerDraw = True
-        Me.ClickMenuItem29.Shortcut = CType(resources.GetObject("mnuFilePrint.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem29.ShowShortcut = CType(resources.GetObject("mnuFilePrint.ShowShortcut"), Boolean)
-        Me.ClickMenuItem29.Text = resources.GetString("mnuFilePrint.Text")
-        Me.ClickMenuItem29.Visible = CType(resources.GetObject("mnuFilePrint.Visible"), Boolean)
+        Me._menuFilePrint.Enabled = CType(resources.GetObject("mnuFilePrint.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFilePrint, -1)
+        Me._menuFilePrint.Index = 7
+        Me._menuFilePrint.OwnerDraw = True
+        Me._menuFilePrint.Shortcut = CType(resources.GetObject("mnuFilePrint.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFilePrint.ShowShortcut = CType(resources.GetObject("mnuFilePrint.ShowShortcut"), Boolean)
+        Me._menuFilePrint.Text = resources.GetString("mnuFilePrint.Text")
+        Me._menuFilePrint.Visible = CType(resources.GetObject("mnuFilePrint.Visible"), Boolean)
         '
-        'ClickMenuItem02
+        '_menuFileSelectivePrint
         '
-        Me.ClickMenuItem02.Enabled = CType(resources.GetObject("mnuFileSelectivePrint.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem02, -1)
-        Me.ClickMenuItem02.Index = 8
-        Me.ClickMenuItem02.OwnerDraw = True
-        Me.ClickMenuItem02.Shortcut = CType(resources.GetObject("mnuFileSelectivePrint.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem02.ShowShortcut = CType(resources.GetObject("mnuFileSelectivePrint.ShowShortcut"), Boolean)
-        Me.ClickMenuItem02.Text = resources.GetString("mnuFileSelectivePrint.Text")
-        Me.ClickMenuItem02.Visible = CType(resources.GetObject("mnuFileSelectivePrint.Visible"), Boolean)
+        Me._menuFileSelectivePrint.Enabled = CType(resources.GetObject("mnuFileSelectivePrint.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileSelectivePrint, -1)
+        Me._menuFileSelectivePrint.Index = 8
+        Me._menuFileSelectivePrint.OwnerDraw = True
+        Me._menuFileSelectivePrint.Shortcut = CType(resources.GetObject("mnuFileSelectivePrint.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileSelectivePrint.ShowShortcut = CType(resources.GetObject("mnuFileSelectivePrint.ShowShortcut"), Boolean)
+        Me._menuFileSelectivePrint.Text = resources.GetString("mnuFileSelectivePrint.Text")
+        Me._menuFileSelectivePrint.Visible = CType(resources.GetObject("mnuFileSelectivePrint.Visible"), Boolean)
         '
-        'PlainMenuItem01
+        '_menuFileSeparator
         '
-        Me.PlainMenuItem01.Enabled = CType(resources.GetObject("MenuItem3.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem01, -1)
-        Me.PlainMenuItem01.Index = 9
-        Me.PlainMenuItem01.OwnerDraw = True
-        Me.PlainMenuItem01.Shortcut = CType(resources.GetObject("MenuItem3.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem01.ShowShortcut = CType(resources.GetObject("MenuItem3.ShowShortcut"), Boolean)
-        Me.PlainMenuItem01.Text = resources.GetString("MenuItem3.Text")
-        Me.PlainMenuItem01.Visible = CType(resources.GetObject("MenuItem3.Visible"), Boolean)
+        Me._menuFileSeparator.Enabled = CType(resources.GetObject("MenuItem3.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileSeparator, -1)
+        Me._menuFileSeparator.Index = 9
+        Me._menuFileSeparator.OwnerDraw = True
+        Me._menuFileSeparator.Shortcut = CType(resources.GetObject("MenuItem3.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileSeparator.ShowShortcut = CType(resources.GetObject("MenuItem3.ShowShortcut"), Boolean)
+        Me._menuFileSeparator.Text = resources.GetString("MenuItem3.Text")
+        Me._menuFileSeparator.Visible = CType(resources.GetObject("MenuItem3.Visible"), Boolean)
         '
-        'ClickMenuItem03
+        '_menuFileExit
         '
-        Me.ClickMenuItem03.Enabled = CType(resources.GetObject("mnuFileExit.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem03, -1)
-        Me.ClickMenuItem03.Index = 10
-        Me.ClickMenuItem03.OwnerDraw = True
-        Me.ClickMenuItem03.Shortcut = CType(resources.GetObject("mnuFileExit.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem03.ShowShortcut = CType(resources.GetObject("mnuFileExit.ShowShortcut"), Boolean)
-        Me.ClickMenuItem03.Text = resources.GetString("mnuFileExit.Text")
-        Me.ClickMenuItem03.Visible = CType(resources.GetObject("mnuFileExit.Visible"), Boolean)
+        Me._menuFileExit.Enabled = CType(resources.GetObject("mnuFileExit.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFileExit, -1)
+        Me._menuFileExit.Index = 10
+        Me._menuFileExit.OwnerDraw = True
+        Me._menuFileExit.Shortcut = CType(resources.GetObject("mnuFileExit.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFileExit.ShowShortcut = CType(resources.GetObject("mnuFileExit.ShowShortcut"), Boolean)
+        Me._menuFileExit.Text = resources.GetString("mnuFileExit.Text")
+        Me._menuFileExit.Visible = CType(resources.GetObject("mnuFileExit.Visible"), Boolean)
         '
-        'SelectMenuItem01
+        '_menuEdit
         '
-        Me.SelectMenuItem01.Enabled = CType(resources.GetObject("mnuEdit.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.SelectMenuItem01, -1)
-        Me.SelectMenuItem01.Index = 1
-        Me.SelectMenuItem01.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.ClickMenuItem10, Me.ClickMenuItem09, Me.PlainMenuItem04, Me.ClickMenuItem04, Me.ClickMenuItem05, Me.ClickMenuItem06, Me.StrikethroughMenuItem, Me.PlainMenuItem03, Me.ClickMenuItem08, Me.PlainMenuItem17, Me.ClickMenuItem42, Me.FontMenuItem, Me.RedoMenuItem})
-        Me.SelectMenuItem01.OwnerDraw = True
-        Me.SelectMenuItem01.Shortcut = CType(resources.GetObject("mnuEdit.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.SelectMenuItem01.ShowShortcut = CType(resources.GetObject("mnuEdit.ShowShortcut"), Boolean)
-        Me.SelectMenuItem01.Text = resources.GetString("mnuEdit.Text")
-        Me.SelectMenuItem01.Visible = CType(resources.GetObject("mnuEdit.Visible"), Boolean)
+        Me._menuEdit.Enabled = CType(resources.GetObject("mnuEdit.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEdit, -1)
+        Me._menuEdit.Index = 1
+        Me._menuEdit.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me._menuEditUndo, Me._menuEditRedo, Me._menuEditSeparatorTwo, Me._menuEditCut, Me._menuEditCopy, Me._menuEditPaste, Me._menuEditDelete, Me._menuEditSeparator, Me._menuEditSelectAll, Me._menuEditSeparatorThree, Me._menuEditFindReplace, Me._menuEditFindTopic, Me._menuEditFindTemplateTopic})
+        Me._menuEdit.OwnerDraw = True
+        Me._menuEdit.Shortcut = CType(resources.GetObject("mnuEdit.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEdit.ShowShortcut = CType(resources.GetObject("mnuEdit.ShowShortcut"), Boolean)
+        Me._menuEdit.Text = resources.GetString("mnuEdit.Text")
+        Me._menuEdit.Visible = CType(resources.GetObject("mnuEdit.Visible"), Boolean)
         '
-        'ClickMenuItem10
+        '_menuEditUndo
         '
-        Me.ClickMenuItem10.Enabled = CType(resources.GetObject("mnuEditUndo.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem10, -1)
-        Me.ClickMenuItem10.Index = 0
-        Me.ClickMenuItem10.OwnerDraw = True
-        Me.ClickMenuItem10.Shortcut = CType(resources.GetObject("mnuEditUndo.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem10.ShowShortcut = CType(resources.GetObject("mnuEditUndo.ShowShortcut"), Boolean)
-        Me.ClickMenuItem10.Text = resources.GetString("mnuEditUndo.Text")
-        Me.ClickMenuItem10.Visible = CType(resources.GetObject("mnuEditUndo.Visible"), Boolean)
+        Me._menuEditUndo.Enabled = CType(resources.GetObject("mnuEditUndo.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEditUndo, -1)
+        Me._menuEditUndo.Index = 0
+        Me._menuEditUndo.OwnerDraw = True
+        Me._menuEditUndo.Shortcut = CType(resources.GetObject("mnuEditUndo.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEditUndo.ShowShortcut = CType(resources.GetObject("mnuEditUndo.ShowShortcut"), Boolean)
+        Me._menuEditUndo.Text = resources.GetString("mnuEditUndo.Text")
+        Me._menuEditUndo.Visible = CType(resources.GetObject("mnuEditUndo.Visible"), Boolean)
         '
-        'ClickMenuItem09
+        '_menuEditRedo
         '
-        Me.ClickMenuItem09.Enabled = CType(resources.GetObject("mnuEditRedo.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem09, -1)
-        Me.ClickMenuItem09.Index = 1
-        Me.ClickMenuItem09.OwnerDraw = True
-        Me.ClickMenuItem09.Shortcut = CType(resources.GetObject("mnuEditRedo.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem09.ShowShortcut = CType(resources.GetObject("mnuEditRedo.ShowShortcut"), Boolean)
-        Me.ClickMenuItem09.Text = resources.GetString("mnuEditRedo.Text")
-        Me.ClickMenuItem09.Visible = CType(resources.GetObject("mnuEditRedo.Visible"), Boolean)
+        Me._menuEditRedo.Enabled = CType(resources.GetObject("mnuEditRedo.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEditRedo, -1)
+        Me._menuEditRedo.Index = 1
+        Me._menuEditRedo.OwnerDraw = True
+        Me._menuEditRedo.Shortcut = CType(resources.GetObject("mnuEditRedo.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEditRedo.ShowShortcut = CType(resources.GetObject("mnuEditRedo.ShowShortcut"), Boolean)
+        Me._menuEditRedo.Text = resources.GetString("mnuEditRedo.Text")
+        Me._menuEditRedo.Visible = CType(resources.GetObject("mnuEditRedo.Visible"), Boolean)
         '
-        'PlainMenuItem04
+        '_menuEditSeparatorTwo
         '
-        Me.PlainMenuItem04.Enabled = CType(resources.GetObject("MenuItem4.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem04, -1)
-        Me.PlainMenuItem04.Index = 2
-        Me.PlainMenuItem04.OwnerDraw = True
-        Me.PlainMenuItem04.Shortcut = CType(resources.GetObject("MenuItem4.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem04.ShowShortcut = CType(resources.GetObject("MenuItem4.ShowShortcut"), Boolean)
-        Me.PlainMenuItem04.Text = resources.GetString("MenuItem4.Text")
-        Me.PlainMenuItem04.Visible = CType(resources.GetObject("MenuItem4.Visible"), Boolean)
+        Me._menuEditSeparatorTwo.Enabled = CType(resources.GetObject("MenuItem4.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEditSeparatorTwo, -1)
+        Me._menuEditSeparatorTwo.Index = 2
+        Me._menuEditSeparatorTwo.OwnerDraw = True
+        Me._menuEditSeparatorTwo.Shortcut = CType(resources.GetObject("MenuItem4.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEditSeparatorTwo.ShowShortcut = CType(resources.GetObject("MenuItem4.ShowShortcut"), Boolean)
+        Me._menuEditSeparatorTwo.Text = resources.GetString("MenuItem4.Text")
+        Me._menuEditSeparatorTwo.Visible = CType(resources.GetObject("MenuItem4.Visible"), Boolean)
         '
-        'ClickMenuItem04
+        '_menuEditCut
         '
-        Me.ClickMenuItem04.Enabled = CType(resources.GetObject("mnuEditCut.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem04, -1)
-        Me.ClickMenuItem04.Index = 3
-        Me.ClickMenuItem04.OwnerDraw = True
-        Me.ClickMenuItem04.Shortcut = CType(resources.GetObject("mnuEditCut.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem04.ShowShortcut = CType(resources.GetObject("mnuEditCut.ShowShortcut"), Boolean)
-        Me.ClickMenuItem04.Text = resources.GetString("mnuEditCut.Text")
-        Me.ClickMenuItem04.Visible = CType(resources.GetObject("mnuEditCut.Visible"), Boolean)
+        Me._menuEditCut.Enabled = CType(resources.GetObject("mnuEditCut.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEditCut, -1)
+        Me._menuEditCut.Index = 3
+        Me._menuEditCut.OwnerDraw = True
+        Me._menuEditCut.Shortcut = CType(resources.GetObject("mnuEditCut.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEditCut.ShowShortcut = CType(resources.GetObject("mnuEditCut.ShowShortcut"), Boolean)
+        Me._menuEditCut.Text = resources.GetString("mnuEditCut.Text")
+        Me._menuEditCut.Visible = CType(resources.GetObject("mnuEditCut.Visible"), Boolean)
         '
-        'ClickMenuItem05
+        '_menuEditCopy
         '
-        Me.ClickMenuItem05.Enabled = CType(resources.GetObject("mnuEditCopy.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem05, -1)
-        Me.ClickMenuItem05.Index = 4
-        Me.ClickMenuItem05.OwnerDraw = True
-        Me.ClickMenuItem05.Shortcut = CType(resources.GetObject("mnuEditCopy.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem05.ShowShortcut = CType(resources.GetObject("mnuEditCopy.ShowShortcut"), Boolean)
-        Me.ClickMenuItem05.Text = resources.GetString("mnuEditCopy.Text")
-        Me.ClickMenuItem05.Visible = CType(resources.GetObject("mnuEditCopy.Visible"), Boolean)
+        Me._menuEditCopy.Enabled = CType(resources.GetObject("mnuEditCopy.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEditCopy, -1)
+        Me._menuEditCopy.Index = 4
+        Me._menuEditCopy.OwnerDraw = True
+        Me._menuEditCopy.Shortcut = CType(resources.GetObject("mnuEditCopy.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEditCopy.ShowShortcut = CType(resources.GetObject("mnuEditCopy.ShowShortcut"), Boolean)
+        Me._menuEditCopy.Text = resources.GetString("mnuEditCopy.Text")
+        Me._menuEditCopy.Visible = CType(resources.GetObject("mnuEditCopy.Visible"), Boolean)
         '
-        'ClickMenuItem06
+        '_menuEditPaste
         '
-        Me.ClickMenuItem06.Enabled = CType(resources.GetObject("mnuEditPaste.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem06, -1)
-        Me.ClickMenuItem06.Index = 5
-        Me.ClickMenuItem06.OwnerDraw = True
-        Me.ClickMenuItem06.Shortcut = CType(resources.GetObject("mnuEditPaste.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem06.ShowShortcut = CType(resources.GetObject("mnuEditPaste.ShowShortcut"), Boolean)
-        Me.ClickMenuItem06.Text = resources.GetString("mnuEditPaste.Text")
-        Me.ClickMenuItem06.Visible = CType(resources.GetObject("mnuEditPaste.Visible"), Boolean)
+        Me._menuEditPaste.Enabled = CType(resources.GetObject("mnuEditPaste.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEditPaste, -1)
+        Me._menuEditPaste.Index = 5
+        Me._menuEditPaste.OwnerDraw = True
+        Me._menuEditPaste.Shortcut = CType(resources.GetObject("mnuEditPaste.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEditPaste.ShowShortcut = CType(resources.GetObject("mnuEditPaste.ShowShortcut"), Boolean)
+        Me._menuEditPaste.Text = resources.GetString("mnuEditPaste.Text")
+        Me._menuEditPaste.Visible = CType(resources.GetObject("mnuEditPaste.Visible"), Boolean)
         '
-        'StrikethroughMenuItem
+        '_menuEditDelete
         '
-        Me.StrikethroughMenuItem.Enabled = CType(resources.GetObject("mnuEditDelete.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.StrikethroughMenuItem, -1)
-        Me.StrikethroughMenuItem.Index = 6
-        Me.StrikethroughMenuItem.OwnerDraw = True
-        Me.StrikethroughMenuItem.Shortcut = CType(resources.GetObject("mnuEditDelete.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.StrikethroughMenuItem.ShowShortcut = CType(resources.GetObject("mnuEditDelete.ShowShortcut"), Boolean)
-        Me.StrikethroughMenuItem.Text = resources.GetString("mnuEditDelete.Text")
-        Me.StrikethroughMenuItem.Visible = CType(resources.GetObject("mnuEditDelete.Visible"), Boolean)
+        Me._menuEditDelete.Enabled = CType(resources.GetObject("mnuEditDelete.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEditDelete, -1)
+        Me._menuEditDelete.Index = 6
+        Me._menuEditDelete.OwnerDraw = True
+        Me._menuEditDelete.Shortcut = CType(resources.GetObject("mnuEditDelete.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEditDelete.ShowShortcut = CType(resources.GetObject("mnuEditDelete.ShowShortcut"), Boolean)
+        Me._menuEditDelete.Text = resources.GetString("mnuEditDelete.Text")
+        Me._menuEditDelete.Visible = CType(resources.GetObject("mnuEditDelete.Visible"), Boolean)
         '
-        'PlainMenuItem03
+        '_menuEditSeparator
         '
-        Me.PlainMenuItem03.Enabled = CType(resources.GetObject("MenuItem8.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem03, -1)
-        Me.PlainMenuItem03.Index = 7
-        Me.PlainMenuItem03.OwnerDraw = True
-        Me.PlainMenuItem03.Shortcut = CType(resources.GetObject("MenuItem8.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem03.ShowShortcut = CType(resources.GetObject("MenuItem8.ShowShortcut"), Boolean)
-        Me.PlainMenuItem03.Text = resources.GetString("MenuItem8.Text")
-        Me.PlainMenuItem03.Visible = CType(resources.GetObject("MenuItem8.Visible"), Boolean)
+        Me._menuEditSeparator.Enabled = CType(resources.GetObject("MenuItem8.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEditSeparator, -1)
+        Me._menuEditSeparator.Index = 7
+        Me._menuEditSeparator.OwnerDraw = True
+        Me._menuEditSeparator.Shortcut = CType(resources.GetObject("MenuItem8.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEditSeparator.ShowShortcut = CType(resources.GetObject("MenuItem8.ShowShortcut"), Boolean)
+        Me._menuEditSeparator.Text = resources.GetString("MenuItem8.Text")
+        Me._menuEditSeparator.Visible = CType(resources.GetObject("MenuItem8.Visible"), Boolean)
         '
-        'ClickMenuItem08
+        '_menuEditSelectAll
         '
-        Me.ClickMenuItem08.Enabled = CType(resources.GetObject("mnuEditSelectAll.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem08, -1)
-        Me.ClickMenuItem08.Index = 8
-        Me.ClickMenuItem08.OwnerDraw = True
-        Me.ClickMenuItem08.Shortcut = CType(resources.GetObject("mnuEditSelectAll.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem08.ShowShortcut = CType(resources.GetObject("mnuEditSelectAll.ShowShortcut"), Boolean)
-        Me.ClickMenuItem08.Text = resources.GetString("mnuEditSelectAll.Text")
-        Me.ClickMenuItem08.Visible = CType(resources.GetObject("mnuEditSelectAll.Visible"), Boolean)
+        Me._menuEditSelectAll.Enabled = CType(resources.GetObject("mnuEditSelectAll.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEditSelectAll, -1)
+        Me._menuEditSelectAll.Index = 8
+        Me._menuEditSelectAll.OwnerDraw = True
+        Me._menuEditSelectAll.Shortcut = CType(resources.GetObject("mnuEditSelectAll.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEditSelectAll.ShowShortcut = CType(resources.GetObject("mnuEditSelectAll.ShowShortcut"), Boolean)
+        Me._menuEditSelectAll.Text = resources.GetString("mnuEditSelectAll.Text")
+        Me._menuEditSelectAll.Visible = CType(resources.GetObject("mnuEditSelectAll.Visible"), Boolean)
         '
-        'PlainMenuItem17
+        '_menuEditSeparatorThree
         '
-        Me.PlainMenuItem17.Enabled = CType(resources.GetObject("MenuItem15.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem17, -1)
-        Me.PlainMenuItem17.Index = 9
-        Me.PlainMenuItem17.OwnerDraw = True
-        Me.PlainMenuItem17.Shortcut = CType(resources.GetObject("MenuItem15.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem17.ShowShortcut = CType(resources.GetObject("MenuItem15.ShowShortcut"), Boolean)
-        Me.PlainMenuItem17.Text = resources.GetString("MenuItem15.Text")
-        Me.PlainMenuItem17.Visible = CType(resources.GetObject("MenuItem15.Visible"), Boolean)
+        Me._menuEditSeparatorThree.Enabled = CType(resources.GetObject("MenuItem15.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEditSeparatorThree, -1)
+        Me._menuEditSeparatorThree.Index = 9
+        Me._menuEditSeparatorThree.OwnerDraw = True
+        Me._menuEditSeparatorThree.Shortcut = CType(resources.GetObject("MenuItem15.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEditSeparatorThree.ShowShortcut = CType(resources.GetObject("MenuItem15.ShowShortcut"), Boolean)
+        Me._menuEditSeparatorThree.Text = resources.GetString("MenuItem15.Text")
+        Me._menuEditSeparatorThree.Visible = CType(resources.GetObject("MenuItem15.Visible"), Boolean)
         '
-        'ClickMenuItem42
+        '_menuEditFindReplace
         '
-        Me.ClickMenuItem42.Enabled = CType(resources.GetObject("mnuEditFindReplace.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem42, -1)
-        Me.ClickMenuItem42.Index = 10
-        Me.ClickMenuItem42.OwnerDraw = True
-        Me.ClickMenuItem42.Shortcut = CType(resources.GetObject("mnuEditFindReplace.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem42.ShowShortcut = CType(resources.GetObject("mnuEditFindReplace.ShowShortcut"), Boolean)
-        Me.ClickMenuItem42.Text = resources.GetString("mnuEditFindReplace.Text")
-        Me.ClickMenuItem42.Visible = CType(resources.GetObject("mnuEditFindReplace.Visible"), Boolean)
+        Me._menuEditFindReplace.Enabled = CType(resources.GetObject("mnuEditFindReplace.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEditFindReplace, -1)
+        Me._menuEditFindReplace.Index = 10
+        Me._menuEditFindReplace.OwnerDraw = True
+        Me._menuEditFindReplace.Shortcut = CType(resources.GetObject("mnuEditFindReplace.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEditFindReplace.ShowShortcut = CType(resources.GetObject("mnuEditFindReplace.ShowShortcut"), Boolean)
+        Me._menuEditFindReplace.Text = resources.GetString("mnuEditFindReplace.Text")
+        Me._menuEditFindReplace.Visible = CType(resources.GetObject("mnuEditFindReplace.Visible"), Boolean)
         '
-        'FontMenuItem
+        '_menuEditFindTopic
         '
-        Me.FontMenuItem.Enabled = CType(resources.GetObject("mnuEditFindTopic.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FontMenuItem, -1)
-        Me.FontMenuItem.Index = 11
-        Me.FontMenuItem.OwnerDraw = True
-        Me.FontMenuItem.Shortcut = CType(resources.GetObject("mnuEditFindTopic.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.FontMenuItem.ShowShortcut = CType(resources.GetObject("mnuEditFindTopic.ShowShortcut"), Boolean)
-        Me.FontMenuItem.Text = resources.GetString("mnuEditFindTopic.Text")
-        Me.FontMenuItem.Visible = CType(resources.GetObject("mnuEditFindTopic.Visible"), Boolean)
+        Me._menuEditFindTopic.Enabled = CType(resources.GetObject("mnuEditFindTopic.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEditFindTopic, -1)
+        Me._menuEditFindTopic.Index = 11
+        Me._menuEditFindTopic.OwnerDraw = True
+        Me._menuEditFindTopic.Shortcut = CType(resources.GetObject("mnuEditFindTopic.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEditFindTopic.ShowShortcut = CType(resources.GetObject("mnuEditFindTopic.ShowShortcut"), Boolean)
+        Me._menuEditFindTopic.Text = resources.GetString("mnuEditFindTopic.Text")
+        Me._menuEditFindTopic.Visible = CType(resources.GetObject("mnuEditFindTopic.Visible"), Boolean)
         '
-        'RedoMenuItem
+        '_menuEditFindTemplateTopic
         '
-        Me.RedoMenuItem.Enabled = CType(resources.GetObject("mnuEditFindTemplateTopic.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.RedoMenuItem, -1)
-        Me.RedoMenuItem.Index = 12
-        Me.RedoMenuItem.OwnerDraw = True
-        Me.RedoMenuItem.Shortcut = CType(resources.GetObject("mnuEditFindTemplateTopic.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.RedoMenuItem.ShowShortcut = CType(resources.GetObject("mnuEditFindTemplateTopic.ShowShortcut"), Boolean)
-        Me.RedoMenuItem.Text = resources.GetString("mnuEditFindTemplateTopic.Text")
-        Me.RedoMenuItem.Visible = CType(resources.GetObject("mnuEditFindTemplateTopic.Visible"), Boolean)
+        Me._menuEditFindTemplateTopic.Enabled = CType(resources.GetObject("mnuEditFindTemplateTopic.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuEditFindTemplateTopic, -1)
+        Me._menuEditFindTemplateTopic.Index = 12
+        Me._menuEditFindTemplateTopic.OwnerDraw = True
+        Me._menuEditFindTemplateTopic.Shortcut = CType(resources.GetObject("mnuEditFindTemplateTopic.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuEditFindTemplateTopic.ShowShortcut = CType(resources.GetObject("mnuEditFindTemplateTopic.ShowShortcut"), Boolean)
+        Me._menuEditFindTemplateTopic.Text = resources.GetString("mnuEditFindTemplateTopic.Text")
+        Me._menuEditFindTemplateTopic.Visible = CType(resources.GetObject("mnuEditFindTemplateTopic.Visible"), Boolean)
         '
-        'TemplatesMenu
+        '_menuView
         '
-        Me.TemplatesMenu.Enabled = CType(resources.GetObject("mnuView.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.TemplatesMenu, -1)
-        Me.TemplatesMenu.Index = 2
-        Me.TemplatesMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.TemplatesSeparator, Me.LayoutSeparator, Me.CloseMenuItem, Me.ViewExtra, Me.ViewAlwaysOnTop})
-        Me.TemplatesMenu.OwnerDraw = True
-        Me.TemplatesMenu.Shortcut = CType(resources.GetObject("mnuView.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.TemplatesMenu.ShowShortcut = CType(resources.GetObject("mnuView.ShowShortcut"), Boolean)
-        Me.TemplatesMenu.Text = resources.GetString("mnuView.Text")
-        Me.TemplatesMenu.Visible = CType(resources.GetObject("mnuView.Visible"), Boolean)
+        Me._menuView.Enabled = CType(resources.GetObject("mnuView.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuView, -1)
+        Me._menuView.Index = 2
+        Me._menuView.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me._menuViewToolbars, Me._menuViewSeparator, Me._menuViewWordWrap, Me._menuViewSeparatorTwo, Me.ViewAlwaysOnTop})
+        Me._menuView.OwnerDraw = True
+        Me._menuView.Shortcut = CType(resources.GetObject("mnuView.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuView.ShowShortcut = CType(resources.GetObject("mnuView.ShowShortcut"), Boolean)
+        Me._menuView.Text = resources.GetString("mnuView.Text")
+        Me._menuView.Visible = CType(resources.GetObject("mnuView.Visible"), Boolean)
         '
-        'TemplatesSeparator
+        '_menuViewToolbars
         '
-        Me.TemplatesSeparator.Enabled = CType(resources.GetObject("mnuViewToolbars.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.TemplatesSeparator, -1)
-        Me.TemplatesSeparator.Index = 0
-        Me.TemplatesSeparator.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.InsertImageMenuItem, Me.InsertTableMenuItem, Me.InsertLinkMenuItem, Me.InsertHorizontalRuleMenuItem, Me.SpellCheckSeparator, Me.SpellCheckMenuItem})
-        Me.TemplatesSeparator.OwnerDraw = True
-        Me.TemplatesSeparator.Shortcut = CType(resources.GetObject("mnuViewToolbars.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.TemplatesSeparator.ShowShortcut = CType(resources.GetObject("mnuViewToolbars.ShowShortcut"), Boolean)
-        Me.TemplatesSeparator.Text = resources.GetString("mnuViewToolbars.Text")
-        Me.TemplatesSeparator.Visible = CType(resources.GetObject("mnuViewToolbars.Visible"), Boolean)
+        Me._menuViewToolbars.Enabled = CType(resources.GetObject("mnuViewToolbars.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuViewToolbars, -1)
+        Me._menuViewToolbars.Index = 0
+        Me._menuViewToolbars.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me._menuViewToolbar1, Me._menuViewToolbar2, Me._menuViewToolbar3, Me._menuViewToolbar4, Me._menuViewToolbarsSeparator, Me._menuViewToolbarReset})
+        Me._menuViewToolbars.OwnerDraw = True
+        Me._menuViewToolbars.Shortcut = CType(resources.GetObject("mnuViewToolbars.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuViewToolbars.ShowShortcut = CType(resources.GetObject("mnuViewToolbars.ShowShortcut"), Boolean)
+        Me._menuViewToolbars.Text = resources.GetString("mnuViewToolbars.Text")
+        Me._menuViewToolbars.Visible = CType(resources.GetObject("mnuViewToolbars.Visible"), Boolean)
         '
-        'InsertImageMenuItem
+        '_menuViewToolbar1
         '
-        Me.InsertImageMenuItem.Enabled = CType(resources.GetObject("mnuViewToolbar1.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertImageMenuItem, -1)
-        Me.InsertImageMenuItem.Index = 0
-        Me.InsertImageMenuItem.OwnerDraw = True
-        Me.InsertImageMenuItem.Shortcut = CType(resources.GetObject("mnuViewToolbar1.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.InsertImageMenuItem.ShowShortcut = CType(resources.GetObject("mnuViewToolbar1.ShowShortcut"), Boolean)
-        Me.InsertImageMenuItem.Text = resources.GetString("mnuViewToolbar1.Text")
-        Me.InsertImageMenuItem.Visible = CType(resources.GetObject("mnuViewToolbar1.Visible"), Boolean)
+        Me._menuViewToolbar1.Enabled = CType(resources.GetObject("mnuViewToolbar1.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuViewToolbar1, -1)
+        Me._menuViewToolbar1.Index = 0
+        Me._menuViewToolbar1.OwnerDraw = True
+        Me._menuViewToolbar1.Shortcut = CType(resources.GetObject("mnuViewToolbar1.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuViewToolbar1.ShowShortcut = CType(resources.GetObject("mnuViewToolbar1.ShowShortcut"), Boolean)
+        Me._menuViewToolbar1.Text = resources.GetString("mnuViewToolbar1.Text")
+        Me._menuViewToolbar1.Visible = CType(resources.GetObject("mnuViewToolbar1.Visible"), Boolean)
         '
-        'InsertTableMenuItem
+        '_menuViewToolbar2
         '
-        Me.InsertTableMenuItem.Enabled = CType(resources.GetObject("mnuViewToolbar2.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertTableMenuItem, -1)
-        Me.InsertTableMenuItem.Index = 1
-        Me.InsertTableMenuItem.OwnerDraw = True
-        Me.InsertTableMenuItem.Shortcut = CType(resources.GetObject("mnuViewToolbar2.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.InsertTableMenuItem.ShowShortcut = CType(resources.GetObject("mnuViewToolbar2.ShowShortcut"), Boolean)
-        Me.InsertTableMenuItem.Text = resources.GetString("mnuViewToolbar2.Text")
-        Me.InsertTableMenuItem.Visible = CType(resources.GetObject("mnuViewToolbar2.Visible"), Boolean)
+        Me._menuViewToolbar2.Enabled = CType(resources.GetObject("mnuViewToolbar2.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuViewToolbar2, -1)
+        Me._menuViewToolbar2.Index = 1
+        Me._menuViewToolbar2.OwnerDraw = True
+        Me._menuViewToolbar2.Shortcut = CType(resources.GetObject("mnuViewToolbar2.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuViewToolbar2.ShowShortcut = CType(resources.GetObject("mnuViewToolbar2.ShowShortcut"), Boolean)
+        Me._menuViewToolbar2.Text = resources.GetString("mnuViewToolbar2.Text")
+        Me._menuViewToolbar2.Visible = CType(resources.GetObject("mnuViewToolbar2.Visible"), Boolean)
         '
-        'InsertLinkMenuItem
+        '_menuViewToolbar3
         '
-        Me.InsertLinkMenuItem.Enabled = CType(resources.GetObject("mnuViewToolbar3.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertLinkMenuItem, -1)
-        Me.InsertLinkMenuItem.Index = 2
-        Me.InsertLinkMenuItem.OwnerDraw = True
-        Me.InsertLinkMenuItem.Shortcut = CType(resources.GetObject("mnuViewToolbar3.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.InsertLinkMenuItem.ShowShortcut = CType(resources.GetObject("mnuViewToolbar3.ShowShortcut"), Boolean)
-        Me.InsertLinkMenuItem.Text = resources.GetString("mnuViewToolbar3.Text")
-        Me.InsertLinkMenuItem.Visible = CType(resources.GetObject("mnuViewToolbar3.Visible"), Boolean)
+        Me._menuViewToolbar3.Enabled = CType(resources.GetObject("mnuViewToolbar3.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuViewToolbar3, -1)
+        Me._menuViewToolbar3.Index = 2
+        Me._menuViewToolbar3.OwnerDraw = True
+        Me._menuViewToolbar3.Shortcut = CType(resources.GetObject("mnuViewToolbar3.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuViewToolbar3.ShowShortcut = CType(resources.GetObject("mnuViewToolbar3.ShowShortcut"), Boolean)
+        Me._menuViewToolbar3.Text = resources.GetString("mnuViewToolbar3.Text")
+        Me._menuViewToolbar3.Visible = CType(resources.GetObject("mnuViewToolbar3.Visible"), Boolean)
         '
-        'InsertHorizontalRuleMenuItem
+        '_menuViewToolbar4
         '
-        Me.InsertHorizontalRuleMenuItem.Enabled = CType(resources.GetObject("mnuViewToolbar4.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertHorizontalRuleMenuItem, -1)
-        Me.InsertHorizontalRuleMenuItem.Index = 3
-        Me.InsertHorizontalRuleMenuItem.OwnerDraw = True
-        Me.InsertHorizontalRuleMenuItem.Shortcut = CType(resources.GetObject("mnuViewToolbar4.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.InsertHorizontalRuleMenuItem.ShowShortcut = CType(resources.GetObject("mnuViewToolbar4.ShowShortcut"), Boolean)
-        Me.InsertHorizontalRuleMenuItem.Text = resources.GetString("mnuViewToolbar4.Text")
-        Me.InsertHorizontalRuleMenuItem.Visible = CType(resources.GetObject("mnuViewToolbar4.Visible"), Boolean)
+        Me._menuViewToolbar4.Enabled = CType(resources.GetObject("mnuViewToolbar4.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuViewToolbar4, -1)
+        Me._menuViewToolbar4.Index = 3
+        Me._menuViewToolbar4.OwnerDraw = True
+        Me._menuViewToolbar4.Shortcut = CType(resources.GetObject("mnuViewToolbar4.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuViewToolbar4.ShowShortcut = CType(resources.GetObject("mnuViewToolbar4.ShowShortcut"), Boolean)
+        Me._menuViewToolbar4.Text = resources.GetString("mnuViewToolbar4.Text")
+        Me._menuViewToolbar4.Visible = CType(resources.GetObject("mnuViewToolbar4.Visible"), Boolean)
         '
-        'SpellCheckSeparator
+        '_menuViewToolbarsSeparator
         '
-        Me.SpellCheckSeparator.Enabled = CType(resources.GetObject("MenuItem14.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.SpellCheckSeparator, -1)
-        Me.SpellCheckSeparator.Index = 4
-        Me.SpellCheckSeparator.OwnerDraw = True
-        Me.SpellCheckSeparator.Shortcut = CType(resources.GetObject("MenuItem14.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.SpellCheckSeparator.ShowShortcut = CType(resources.GetObject("MenuItem14.ShowShortcut"), Boolean)
-        Me.SpellCheckSeparator.Text = resources.GetString("MenuItem14.Text")
-        Me.SpellCheckSeparator.Visible = CType(resources.GetObject("MenuItem14.Visible"), Boolean)
+        Me._menuViewToolbarsSeparator.Enabled = CType(resources.GetObject("MenuItem14.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuViewToolbarsSeparator, -1)
+        Me._menuViewToolbarsSeparator.Index = 4
+        Me._menuViewToolbarsSeparator.OwnerDraw = True
+        Me._menuViewToolbarsSeparator.Shortcut = CType(resources.GetObject("MenuItem14.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuViewToolbarsSeparator.ShowShortcut = CType(resources.GetObject("MenuItem14.ShowShortcut"), Boolean)
+        Me._menuViewToolbarsSeparator.Text = resources.GetString("MenuItem14.Text")
+        Me._menuViewToolbarsSeparator.Visible = CType(resources.GetObject("MenuItem14.Visible"), Boolean)
         '
-        'SpellCheckMenuItem
+        '_menuViewToolbarReset
         '
-        Me.SpellCheckMenuItem.Enabled = CType(resources.GetObject("mnuViewToolbarReset.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.SpellCheckMenuItem, -1)
-        Me.SpellCheckMenuItem.Index = 5
-        Me.SpellCheckMenuItem.OwnerDraw = True
-        Me.SpellCheckMenuItem.Shortcut = CType(resources.GetObject("mnuViewToolbarReset.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.SpellCheckMenuItem.ShowShortcut = CType(resources.GetObject("mnuViewToolbarReset.ShowShortcut"), Boolean)
-        Me.SpellCheckMenuItem.Text = resources.GetString("mnuViewToolbarReset.Text")
-        Me.SpellCheckMenuItem.Visible = CType(resources.GetObject("mnuViewToolbarReset.Visible"), Boolean)
+        Me._menuViewToolbarReset.Enabled = CType(resources.GetObject("mnuViewToolbarReset.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuViewToolbarReset, -1)
+        Me._menuViewToolbarReset.Index = 5
+        Me._menuViewToolbarReset.OwnerDraw = True
+        Me._menuViewToolbarReset.Shortcut = CType(resources.GetObject("mnuViewToolbarReset.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuViewToolbarReset.ShowShortcut = CType(resources.GetObject("mnuViewToolbarReset.ShowShortcut"), Boolean)
+        Me._menuViewToolbarReset.Text = resources.GetString("mnuViewToolbarReset.Text")
+        Me._menuViewToolbarReset.Visible = CType(resources.GetObject("mnuViewToolbarReset.Visible"), Boolean)
         '
-        'LayoutSeparator
+        '_menuViewSeparator
         '
-        Me.LayoutSeparator.Enabled = CType(resources.GetObject("MenuItem21.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.LayoutSeparator, -1)
-        Me.LayoutSeparator.Index = 1
-        Me.LayoutSeparator.OwnerDraw = True
-        Me.LayoutSeparator.Shortcut = CType(resources.GetObject("MenuItem21.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.LayoutSeparator.ShowShortcut = CType(resources.GetObject("MenuItem21.ShowShortcut"), Boolean)
-        Me.LayoutSeparator.Text = resources.GetString("MenuItem21.Text")
-        Me.LayoutSeparator.Visible = CType(resources.GetObject("MenuItem21.Visible"), Boolean)
+        Me._menuViewSeparator.Enabled = CType(resources.GetObject("MenuItem21.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuViewSeparator, -1)
+        Me._menuViewSeparator.Index = 1
+        Me._menuViewSeparator.OwnerDraw = True
+        Me._menuViewSeparator.Shortcut = CType(resources.GetObject("MenuItem21.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuViewSeparator.ShowShortcut = CType(resources.GetObject("MenuItem21.ShowShortcut"), Boolean)
+        Me._menuViewSeparator.Text = resources.GetString("MenuItem21.Text")
+        Me._menuViewSeparator.Visible = CType(resources.GetObject("MenuItem21.Visible"), Boolean)
         '
-        'CloseMenuItem
+        '_menuViewWordWrap
         '
-        Me.CloseMenuItem.Enabled = CType(resources.GetObject("mnuViewWordWrap.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.CloseMenuItem, -1)
-        Me.CloseMenuItem.Index = 2
-        Me.CloseMenuItem.OwnerDraw = True
-        Me.CloseMenuItem.Shortcut = CType(resources.GetObject("mnuViewWordWrap.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.CloseMenuItem.ShowShortcut = CType(resources.GetObject("mnuViewWordWrap.ShowShortcut"), Boolean)
-        Me.CloseMenuItem.Text = resources.GetString("mnuViewWordWrap.Text")
-        Me.CloseMenuItem.Visible = CType(resources.GetObject("mnuViewWordWrap.Visible"), Boolean)
+        Me._menuViewWordWrap.Enabled = CType(resources.GetObject("mnuViewWordWrap.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuViewWordWrap, -1)
+        Me._menuViewWordWrap.Index = 2
+        Me._menuViewWordWrap.OwnerDraw = True
+        Me._menuViewWordWrap.Shortcut = CType(resources.GetObject("mnuViewWordWrap.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuViewWordWrap.ShowShortcut = CType(resources.GetObject("mnuViewWordWrap.ShowShortcut"), Boolean)
+        Me._menuViewWordWrap.Text = resources.GetString("mnuViewWordWrap.Text")
+        Me._menuViewWordWrap.Visible = CType(resources.GetObject("mnuViewWordWrap.Visible"), Boolean)
         '
-        'ViewExtra
+        '_menuViewSeparatorTwo
         '
-        Me.ViewExtra.Enabled = CType(resources.GetObject("MenuItem25.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ViewExtra, -1)
-        Me.ViewExtra.Index = 3
-        Me.ViewExtra.OwnerDraw = True
-        Me.ViewExtra.Shortcut = CType(resources.GetObject("MenuItem25.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ViewExtra.ShowShortcut = CType(resources.GetObject("MenuItem25.ShowShortcut"), Boolean)
-        Me.ViewExtra.Text = resources.GetString("MenuItem25.Text")
-        Me.ViewExtra.Visible = CType(resources.GetObject("MenuItem25.Visible"), Boolean)
+        Me._menuViewSeparatorTwo.Enabled = CType(resources.GetObject("MenuItem25.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuViewSeparatorTwo, -1)
+        Me._menuViewSeparatorTwo.Index = 3
+        Me._menuViewSeparatorTwo.OwnerDraw = True
+        Me._menuViewSeparatorTwo.Shortcut = CType(resources.GetObject("MenuItem25.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuViewSeparatorTwo.ShowShortcut = CType(resources.GetObject("MenuItem25.ShowShortcut"), Boolean)
+        Me._menuViewSeparatorTwo.Text = resources.GetString("MenuItem25.Text")
+        Me._menuViewSeparatorTwo.Visible = CType(resources.GetObject("MenuItem25.Visible"), Boolean)
         '
         'ViewAlwaysOnTop
         '
         Me.ViewAlwaysOnTop.Enabled = CType(resources.GetObject("mnuViewAlwaysOnTop.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ViewAlwaysOnTop, -1)
+        Me._enhancedMenu.SetImageIndex(Me.ViewAlwaysOnTop, -1)
         Me.ViewAlwaysOnTop.Index = 4
         Me.ViewAlwaysOnTop.OwnerDraw = True
         Me.ViewAlwaysOnTop.Shortcut = CType(resources.GetObject("mnuViewAlwaysOnTop.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1082,22 +1082,22 @@ Partial Friend Class PadForm
         Me.ViewAlwaysOnTop.Text = resources.GetString("mnuViewAlwaysOnTop.Text")
         Me.ViewAlwaysOnTop.Visible = CType(resources.GetObject("mnuViewAlwaysOnTop.Visible"), Boolean)
         '
-        'ReopenMenu
+        '_menuInsert
         '
-        Me.ReopenMenu.Enabled = CType(resources.GetObject("mnuInsert.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ReopenMenu, -1)
-        Me.ReopenMenu.Index = 3
-        Me.ReopenMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.InsertDateTime, Me.InsertSymbol, Me.InsertSeparator, Me.InsertBullets, Me.InsertGraphics, Me.FormatDivider, Me.InsertLinkToFile, Me.InsertQuickLink, Me.InsertHyperlink})
-        Me.ReopenMenu.OwnerDraw = True
-        Me.ReopenMenu.Shortcut = CType(resources.GetObject("mnuInsert.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ReopenMenu.ShowShortcut = CType(resources.GetObject("mnuInsert.ShowShortcut"), Boolean)
-        Me.ReopenMenu.Text = resources.GetString("mnuInsert.Text")
-        Me.ReopenMenu.Visible = CType(resources.GetObject("mnuInsert.Visible"), Boolean)
+        Me._menuInsert.Enabled = CType(resources.GetObject("mnuInsert.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuInsert, -1)
+        Me._menuInsert.Index = 3
+        Me._menuInsert.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.InsertDateTime, Me.InsertSymbol, Me.InsertSeparator, Me.InsertBullets, Me.InsertGraphics, Me.InsertDivider, Me.InsertLinkToFile, Me.InsertQuickLink, Me.InsertHyperlink})
+        Me._menuInsert.OwnerDraw = True
+        Me._menuInsert.Shortcut = CType(resources.GetObject("mnuInsert.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuInsert.ShowShortcut = CType(resources.GetObject("mnuInsert.ShowShortcut"), Boolean)
+        Me._menuInsert.Text = resources.GetString("mnuInsert.Text")
+        Me._menuInsert.Visible = CType(resources.GetObject("mnuInsert.Visible"), Boolean)
         '
         'InsertDateTime
         '
         Me.InsertDateTime.Enabled = CType(resources.GetObject("mnuInsertDateTime.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertDateTime, -1)
+        Me._enhancedMenu.SetImageIndex(Me.InsertDateTime, -1)
         Me.InsertDateTime.Index = 0
         Me.InsertDateTime.OwnerDraw = True
         Me.InsertDateTime.Shortcut = CType(resources.GetObject("mnuInsertDateTime.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1108,7 +1108,7 @@ Partial Friend Class PadForm
         'InsertSymbol
         '
         Me.InsertSymbol.Enabled = CType(resources.GetObject("mnuInsertSymbol.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertSymbol, -1)
+        Me._enhancedMenu.SetImageIndex(Me.InsertSymbol, -1)
         Me.InsertSymbol.Index = 1
         Me.InsertSymbol.OwnerDraw = True
         Me.InsertSymbol.Shortcut = CType(resources.GetObject("mnuInsertSymbol.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1119,7 +1119,7 @@ Partial Friend Class PadForm
         'InsertSeparator
         '
         Me.InsertSeparator.Enabled = CType(resources.GetObject("MenuItem28.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertSeparator, -1)
+        Me._enhancedMenu.SetImageIndex(Me.InsertSeparator, -1)
         Me.InsertSeparator.Index = 2
         Me.InsertSeparator.OwnerDraw = True
         Me.InsertSeparator.Shortcut = CType(resources.GetObject("MenuItem28.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1130,7 +1130,7 @@ Partial Friend Class PadForm
         'InsertBullets
         '
         Me.InsertBullets.Enabled = CType(resources.GetObject("mnuInsertBullets.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertBullets, -1)
+        Me._enhancedMenu.SetImageIndex(Me.InsertBullets, -1)
         Me.InsertBullets.Index = 3
         Me.InsertBullets.OwnerDraw = True
         Me.InsertBullets.Shortcut = CType(resources.GetObject("mnuInsertBullets.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1141,7 +1141,7 @@ Partial Friend Class PadForm
         'InsertGraphics
         '
         Me.InsertGraphics.Enabled = CType(resources.GetObject("mnuInsertGraphics.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertGraphics, -1)
+        Me._enhancedMenu.SetImageIndex(Me.InsertGraphics, -1)
         Me.InsertGraphics.Index = 4
         Me.InsertGraphics.OwnerDraw = True
         Me.InsertGraphics.Shortcut = CType(resources.GetObject("mnuInsertGraphics.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1149,21 +1149,21 @@ Partial Friend Class PadForm
         Me.InsertGraphics.Text = resources.GetString("mnuInsertGraphics.Text")
         Me.InsertGraphics.Visible = CType(resources.GetObject("mnuInsertGraphics.Visible"), Boolean)
         '
-        'FormatDivider
+        'InsertDivider
         '
-        Me.FormatDivider.Enabled = CType(resources.GetObject("MenuItem20.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FormatDivider, -1)
-        Me.FormatDivider.Index = 5
-        Me.FormatDivider.OwnerDraw = True
-        Me.FormatDivider.Shortcut = CType(resources.GetObject("MenuItem20.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.FormatDivider.ShowShortcut = CType(resources.GetObject("MenuItem20.ShowShortcut"), Boolean)
-        Me.FormatDivider.Text = resources.GetString("MenuItem20.Text")
-        Me.FormatDivider.Visible = CType(resources.GetObject("MenuItem20.Visible"), Boolean)
+        Me.InsertDivider.Enabled = CType(resources.GetObject("MenuItem20.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me.InsertDivider, -1)
+        Me.InsertDivider.Index = 5
+        Me.InsertDivider.OwnerDraw = True
+        Me.InsertDivider.Shortcut = CType(resources.GetObject("MenuItem20.Shortcut"), System.Windows.Forms.Shortcut)
+        Me.InsertDivider.ShowShortcut = CType(resources.GetObject("MenuItem20.ShowShortcut"), Boolean)
+        Me.InsertDivider.Text = resources.GetString("MenuItem20.Text")
+        Me.InsertDivider.Visible = CType(resources.GetObject("MenuItem20.Visible"), Boolean)
         '
         'InsertLinkToFile
         '
         Me.InsertLinkToFile.Enabled = CType(resources.GetObject("mnuInsertLinkToFile.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertLinkToFile, -1)
+        Me._enhancedMenu.SetImageIndex(Me.InsertLinkToFile, -1)
         Me.InsertLinkToFile.Index = 6
         Me.InsertLinkToFile.OwnerDraw = True
         Me.InsertLinkToFile.Shortcut = CType(resources.GetObject("mnuInsertLinkToFile.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1174,7 +1174,7 @@ Partial Friend Class PadForm
         'InsertQuickLink
         '
         Me.InsertQuickLink.Enabled = CType(resources.GetObject("mnuInsertQuickLink.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertQuickLink, -1)
+        Me._enhancedMenu.SetImageIndex(Me.InsertQuickLink, -1)
         Me.InsertQuickLink.Index = 7
         Me.InsertQuickLink.OwnerDraw = True
         Me.InsertQuickLink.Shortcut = CType(resources.GetObject("mnuInsertQuickLink.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1185,7 +1185,7 @@ Partial Friend Class PadForm
         'InsertHyperlink
         '
         Me.InsertHyperlink.Enabled = CType(resources.GetObject("mnuInsertHyperlink.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertHyperlink, -1)
+        Me._enhancedMenu.SetImageIndex(Me.InsertHyperlink, -1)
         Me.InsertHyperlink.Index = 8
         Me.InsertHyperlink.OwnerDraw = True
         Me.InsertHyperlink.Shortcut = CType(resources.GetObject("mnuInsertHyperlink.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1193,22 +1193,22 @@ Partial Friend Class PadForm
         Me.InsertHyperlink.Text = resources.GetString("mnuInsertHyperlink.Text")
         Me.InsertHyperlink.Visible = CType(resources.GetObject("mnuInsertHyperlink.Visible"), Boolean)
         '
-        'LayoutMenu
+        '_menuFormat
         '
-        Me.LayoutMenu.Enabled = CType(resources.GetObject("mnuFormat.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.LayoutMenu, -1)
-        Me.LayoutMenu.Index = 4
-        Me.LayoutMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.FormatFont, Me.InsertDivider, Me.FormatChangeCase, Me.FormatBackground})
-        Me.LayoutMenu.OwnerDraw = True
-        Me.LayoutMenu.Shortcut = CType(resources.GetObject("mnuFormat.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.LayoutMenu.ShowShortcut = CType(resources.GetObject("mnuFormat.ShowShortcut"), Boolean)
-        Me.LayoutMenu.Text = resources.GetString("mnuFormat.Text")
-        Me.LayoutMenu.Visible = CType(resources.GetObject("mnuFormat.Visible"), Boolean)
+        Me._menuFormat.Enabled = CType(resources.GetObject("mnuFormat.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFormat, -1)
+        Me._menuFormat.Index = 4
+        Me._menuFormat.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.FormatFont, Me.FormatDivider, Me.FormatChangeCase, Me.FormatBackground})
+        Me._menuFormat.OwnerDraw = True
+        Me._menuFormat.Shortcut = CType(resources.GetObject("mnuFormat.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFormat.ShowShortcut = CType(resources.GetObject("mnuFormat.ShowShortcut"), Boolean)
+        Me._menuFormat.Text = resources.GetString("mnuFormat.Text")
+        Me._menuFormat.Visible = CType(resources.GetObject("mnuFormat.Visible"), Boolean)
         '
         'FormatFont
         '
         Me.FormatFont.Enabled = CType(resources.GetObject("mnuFormatFont.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FormatFont, -1)
+        Me._enhancedMenu.SetImageIndex(Me.FormatFont, -1)
         Me.FormatFont.Index = 0
         Me.FormatFont.OwnerDraw = True
         Me.FormatFont.Shortcut = CType(resources.GetObject("mnuFormatFont.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1216,21 +1216,21 @@ Partial Friend Class PadForm
         Me.FormatFont.Text = resources.GetString("mnuFormatFont.Text")
         Me.FormatFont.Visible = CType(resources.GetObject("mnuFormatFont.Visible"), Boolean)
         '
-        'InsertDivider
+        'FormatDivider
         '
-        Me.InsertDivider.Enabled = CType(resources.GetObject("MenuItem36.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.InsertDivider, -1)
-        Me.InsertDivider.Index = 1
-        Me.InsertDivider.OwnerDraw = True
-        Me.InsertDivider.Shortcut = CType(resources.GetObject("MenuItem36.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.InsertDivider.ShowShortcut = CType(resources.GetObject("MenuItem36.ShowShortcut"), Boolean)
-        Me.InsertDivider.Text = resources.GetString("MenuItem36.Text")
-        Me.InsertDivider.Visible = CType(resources.GetObject("MenuItem36.Visible"), Boolean)
+        Me.FormatDivider.Enabled = CType(resources.GetObject("MenuItem36.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me.FormatDivider, -1)
+        Me.FormatDivider.Index = 1
+        Me.FormatDivider.OwnerDraw = True
+        Me.FormatDivider.Shortcut = CType(resources.GetObject("MenuItem36.Shortcut"), System.Windows.Forms.Shortcut)
+        Me.FormatDivider.ShowShortcut = CType(resources.GetObject("MenuItem36.ShowShortcut"), Boolean)
+        Me.FormatDivider.Text = resources.GetString("MenuItem36.Text")
+        Me.FormatDivider.Visible = CType(resources.GetObject("MenuItem36.Visible"), Boolean)
         '
         'FormatChangeCase
         '
         Me.FormatChangeCase.Enabled = CType(resources.GetObject("mnuFormatChangeCase.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FormatChangeCase, -1)
+        Me._enhancedMenu.SetImageIndex(Me.FormatChangeCase, -1)
         Me.FormatChangeCase.Index = 2
         Me.FormatChangeCase.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.FormatChangeCaseUpper, Me.FormatChangeCaseLower, Me.FormatChangeCaseProper, Me.FormatChangeCaseToggle})
         Me.FormatChangeCase.OwnerDraw = True
@@ -1242,7 +1242,7 @@ Partial Friend Class PadForm
         'FormatChangeCaseUpper
         '
         Me.FormatChangeCaseUpper.Enabled = CType(resources.GetObject("mnuFormatChangeCaseUpper.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FormatChangeCaseUpper, -1)
+        Me._enhancedMenu.SetImageIndex(Me.FormatChangeCaseUpper, -1)
         Me.FormatChangeCaseUpper.Index = 0
         Me.FormatChangeCaseUpper.OwnerDraw = True
         Me.FormatChangeCaseUpper.Shortcut = CType(resources.GetObject("mnuFormatChangeCaseUpper.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1253,7 +1253,7 @@ Partial Friend Class PadForm
         'FormatChangeCaseLower
         '
         Me.FormatChangeCaseLower.Enabled = CType(resources.GetObject("mnuFormatChangeCaseLower.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FormatChangeCaseLower, -1)
+        Me._enhancedMenu.SetImageIndex(Me.FormatChangeCaseLower, -1)
         Me.FormatChangeCaseLower.Index = 1
         Me.FormatChangeCaseLower.OwnerDraw = True
         Me.FormatChangeCaseLower.Shortcut = CType(resources.GetObject("mnuFormatChangeCaseLower.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1264,7 +1264,7 @@ Partial Friend Class PadForm
         'FormatChangeCaseProper
         '
         Me.FormatChangeCaseProper.Enabled = CType(resources.GetObject("mnuFormatChangeCaseProper.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FormatChangeCaseProper, -1)
+        Me._enhancedMenu.SetImageIndex(Me.FormatChangeCaseProper, -1)
         Me.FormatChangeCaseProper.Index = 2
         Me.FormatChangeCaseProper.OwnerDraw = True
         Me.FormatChangeCaseProper.Shortcut = CType(resources.GetObject("mnuFormatChangeCaseProper.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1275,7 +1275,7 @@ Partial Friend Class PadForm
         'FormatChangeCaseToggle
         '
         Me.FormatChangeCaseToggle.Enabled = CType(resources.GetObject("mnuFormatChangeCaseToggle.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FormatChangeCaseToggle, -1)
+        Me._enhancedMenu.SetImageIndex(Me.FormatChangeCaseToggle, -1)
         Me.FormatChangeCaseToggle.Index = 3
         Me.FormatChangeCaseToggle.OwnerDraw = True
         Me.FormatChangeCaseToggle.Shortcut = CType(resources.GetObject("mnuFormatChangeCaseToggle.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1286,7 +1286,7 @@ Partial Friend Class PadForm
         'FormatBackground
         '
         Me.FormatBackground.Enabled = CType(resources.GetObject("mnuFormatBackground.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FormatBackground, -1)
+        Me._enhancedMenu.SetImageIndex(Me.FormatBackground, -1)
         Me.FormatBackground.Index = 3
         Me.FormatBackground.OwnerDraw = True
         Me.FormatBackground.Shortcut = CType(resources.GetObject("mnuFormatBackground.Shortcut"), System.Windows.Forms.Shortcut)
@@ -1294,416 +1294,416 @@ Partial Friend Class PadForm
         Me.FormatBackground.Text = resources.GetString("mnuFormatBackground.Text")
         Me.FormatBackground.Visible = CType(resources.GetObject("mnuFormatBackground.Visible"), Boolean)
         '
-        'PlainMenuItem18
-        '
-        Me.PlainMenuItem18.Enabled = CType(resources.GetObject("mnuBookmarks.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem18, -1)
-        Me.PlainMenuItem18.Index = 5
-        Me.PlainMenuItem18.OwnerDraw = True
-        Me.PlainMenuItem18.Shortcut = CType(resources.GetObject("mnuBookmarks.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem18.ShowShortcut = CType(resources.GetObject("mnuBookmarks.ShowShortcut"), Boolean)
-        Me.PlainMenuItem18.Text = resources.GetString("mnuBookmarks.Text")
-        Me.PlainMenuItem18.Visible = CType(resources.GetObject("mnuBookmarks.Visible"), Boolean)
-        '
-        'FileMenu
-        '
-        Me.FileMenu.Enabled = CType(resources.GetObject("mnuTemplates.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FileMenu, -1)
-        Me.FileMenu.Index = 6
-        Me.FileMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.AboutMenuItem, Me.FontSizeMenuItem, Me.ReadOnlyMenuItem, Me.UndoMenuItem, Me.ToggleSeparator, Me.ToolsSeparator})
-        Me.FileMenu.OwnerDraw = True
-        Me.FileMenu.Shortcut = CType(resources.GetObject("mnuTemplates.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.FileMenu.ShowShortcut = CType(resources.GetObject("mnuTemplates.ShowShortcut"), Boolean)
-        Me.FileMenu.Text = resources.GetString("mnuTemplates.Text")
-        Me.FileMenu.Visible = CType(resources.GetObject("mnuTemplates.Visible"), Boolean)
-        '
-        'AboutMenuItem
-        '
-        Me.AboutMenuItem.Enabled = CType(resources.GetObject("mnuTemplatesSelect.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.AboutMenuItem, -1)
-        Me.AboutMenuItem.Index = 0
-        Me.AboutMenuItem.OwnerDraw = True
-        Me.AboutMenuItem.Shortcut = CType(resources.GetObject("mnuTemplatesSelect.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.AboutMenuItem.ShowShortcut = CType(resources.GetObject("mnuTemplatesSelect.ShowShortcut"), Boolean)
-        Me.AboutMenuItem.Text = resources.GetString("mnuTemplatesSelect.Text")
-        Me.AboutMenuItem.Visible = CType(resources.GetObject("mnuTemplatesSelect.Visible"), Boolean)
-        '
-        'FontSizeMenuItem
-        '
-        Me.FontSizeMenuItem.Enabled = CType(resources.GetObject("mnuTemplatesOrganise.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FontSizeMenuItem, -1)
-        Me.FontSizeMenuItem.Index = 1
-        Me.FontSizeMenuItem.OwnerDraw = True
-        Me.FontSizeMenuItem.Shortcut = CType(resources.GetObject("mnuTemplatesOrganise.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.FontSizeMenuItem.ShowShortcut = CType(resources.GetObject("mnuTemplatesOrganise.ShowShortcut"), Boolean)
-        Me.FontSizeMenuItem.Text = resources.GetString("mnuTemplatesOrganise.Text")
-        Me.FontSizeMenuItem.Visible = CType(resources.GetObject("mnuTemplatesOrganise.Visible"), Boolean)
-        '
-        'ReadOnlyMenuItem
-        '
-        Me.ReadOnlyMenuItem.Enabled = CType(resources.GetObject("mnuTemplatesRapidEntry.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ReadOnlyMenuItem, -1)
-        Me.ReadOnlyMenuItem.Index = 2
-        Me.ReadOnlyMenuItem.OwnerDraw = True
-        Me.ReadOnlyMenuItem.Shortcut = CType(resources.GetObject("mnuTemplatesRapidEntry.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ReadOnlyMenuItem.ShowShortcut = CType(resources.GetObject("mnuTemplatesRapidEntry.ShowShortcut"), Boolean)
-        Me.ReadOnlyMenuItem.Text = resources.GetString("mnuTemplatesRapidEntry.Text")
-        Me.ReadOnlyMenuItem.Visible = CType(resources.GetObject("mnuTemplatesRapidEntry.Visible"), Boolean)
-        '
-        'UndoMenuItem
-        '
-        Me.UndoMenuItem.Enabled = CType(resources.GetObject("mnuTemplateToRTF.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.UndoMenuItem, -1)
-        Me.UndoMenuItem.Index = 3
-        Me.UndoMenuItem.OwnerDraw = True
-        Me.UndoMenuItem.Shortcut = CType(resources.GetObject("mnuTemplateToRTF.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.UndoMenuItem.ShowShortcut = CType(resources.GetObject("mnuTemplateToRTF.ShowShortcut"), Boolean)
-        Me.UndoMenuItem.Text = resources.GetString("mnuTemplateToRTF.Text")
-        Me.UndoMenuItem.Visible = CType(resources.GetObject("mnuTemplateToRTF.Visible"), Boolean)
-        '
-        'ToggleSeparator
-        '
-        Me.ToggleSeparator.Enabled = CType(resources.GetObject("mnuTemplateTextSize.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ToggleSeparator, -1)
-        Me.ToggleSeparator.Index = 4
-        Me.ToggleSeparator.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.ZoomInMenuItem, Me.ZoomOutMenuItem})
-        Me.ToggleSeparator.OwnerDraw = True
-        Me.ToggleSeparator.Shortcut = CType(resources.GetObject("mnuTemplateTextSize.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ToggleSeparator.ShowShortcut = CType(resources.GetObject("mnuTemplateTextSize.ShowShortcut"), Boolean)
-        Me.ToggleSeparator.Text = resources.GetString("mnuTemplateTextSize.Text")
-        Me.ToggleSeparator.Visible = CType(resources.GetObject("mnuTemplateTextSize.Visible"), Boolean)
-        '
-        'ZoomInMenuItem
-        '
-        Me.ZoomInMenuItem.Enabled = CType(resources.GetObject("mnuTemplateTextSizeLarger.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ZoomInMenuItem, -1)
-        Me.ZoomInMenuItem.Index = 0
-        Me.ZoomInMenuItem.OwnerDraw = True
-        Me.ZoomInMenuItem.Shortcut = CType(resources.GetObject("mnuTemplateTextSizeLarger.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ZoomInMenuItem.ShowShortcut = CType(resources.GetObject("mnuTemplateTextSizeLarger.ShowShortcut"), Boolean)
-        Me.ZoomInMenuItem.Text = resources.GetString("mnuTemplateTextSizeLarger.Text")
-        Me.ZoomInMenuItem.Visible = CType(resources.GetObject("mnuTemplateTextSizeLarger.Visible"), Boolean)
-        '
-        'ZoomOutMenuItem
-        '
-        Me.ZoomOutMenuItem.Enabled = CType(resources.GetObject("mnuTemplateTextSizeSmaller.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ZoomOutMenuItem, -1)
-        Me.ZoomOutMenuItem.Index = 1
-        Me.ZoomOutMenuItem.OwnerDraw = True
-        Me.ZoomOutMenuItem.Shortcut = CType(resources.GetObject("mnuTemplateTextSizeSmaller.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ZoomOutMenuItem.ShowShortcut = CType(resources.GetObject("mnuTemplateTextSizeSmaller.ShowShortcut"), Boolean)
-        Me.ZoomOutMenuItem.Text = resources.GetString("mnuTemplateTextSizeSmaller.Text")
-        Me.ZoomOutMenuItem.Visible = CType(resources.GetObject("mnuTemplateTextSizeSmaller.Visible"), Boolean)
-        '
-        'ToolsSeparator
-        '
-        Me.ToolsSeparator.Enabled = CType(resources.GetObject("mnuTemplatesSep.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ToolsSeparator, -1)
-        Me.ToolsSeparator.Index = 5
-        Me.ToolsSeparator.OwnerDraw = True
-        Me.ToolsSeparator.Shortcut = CType(resources.GetObject("mnuTemplatesSep.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ToolsSeparator.ShowShortcut = CType(resources.GetObject("mnuTemplatesSep.ShowShortcut"), Boolean)
-        Me.ToolsSeparator.Text = resources.GetString("mnuTemplatesSep.Text")
-        Me.ToolsSeparator.Visible = CType(resources.GetObject("mnuTemplatesSep.Visible"), Boolean)
-        '
-        'PlainMenuItem11
-        '
-        Me.PlainMenuItem11.Enabled = CType(resources.GetObject("mnuTools.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem11, -1)
-        Me.PlainMenuItem11.Index = 7
-        Me.PlainMenuItem11.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.WordWrapMenuItem, Me.RecentFilesSeparator, Me.ClickMenuItem34, Me.ClickMenuItem40, Me.ClickMenuItem41, Me.PlainMenuItem15, Me.ClickMenuItem26})
-        Me.PlainMenuItem11.OwnerDraw = True
-        Me.PlainMenuItem11.Shortcut = CType(resources.GetObject("mnuTools.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem11.ShowShortcut = CType(resources.GetObject("mnuTools.ShowShortcut"), Boolean)
-        Me.PlainMenuItem11.Text = resources.GetString("mnuTools.Text")
-        Me.PlainMenuItem11.Visible = CType(resources.GetObject("mnuTools.Visible"), Boolean)
-        '
-        'WordWrapMenuItem
-        '
-        Me.WordWrapMenuItem.Enabled = CType(resources.GetObject("mnuToolsSpelling.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.WordWrapMenuItem, -1)
-        Me.WordWrapMenuItem.Index = 0
-        Me.WordWrapMenuItem.OwnerDraw = True
-        Me.WordWrapMenuItem.Shortcut = CType(resources.GetObject("mnuToolsSpelling.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.WordWrapMenuItem.ShowShortcut = CType(resources.GetObject("mnuToolsSpelling.ShowShortcut"), Boolean)
-        Me.WordWrapMenuItem.Text = resources.GetString("mnuToolsSpelling.Text")
-        Me.WordWrapMenuItem.Visible = CType(resources.GetObject("mnuToolsSpelling.Visible"), Boolean)
-        '
-        'RecentFilesSeparator
-        '
-        Me.RecentFilesSeparator.Enabled = CType(resources.GetObject("MenuItem17.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.RecentFilesSeparator, -1)
-        Me.RecentFilesSeparator.Index = 1
-        Me.RecentFilesSeparator.OwnerDraw = True
-        Me.RecentFilesSeparator.Shortcut = CType(resources.GetObject("MenuItem17.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.RecentFilesSeparator.ShowShortcut = CType(resources.GetObject("MenuItem17.ShowShortcut"), Boolean)
-        Me.RecentFilesSeparator.Text = resources.GetString("MenuItem17.Text")
-        Me.RecentFilesSeparator.Visible = CType(resources.GetObject("MenuItem17.Visible"), Boolean)
-        '
-        'ClickMenuItem34
-        '
-        Me.ClickMenuItem34.Enabled = CType(resources.GetObject("mnuToolsRefresh.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem34, -1)
-        Me.ClickMenuItem34.Index = 2
-        Me.ClickMenuItem34.OwnerDraw = True
-        Me.ClickMenuItem34.Shortcut = CType(resources.GetObject("mnuToolsRefresh.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem34.ShowShortcut = CType(resources.GetObject("mnuToolsRefresh.ShowShortcut"), Boolean)
-        Me.ClickMenuItem34.Text = resources.GetString("mnuToolsRefresh.Text")
-        Me.ClickMenuItem34.Visible = CType(resources.GetObject("mnuToolsRefresh.Visible"), Boolean)
-        '
-        'ClickMenuItem40
-        '
-        Me.ClickMenuItem40.Enabled = CType(resources.GetObject("mnuToolsExpandAll.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem40, -1)
-        Me.ClickMenuItem40.Index = 3
-        Me.ClickMenuItem40.OwnerDraw = True
-        Me.ClickMenuItem40.Shortcut = CType(resources.GetObject("mnuToolsExpandAll.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem40.ShowShortcut = CType(resources.GetObject("mnuToolsExpandAll.ShowShortcut"), Boolean)
-        Me.ClickMenuItem40.Text = resources.GetString("mnuToolsExpandAll.Text")
-        Me.ClickMenuItem40.Visible = CType(resources.GetObject("mnuToolsExpandAll.Visible"), Boolean)
-        '
-        'ClickMenuItem41
-        '
-        Me.ClickMenuItem41.Enabled = CType(resources.GetObject("mnuToolsCollapseAll.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem41, -1)
-        Me.ClickMenuItem41.Index = 4
-        Me.ClickMenuItem41.OwnerDraw = True
-        Me.ClickMenuItem41.Shortcut = CType(resources.GetObject("mnuToolsCollapseAll.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem41.ShowShortcut = CType(resources.GetObject("mnuToolsCollapseAll.ShowShortcut"), Boolean)
-        Me.ClickMenuItem41.Text = resources.GetString("mnuToolsCollapseAll.Text")
-        Me.ClickMenuItem41.Visible = CType(resources.GetObject("mnuToolsCollapseAll.Visible"), Boolean)
-        '
-        'PlainMenuItem15
-        '
-        Me.PlainMenuItem15.Enabled = CType(resources.GetObject("MenuItem13.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem15, -1)
-        Me.PlainMenuItem15.Index = 5
-        Me.PlainMenuItem15.OwnerDraw = True
-        Me.PlainMenuItem15.Shortcut = CType(resources.GetObject("MenuItem13.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem15.ShowShortcut = CType(resources.GetObject("MenuItem13.ShowShortcut"), Boolean)
-        Me.PlainMenuItem15.Text = resources.GetString("MenuItem13.Text")
-        Me.PlainMenuItem15.Visible = CType(resources.GetObject("MenuItem13.Visible"), Boolean)
-        '
-        'ClickMenuItem26
-        '
-        Me.ClickMenuItem26.Enabled = CType(resources.GetObject("mnuToolsOptions.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem26, -1)
-        Me.ClickMenuItem26.Index = 6
-        Me.ClickMenuItem26.OwnerDraw = True
-        Me.ClickMenuItem26.Shortcut = CType(resources.GetObject("mnuToolsOptions.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem26.ShowShortcut = CType(resources.GetObject("mnuToolsOptions.ShowShortcut"), Boolean)
-        Me.ClickMenuItem26.Text = resources.GetString("mnuToolsOptions.Text")
-        Me.ClickMenuItem26.Visible = CType(resources.GetObject("mnuToolsOptions.Visible"), Boolean)
-        '
-        'PlainMenuItem02
-        '
-        Me.PlainMenuItem02.Enabled = CType(resources.GetObject("mnuHelp.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem02, -1)
-        Me.PlainMenuItem02.Index = 8
-        Me.PlainMenuItem02.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.ImportMenuItem, Me.ClickMenuItem20, Me.PlainMenuItem08, Me.ClickMenuItem21, Me.ClickMenuItem24, Me.UnderlineMenuItem, Me.ClickMenuItem23, Me.PlainMenuItem10, Me.ClickMenuItem18, Me.ClickMenuItem25, Me.LineNumbersMenuItem, Me.StatusBarMenuItem, Me.PlainMenuItem09, Me.ClickMenuItem22, Me.ClickMenuItem07})
-        Me.PlainMenuItem02.OwnerDraw = True
-        Me.PlainMenuItem02.Shortcut = CType(resources.GetObject("mnuHelp.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem02.ShowShortcut = CType(resources.GetObject("mnuHelp.ShowShortcut"), Boolean)
-        Me.PlainMenuItem02.Text = resources.GetString("mnuHelp.Text")
-        Me.PlainMenuItem02.Visible = CType(resources.GetObject("mnuHelp.Visible"), Boolean)
-        '
-        'ImportMenuItem
-        '
-        Me.ImportMenuItem.Enabled = CType(resources.GetObject("mnuHelpTopics.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ImportMenuItem, -1)
-        Me.ImportMenuItem.Index = 0
-        Me.ImportMenuItem.OwnerDraw = True
-        Me.ImportMenuItem.Shortcut = CType(resources.GetObject("mnuHelpTopics.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ImportMenuItem.ShowShortcut = CType(resources.GetObject("mnuHelpTopics.ShowShortcut"), Boolean)
-        Me.ImportMenuItem.Text = resources.GetString("mnuHelpTopics.Text")
-        Me.ImportMenuItem.Visible = CType(resources.GetObject("mnuHelpTopics.Visible"), Boolean)
-        '
-        'ClickMenuItem20
-        '
-        Me.ClickMenuItem20.Enabled = CType(resources.GetObject("mnuHelpGettingStarted.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem20, -1)
-        Me.ClickMenuItem20.Index = 1
-        Me.ClickMenuItem20.OwnerDraw = True
-        Me.ClickMenuItem20.Shortcut = CType(resources.GetObject("mnuHelpGettingStarted.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem20.ShowShortcut = CType(resources.GetObject("mnuHelpGettingStarted.ShowShortcut"), Boolean)
-        Me.ClickMenuItem20.Text = resources.GetString("mnuHelpGettingStarted.Text")
-        Me.ClickMenuItem20.Visible = CType(resources.GetObject("mnuHelpGettingStarted.Visible"), Boolean)
-        '
-        'PlainMenuItem08
-        '
-        Me.PlainMenuItem08.Enabled = CType(resources.GetObject("MenuItem1.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem08, -1)
-        Me.PlainMenuItem08.Index = 2
-        Me.PlainMenuItem08.OwnerDraw = True
-        Me.PlainMenuItem08.Shortcut = CType(resources.GetObject("MenuItem1.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem08.ShowShortcut = CType(resources.GetObject("MenuItem1.ShowShortcut"), Boolean)
-        Me.PlainMenuItem08.Text = resources.GetString("MenuItem1.Text")
-        Me.PlainMenuItem08.Visible = CType(resources.GetObject("MenuItem1.Visible"), Boolean)
-        '
-        'ClickMenuItem21
-        '
-        Me.ClickMenuItem21.Enabled = CType(resources.GetObject("mnuHelpStartup.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem21, -1)
-        Me.ClickMenuItem21.Index = 3
-        Me.ClickMenuItem21.OwnerDraw = True
-        Me.ClickMenuItem21.Shortcut = CType(resources.GetObject("mnuHelpStartup.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem21.ShowShortcut = CType(resources.GetObject("mnuHelpStartup.ShowShortcut"), Boolean)
-        Me.ClickMenuItem21.Text = resources.GetString("mnuHelpStartup.Text")
-        Me.ClickMenuItem21.Visible = CType(resources.GetObject("mnuHelpStartup.Visible"), Boolean)
-        '
-        'ClickMenuItem24
-        '
-        Me.ClickMenuItem24.Enabled = CType(resources.GetObject("mnuHelpCFU.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem24, -1)
-        Me.ClickMenuItem24.Index = 4
-        Me.ClickMenuItem24.OwnerDraw = True
-        Me.ClickMenuItem24.Shortcut = CType(resources.GetObject("mnuHelpCFU.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem24.ShowShortcut = CType(resources.GetObject("mnuHelpCFU.ShowShortcut"), Boolean)
-        Me.ClickMenuItem24.Text = resources.GetString("mnuHelpCFU.Text")
-        Me.ClickMenuItem24.Visible = CType(resources.GetObject("mnuHelpCFU.Visible"), Boolean)
-        '
-        'UnderlineMenuItem
-        '
-        Me.UnderlineMenuItem.Enabled = CType(resources.GetObject("mnuHelpInstallPack.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.UnderlineMenuItem, -1)
-        Me.UnderlineMenuItem.Index = 5
-        Me.UnderlineMenuItem.OwnerDraw = True
-        Me.UnderlineMenuItem.Shortcut = CType(resources.GetObject("mnuHelpInstallPack.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.UnderlineMenuItem.ShowShortcut = CType(resources.GetObject("mnuHelpInstallPack.ShowShortcut"), Boolean)
-        Me.UnderlineMenuItem.Text = resources.GetString("mnuHelpInstallPack.Text")
-        Me.UnderlineMenuItem.Visible = CType(resources.GetObject("mnuHelpInstallPack.Visible"), Boolean)
-        '
-        'ClickMenuItem23
-        '
-        Me.ClickMenuItem23.Enabled = CType(resources.GetObject("mnuHelpSupport.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem23, -1)
-        Me.ClickMenuItem23.Index = 6
-        Me.ClickMenuItem23.OwnerDraw = True
-        Me.ClickMenuItem23.Shortcut = CType(resources.GetObject("mnuHelpSupport.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem23.ShowShortcut = CType(resources.GetObject("mnuHelpSupport.ShowShortcut"), Boolean)
-        Me.ClickMenuItem23.Text = resources.GetString("mnuHelpSupport.Text")
-        Me.ClickMenuItem23.Visible = CType(resources.GetObject("mnuHelpSupport.Visible"), Boolean)
-        '
-        'PlainMenuItem10
-        '
-        Me.PlainMenuItem10.Enabled = CType(resources.GetObject("MenuItem9.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem10, -1)
-        Me.PlainMenuItem10.Index = 7
-        Me.PlainMenuItem10.OwnerDraw = True
-        Me.PlainMenuItem10.Shortcut = CType(resources.GetObject("MenuItem9.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem10.ShowShortcut = CType(resources.GetObject("MenuItem9.ShowShortcut"), Boolean)
-        Me.PlainMenuItem10.Text = resources.GetString("MenuItem9.Text")
-        Me.PlainMenuItem10.Visible = CType(resources.GetObject("MenuItem9.Visible"), Boolean)
-        '
-        'ClickMenuItem18
-        '
-        Me.ClickMenuItem18.Enabled = CType(resources.GetObject("mnuHelpBuy.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem18, -1)
-        Me.ClickMenuItem18.Index = 8
-        Me.ClickMenuItem18.OwnerDraw = True
-        Me.ClickMenuItem18.Shortcut = CType(resources.GetObject("mnuHelpBuy.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem18.ShowShortcut = CType(resources.GetObject("mnuHelpBuy.ShowShortcut"), Boolean)
-        Me.ClickMenuItem18.Text = resources.GetString("mnuHelpBuy.Text")
-        Me.ClickMenuItem18.Visible = CType(resources.GetObject("mnuHelpBuy.Visible"), Boolean)
-        '
-        'ClickMenuItem25
-        '
-        Me.ClickMenuItem25.Enabled = CType(resources.GetObject("mnuHelpTipDay.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem25, -1)
-        Me.ClickMenuItem25.Index = 9
-        Me.ClickMenuItem25.OwnerDraw = True
-        Me.ClickMenuItem25.Shortcut = CType(resources.GetObject("mnuHelpTipDay.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem25.ShowShortcut = CType(resources.GetObject("mnuHelpTipDay.ShowShortcut"), Boolean)
-        Me.ClickMenuItem25.Text = resources.GetString("mnuHelpTipDay.Text")
-        Me.ClickMenuItem25.Visible = CType(resources.GetObject("mnuHelpTipDay.Visible"), Boolean)
-        '
-        'LineNumbersMenuItem
-        '
-        Me.LineNumbersMenuItem.Enabled = CType(resources.GetObject("mnuHelpSubscribe.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.LineNumbersMenuItem, -1)
-        Me.LineNumbersMenuItem.Index = 10
-        Me.LineNumbersMenuItem.OwnerDraw = True
-        Me.LineNumbersMenuItem.Shortcut = CType(resources.GetObject("mnuHelpSubscribe.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.LineNumbersMenuItem.ShowShortcut = CType(resources.GetObject("mnuHelpSubscribe.ShowShortcut"), Boolean)
-        Me.LineNumbersMenuItem.Text = resources.GetString("mnuHelpSubscribe.Text")
-        Me.LineNumbersMenuItem.Visible = CType(resources.GetObject("mnuHelpSubscribe.Visible"), Boolean)
-        '
-        'StatusBarMenuItem
-        '
-        Me.StatusBarMenuItem.Enabled = CType(resources.GetObject("mnuHelpEnterCode.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.StatusBarMenuItem, -1)
-        Me.StatusBarMenuItem.Index = 11
-        Me.StatusBarMenuItem.OwnerDraw = True
-        Me.StatusBarMenuItem.Shortcut = CType(resources.GetObject("mnuHelpEnterCode.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.StatusBarMenuItem.ShowShortcut = CType(resources.GetObject("mnuHelpEnterCode.ShowShortcut"), Boolean)
-        Me.StatusBarMenuItem.Text = resources.GetString("mnuHelpEnterCode.Text")
-        Me.StatusBarMenuItem.Visible = CType(resources.GetObject("mnuHelpEnterCode.Visible"), Boolean)
-        '
-        'PlainMenuItem09
-        '
-        Me.PlainMenuItem09.Enabled = CType(resources.GetObject("MenuItem6.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem09, -1)
-        Me.PlainMenuItem09.Index = 12
-        Me.PlainMenuItem09.OwnerDraw = True
-        Me.PlainMenuItem09.Shortcut = CType(resources.GetObject("MenuItem6.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem09.ShowShortcut = CType(resources.GetObject("MenuItem6.ShowShortcut"), Boolean)
-        Me.PlainMenuItem09.Text = resources.GetString("MenuItem6.Text")
-        Me.PlainMenuItem09.Visible = CType(resources.GetObject("MenuItem6.Visible"), Boolean)
-        '
-        'ClickMenuItem22
-        '
-        Me.ClickMenuItem22.Enabled = CType(resources.GetObject("mnuHelpLicense.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem22, -1)
-        Me.ClickMenuItem22.Index = 13
-        Me.ClickMenuItem22.OwnerDraw = True
-        Me.ClickMenuItem22.Shortcut = CType(resources.GetObject("mnuHelpLicense.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem22.ShowShortcut = CType(resources.GetObject("mnuHelpLicense.ShowShortcut"), Boolean)
-        Me.ClickMenuItem22.Text = resources.GetString("mnuHelpLicense.Text")
-        Me.ClickMenuItem22.Visible = CType(resources.GetObject("mnuHelpLicense.Visible"), Boolean)
-        '
-        'ClickMenuItem07
-        '
-        Me.ClickMenuItem07.Enabled = CType(resources.GetObject("mnuHelpAbout.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem07, -1)
-        Me.ClickMenuItem07.Index = 14
-        Me.ClickMenuItem07.OwnerDraw = True
-        Me.ClickMenuItem07.Shortcut = CType(resources.GetObject("mnuHelpAbout.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem07.ShowShortcut = CType(resources.GetObject("mnuHelpAbout.ShowShortcut"), Boolean)
-        Me.ClickMenuItem07.Text = resources.GetString("mnuHelpAbout.Text")
-        Me.ClickMenuItem07.Visible = CType(resources.GetObject("mnuHelpAbout.Visible"), Boolean)
-        '
-        'ClickMenuItem43
-        '
-        Me.ClickMenuItem43.Enabled = CType(resources.GetObject("mnuBookmarksAdd.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem43, -1)
-        Me.ClickMenuItem43.Index = -1
-        Me.ClickMenuItem43.OwnerDraw = True
-        Me.ClickMenuItem43.Shortcut = CType(resources.GetObject("mnuBookmarksAdd.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem43.ShowShortcut = CType(resources.GetObject("mnuBookmarksAdd.ShowShortcut"), Boolean)
-        Me.ClickMenuItem43.Text = resources.GetString("mnuBookmarksAdd.Text")
-        Me.ClickMenuItem43.Visible = CType(resources.GetObject("mnuBookmarksAdd.Visible"), Boolean)
-        '
-        'NewPageMenuItem
-        '
-        Me.NewPageMenuItem.Enabled = CType(resources.GetObject("mnuBookmarksRemove.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.NewPageMenuItem, -1)
-        Me.NewPageMenuItem.Index = -1
-        Me.NewPageMenuItem.OwnerDraw = True
-        Me.NewPageMenuItem.Shortcut = CType(resources.GetObject("mnuBookmarksRemove.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.NewPageMenuItem.ShowShortcut = CType(resources.GetObject("mnuBookmarksRemove.ShowShortcut"), Boolean)
-        Me.NewPageMenuItem.Text = resources.GetString("mnuBookmarksRemove.Text")
-        Me.NewPageMenuItem.Visible = CType(resources.GetObject("mnuBookmarksRemove.Visible"), Boolean)
-        '
-        'FileSeparatorMenuItem
-        '
-        Me.FileSeparatorMenuItem.Enabled = CType(resources.GetObject("MenuItem19.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.FileSeparatorMenuItem, -1)
-        Me.FileSeparatorMenuItem.Index = -1
-        Me.FileSeparatorMenuItem.OwnerDraw = True
-        Me.FileSeparatorMenuItem.Shortcut = CType(resources.GetObject("MenuItem19.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.FileSeparatorMenuItem.ShowShortcut = CType(resources.GetObject("MenuItem19.ShowShortcut"), Boolean)
-        Me.FileSeparatorMenuItem.Text = resources.GetString("MenuItem19.Text")
-        Me.FileSeparatorMenuItem.Visible = CType(resources.GetObject("MenuItem19.Visible"), Boolean)
+        '_menuBookmarks
+        '
+        Me._menuBookmarks.Enabled = CType(resources.GetObject("mnuBookmarks.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuBookmarks, -1)
+        Me._menuBookmarks.Index = 5
+        Me._menuBookmarks.OwnerDraw = True
+        Me._menuBookmarks.Shortcut = CType(resources.GetObject("mnuBookmarks.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuBookmarks.ShowShortcut = CType(resources.GetObject("mnuBookmarks.ShowShortcut"), Boolean)
+        Me._menuBookmarks.Text = resources.GetString("mnuBookmarks.Text")
+        Me._menuBookmarks.Visible = CType(resources.GetObject("mnuBookmarks.Visible"), Boolean)
+        '
+        '_menuTemplates
+        '
+        Me._menuTemplates.Enabled = CType(resources.GetObject("mnuTemplates.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuTemplates, -1)
+        Me._menuTemplates.Index = 6
+        Me._menuTemplates.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me._menuTemplatesSelect, Me._menuTemplatesOrganise, Me._menuTemplatesRapidEntry, Me._menuTemplateToRtf, Me._menuTemplateTextSize, Me._menuTemplatesSeparator})
+        Me._menuTemplates.OwnerDraw = True
+        Me._menuTemplates.Shortcut = CType(resources.GetObject("mnuTemplates.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuTemplates.ShowShortcut = CType(resources.GetObject("mnuTemplates.ShowShortcut"), Boolean)
+        Me._menuTemplates.Text = resources.GetString("mnuTemplates.Text")
+        Me._menuTemplates.Visible = CType(resources.GetObject("mnuTemplates.Visible"), Boolean)
+        '
+        '_menuTemplatesSelect
+        '
+        Me._menuTemplatesSelect.Enabled = CType(resources.GetObject("mnuTemplatesSelect.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuTemplatesSelect, -1)
+        Me._menuTemplatesSelect.Index = 0
+        Me._menuTemplatesSelect.OwnerDraw = True
+        Me._menuTemplatesSelect.Shortcut = CType(resources.GetObject("mnuTemplatesSelect.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuTemplatesSelect.ShowShortcut = CType(resources.GetObject("mnuTemplatesSelect.ShowShortcut"), Boolean)
+        Me._menuTemplatesSelect.Text = resources.GetString("mnuTemplatesSelect.Text")
+        Me._menuTemplatesSelect.Visible = CType(resources.GetObject("mnuTemplatesSelect.Visible"), Boolean)
+        '
+        '_menuTemplatesOrganise
+        '
+        Me._menuTemplatesOrganise.Enabled = CType(resources.GetObject("mnuTemplatesOrganise.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuTemplatesOrganise, -1)
+        Me._menuTemplatesOrganise.Index = 1
+        Me._menuTemplatesOrganise.OwnerDraw = True
+        Me._menuTemplatesOrganise.Shortcut = CType(resources.GetObject("mnuTemplatesOrganise.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuTemplatesOrganise.ShowShortcut = CType(resources.GetObject("mnuTemplatesOrganise.ShowShortcut"), Boolean)
+        Me._menuTemplatesOrganise.Text = resources.GetString("mnuTemplatesOrganise.Text")
+        Me._menuTemplatesOrganise.Visible = CType(resources.GetObject("mnuTemplatesOrganise.Visible"), Boolean)
+        '
+        '_menuTemplatesRapidEntry
+        '
+        Me._menuTemplatesRapidEntry.Enabled = CType(resources.GetObject("mnuTemplatesRapidEntry.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuTemplatesRapidEntry, -1)
+        Me._menuTemplatesRapidEntry.Index = 2
+        Me._menuTemplatesRapidEntry.OwnerDraw = True
+        Me._menuTemplatesRapidEntry.Shortcut = CType(resources.GetObject("mnuTemplatesRapidEntry.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuTemplatesRapidEntry.ShowShortcut = CType(resources.GetObject("mnuTemplatesRapidEntry.ShowShortcut"), Boolean)
+        Me._menuTemplatesRapidEntry.Text = resources.GetString("mnuTemplatesRapidEntry.Text")
+        Me._menuTemplatesRapidEntry.Visible = CType(resources.GetObject("mnuTemplatesRapidEntry.Visible"), Boolean)
+        '
+        '_menuTemplateToRtf
+        '
+        Me._menuTemplateToRtf.Enabled = CType(resources.GetObject("mnuTemplateToRTF.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuTemplateToRtf, -1)
+        Me._menuTemplateToRtf.Index = 3
+        Me._menuTemplateToRtf.OwnerDraw = True
+        Me._menuTemplateToRtf.Shortcut = CType(resources.GetObject("mnuTemplateToRTF.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuTemplateToRtf.ShowShortcut = CType(resources.GetObject("mnuTemplateToRTF.ShowShortcut"), Boolean)
+        Me._menuTemplateToRtf.Text = resources.GetString("mnuTemplateToRTF.Text")
+        Me._menuTemplateToRtf.Visible = CType(resources.GetObject("mnuTemplateToRTF.Visible"), Boolean)
+        '
+        '_menuTemplateTextSize
+        '
+        Me._menuTemplateTextSize.Enabled = CType(resources.GetObject("mnuTemplateTextSize.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuTemplateTextSize, -1)
+        Me._menuTemplateTextSize.Index = 4
+        Me._menuTemplateTextSize.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me._menuTemplateTextSizeLarger, Me._menuTemplateTextSizeSmaller})
+        Me._menuTemplateTextSize.OwnerDraw = True
+        Me._menuTemplateTextSize.Shortcut = CType(resources.GetObject("mnuTemplateTextSize.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuTemplateTextSize.ShowShortcut = CType(resources.GetObject("mnuTemplateTextSize.ShowShortcut"), Boolean)
+        Me._menuTemplateTextSize.Text = resources.GetString("mnuTemplateTextSize.Text")
+        Me._menuTemplateTextSize.Visible = CType(resources.GetObject("mnuTemplateTextSize.Visible"), Boolean)
+        '
+        '_menuTemplateTextSizeLarger
+        '
+        Me._menuTemplateTextSizeLarger.Enabled = CType(resources.GetObject("mnuTemplateTextSizeLarger.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuTemplateTextSizeLarger, -1)
+        Me._menuTemplateTextSizeLarger.Index = 0
+        Me._menuTemplateTextSizeLarger.OwnerDraw = True
+        Me._menuTemplateTextSizeLarger.Shortcut = CType(resources.GetObject("mnuTemplateTextSizeLarger.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuTemplateTextSizeLarger.ShowShortcut = CType(resources.GetObject("mnuTemplateTextSizeLarger.ShowShortcut"), Boolean)
+        Me._menuTemplateTextSizeLarger.Text = resources.GetString("mnuTemplateTextSizeLarger.Text")
+        Me._menuTemplateTextSizeLarger.Visible = CType(resources.GetObject("mnuTemplateTextSizeLarger.Visible"), Boolean)
+        '
+        '_menuTemplateTextSizeSmaller
+        '
+        Me._menuTemplateTextSizeSmaller.Enabled = CType(resources.GetObject("mnuTemplateTextSizeSmaller.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuTemplateTextSizeSmaller, -1)
+        Me._menuTemplateTextSizeSmaller.Index = 1
+        Me._menuTemplateTextSizeSmaller.OwnerDraw = True
+        Me._menuTemplateTextSizeSmaller.Shortcut = CType(resources.GetObject("mnuTemplateTextSizeSmaller.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuTemplateTextSizeSmaller.ShowShortcut = CType(resources.GetObject("mnuTemplateTextSizeSmaller.ShowShortcut"), Boolean)
+        Me._menuTemplateTextSizeSmaller.Text = resources.GetString("mnuTemplateTextSizeSmaller.Text")
+        Me._menuTemplateTextSizeSmaller.Visible = CType(resources.GetObject("mnuTemplateTextSizeSmaller.Visible"), Boolean)
+        '
+        '_menuTemplatesSeparator
+        '
+        Me._menuTemplatesSeparator.Enabled = CType(resources.GetObject("mnuTemplatesSep.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuTemplatesSeparator, -1)
+        Me._menuTemplatesSeparator.Index = 5
+        Me._menuTemplatesSeparator.OwnerDraw = True
+        Me._menuTemplatesSeparator.Shortcut = CType(resources.GetObject("mnuTemplatesSep.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuTemplatesSeparator.ShowShortcut = CType(resources.GetObject("mnuTemplatesSep.ShowShortcut"), Boolean)
+        Me._menuTemplatesSeparator.Text = resources.GetString("mnuTemplatesSep.Text")
+        Me._menuTemplatesSeparator.Visible = CType(resources.GetObject("mnuTemplatesSep.Visible"), Boolean)
+        '
+        '_menuTools
+        '
+        Me._menuTools.Enabled = CType(resources.GetObject("mnuTools.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuTools, -1)
+        Me._menuTools.Index = 7
+        Me._menuTools.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me._menuToolsSpelling, Me._menuToolsSeparatorTwo, Me._menuToolsRefresh, Me._menuToolsExpandAll, Me._menuToolsCollapseAll, Me._menuToolsSeparator, Me._menuToolsOptions})
+        Me._menuTools.OwnerDraw = True
+        Me._menuTools.Shortcut = CType(resources.GetObject("mnuTools.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuTools.ShowShortcut = CType(resources.GetObject("mnuTools.ShowShortcut"), Boolean)
+        Me._menuTools.Text = resources.GetString("mnuTools.Text")
+        Me._menuTools.Visible = CType(resources.GetObject("mnuTools.Visible"), Boolean)
+        '
+        '_menuToolsSpelling
+        '
+        Me._menuToolsSpelling.Enabled = CType(resources.GetObject("mnuToolsSpelling.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuToolsSpelling, -1)
+        Me._menuToolsSpelling.Index = 0
+        Me._menuToolsSpelling.OwnerDraw = True
+        Me._menuToolsSpelling.Shortcut = CType(resources.GetObject("mnuToolsSpelling.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuToolsSpelling.ShowShortcut = CType(resources.GetObject("mnuToolsSpelling.ShowShortcut"), Boolean)
+        Me._menuToolsSpelling.Text = resources.GetString("mnuToolsSpelling.Text")
+        Me._menuToolsSpelling.Visible = CType(resources.GetObject("mnuToolsSpelling.Visible"), Boolean)
+        '
+        '_menuToolsSeparatorTwo
+        '
+        Me._menuToolsSeparatorTwo.Enabled = CType(resources.GetObject("MenuItem17.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuToolsSeparatorTwo, -1)
+        Me._menuToolsSeparatorTwo.Index = 1
+        Me._menuToolsSeparatorTwo.OwnerDraw = True
+        Me._menuToolsSeparatorTwo.Shortcut = CType(resources.GetObject("MenuItem17.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuToolsSeparatorTwo.ShowShortcut = CType(resources.GetObject("MenuItem17.ShowShortcut"), Boolean)
+        Me._menuToolsSeparatorTwo.Text = resources.GetString("MenuItem17.Text")
+        Me._menuToolsSeparatorTwo.Visible = CType(resources.GetObject("MenuItem17.Visible"), Boolean)
+        '
+        '_menuToolsRefresh
+        '
+        Me._menuToolsRefresh.Enabled = CType(resources.GetObject("mnuToolsRefresh.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuToolsRefresh, -1)
+        Me._menuToolsRefresh.Index = 2
+        Me._menuToolsRefresh.OwnerDraw = True
+        Me._menuToolsRefresh.Shortcut = CType(resources.GetObject("mnuToolsRefresh.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuToolsRefresh.ShowShortcut = CType(resources.GetObject("mnuToolsRefresh.ShowShortcut"), Boolean)
+        Me._menuToolsRefresh.Text = resources.GetString("mnuToolsRefresh.Text")
+        Me._menuToolsRefresh.Visible = CType(resources.GetObject("mnuToolsRefresh.Visible"), Boolean)
+        '
+        '_menuToolsExpandAll
+        '
+        Me._menuToolsExpandAll.Enabled = CType(resources.GetObject("mnuToolsExpandAll.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuToolsExpandAll, -1)
+        Me._menuToolsExpandAll.Index = 3
+        Me._menuToolsExpandAll.OwnerDraw = True
+        Me._menuToolsExpandAll.Shortcut = CType(resources.GetObject("mnuToolsExpandAll.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuToolsExpandAll.ShowShortcut = CType(resources.GetObject("mnuToolsExpandAll.ShowShortcut"), Boolean)
+        Me._menuToolsExpandAll.Text = resources.GetString("mnuToolsExpandAll.Text")
+        Me._menuToolsExpandAll.Visible = CType(resources.GetObject("mnuToolsExpandAll.Visible"), Boolean)
+        '
+        '_menuToolsCollapseAll
+        '
+        Me._menuToolsCollapseAll.Enabled = CType(resources.GetObject("mnuToolsCollapseAll.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuToolsCollapseAll, -1)
+        Me._menuToolsCollapseAll.Index = 4
+        Me._menuToolsCollapseAll.OwnerDraw = True
+        Me._menuToolsCollapseAll.Shortcut = CType(resources.GetObject("mnuToolsCollapseAll.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuToolsCollapseAll.ShowShortcut = CType(resources.GetObject("mnuToolsCollapseAll.ShowShortcut"), Boolean)
+        Me._menuToolsCollapseAll.Text = resources.GetString("mnuToolsCollapseAll.Text")
+        Me._menuToolsCollapseAll.Visible = CType(resources.GetObject("mnuToolsCollapseAll.Visible"), Boolean)
+        '
+        '_menuToolsSeparator
+        '
+        Me._menuToolsSeparator.Enabled = CType(resources.GetObject("MenuItem13.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuToolsSeparator, -1)
+        Me._menuToolsSeparator.Index = 5
+        Me._menuToolsSeparator.OwnerDraw = True
+        Me._menuToolsSeparator.Shortcut = CType(resources.GetObject("MenuItem13.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuToolsSeparator.ShowShortcut = CType(resources.GetObject("MenuItem13.ShowShortcut"), Boolean)
+        Me._menuToolsSeparator.Text = resources.GetString("MenuItem13.Text")
+        Me._menuToolsSeparator.Visible = CType(resources.GetObject("MenuItem13.Visible"), Boolean)
+        '
+        '_menuToolsOptions
+        '
+        Me._menuToolsOptions.Enabled = CType(resources.GetObject("mnuToolsOptions.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuToolsOptions, -1)
+        Me._menuToolsOptions.Index = 6
+        Me._menuToolsOptions.OwnerDraw = True
+        Me._menuToolsOptions.Shortcut = CType(resources.GetObject("mnuToolsOptions.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuToolsOptions.ShowShortcut = CType(resources.GetObject("mnuToolsOptions.ShowShortcut"), Boolean)
+        Me._menuToolsOptions.Text = resources.GetString("mnuToolsOptions.Text")
+        Me._menuToolsOptions.Visible = CType(resources.GetObject("mnuToolsOptions.Visible"), Boolean)
+        '
+        '_menuHelp
+        '
+        Me._menuHelp.Enabled = CType(resources.GetObject("mnuHelp.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelp, -1)
+        Me._menuHelp.Index = 8
+        Me._menuHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me._menuHelpTopics, Me._menuHelpGettingStarted, Me._menuHelpSeparatorTwo, Me._menuHelpStartup, Me._menuHelpCheckForUpdates, Me._menuHelpInstallPack, Me._menuHelpSupport, Me._menuHelpSeparator, Me._menuHelpBuy, Me._menuHelpTipOfDay, Me._menuHelpSubscribe, Me._menuHelpEnterCode, Me._menuHelpSeparatorThree, Me._menuHelpLicense, Me._menuHelpAbout})
+        Me._menuHelp.OwnerDraw = True
+        Me._menuHelp.Shortcut = CType(resources.GetObject("mnuHelp.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelp.ShowShortcut = CType(resources.GetObject("mnuHelp.ShowShortcut"), Boolean)
+        Me._menuHelp.Text = resources.GetString("mnuHelp.Text")
+        Me._menuHelp.Visible = CType(resources.GetObject("mnuHelp.Visible"), Boolean)
+        '
+        '_menuHelpTopics
+        '
+        Me._menuHelpTopics.Enabled = CType(resources.GetObject("mnuHelpTopics.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpTopics, -1)
+        Me._menuHelpTopics.Index = 0
+        Me._menuHelpTopics.OwnerDraw = True
+        Me._menuHelpTopics.Shortcut = CType(resources.GetObject("mnuHelpTopics.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpTopics.ShowShortcut = CType(resources.GetObject("mnuHelpTopics.ShowShortcut"), Boolean)
+        Me._menuHelpTopics.Text = resources.GetString("mnuHelpTopics.Text")
+        Me._menuHelpTopics.Visible = CType(resources.GetObject("mnuHelpTopics.Visible"), Boolean)
+        '
+        '_menuHelpGettingStarted
+        '
+        Me._menuHelpGettingStarted.Enabled = CType(resources.GetObject("mnuHelpGettingStarted.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpGettingStarted, -1)
+        Me._menuHelpGettingStarted.Index = 1
+        Me._menuHelpGettingStarted.OwnerDraw = True
+        Me._menuHelpGettingStarted.Shortcut = CType(resources.GetObject("mnuHelpGettingStarted.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpGettingStarted.ShowShortcut = CType(resources.GetObject("mnuHelpGettingStarted.ShowShortcut"), Boolean)
+        Me._menuHelpGettingStarted.Text = resources.GetString("mnuHelpGettingStarted.Text")
+        Me._menuHelpGettingStarted.Visible = CType(resources.GetObject("mnuHelpGettingStarted.Visible"), Boolean)
+        '
+        '_menuHelpSeparatorTwo
+        '
+        Me._menuHelpSeparatorTwo.Enabled = CType(resources.GetObject("MenuItem1.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpSeparatorTwo, -1)
+        Me._menuHelpSeparatorTwo.Index = 2
+        Me._menuHelpSeparatorTwo.OwnerDraw = True
+        Me._menuHelpSeparatorTwo.Shortcut = CType(resources.GetObject("MenuItem1.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpSeparatorTwo.ShowShortcut = CType(resources.GetObject("MenuItem1.ShowShortcut"), Boolean)
+        Me._menuHelpSeparatorTwo.Text = resources.GetString("MenuItem1.Text")
+        Me._menuHelpSeparatorTwo.Visible = CType(resources.GetObject("MenuItem1.Visible"), Boolean)
+        '
+        '_menuHelpStartup
+        '
+        Me._menuHelpStartup.Enabled = CType(resources.GetObject("mnuHelpStartup.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpStartup, -1)
+        Me._menuHelpStartup.Index = 3
+        Me._menuHelpStartup.OwnerDraw = True
+        Me._menuHelpStartup.Shortcut = CType(resources.GetObject("mnuHelpStartup.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpStartup.ShowShortcut = CType(resources.GetObject("mnuHelpStartup.ShowShortcut"), Boolean)
+        Me._menuHelpStartup.Text = resources.GetString("mnuHelpStartup.Text")
+        Me._menuHelpStartup.Visible = CType(resources.GetObject("mnuHelpStartup.Visible"), Boolean)
+        '
+        '_menuHelpCheckForUpdates
+        '
+        Me._menuHelpCheckForUpdates.Enabled = CType(resources.GetObject("mnuHelpCFU.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpCheckForUpdates, -1)
+        Me._menuHelpCheckForUpdates.Index = 4
+        Me._menuHelpCheckForUpdates.OwnerDraw = True
+        Me._menuHelpCheckForUpdates.Shortcut = CType(resources.GetObject("mnuHelpCFU.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpCheckForUpdates.ShowShortcut = CType(resources.GetObject("mnuHelpCFU.ShowShortcut"), Boolean)
+        Me._menuHelpCheckForUpdates.Text = resources.GetString("mnuHelpCFU.Text")
+        Me._menuHelpCheckForUpdates.Visible = CType(resources.GetObject("mnuHelpCFU.Visible"), Boolean)
+        '
+        '_menuHelpInstallPack
+        '
+        Me._menuHelpInstallPack.Enabled = CType(resources.GetObject("mnuHelpInstallPack.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpInstallPack, -1)
+        Me._menuHelpInstallPack.Index = 5
+        Me._menuHelpInstallPack.OwnerDraw = True
+        Me._menuHelpInstallPack.Shortcut = CType(resources.GetObject("mnuHelpInstallPack.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpInstallPack.ShowShortcut = CType(resources.GetObject("mnuHelpInstallPack.ShowShortcut"), Boolean)
+        Me._menuHelpInstallPack.Text = resources.GetString("mnuHelpInstallPack.Text")
+        Me._menuHelpInstallPack.Visible = CType(resources.GetObject("mnuHelpInstallPack.Visible"), Boolean)
+        '
+        '_menuHelpSupport
+        '
+        Me._menuHelpSupport.Enabled = CType(resources.GetObject("mnuHelpSupport.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpSupport, -1)
+        Me._menuHelpSupport.Index = 6
+        Me._menuHelpSupport.OwnerDraw = True
+        Me._menuHelpSupport.Shortcut = CType(resources.GetObject("mnuHelpSupport.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpSupport.ShowShortcut = CType(resources.GetObject("mnuHelpSupport.ShowShortcut"), Boolean)
+        Me._menuHelpSupport.Text = resources.GetString("mnuHelpSupport.Text")
+        Me._menuHelpSupport.Visible = CType(resources.GetObject("mnuHelpSupport.Visible"), Boolean)
+        '
+        '_menuHelpSeparator
+        '
+        Me._menuHelpSeparator.Enabled = CType(resources.GetObject("MenuItem9.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpSeparator, -1)
+        Me._menuHelpSeparator.Index = 7
+        Me._menuHelpSeparator.OwnerDraw = True
+        Me._menuHelpSeparator.Shortcut = CType(resources.GetObject("MenuItem9.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpSeparator.ShowShortcut = CType(resources.GetObject("MenuItem9.ShowShortcut"), Boolean)
+        Me._menuHelpSeparator.Text = resources.GetString("MenuItem9.Text")
+        Me._menuHelpSeparator.Visible = CType(resources.GetObject("MenuItem9.Visible"), Boolean)
+        '
+        '_menuHelpBuy
+        '
+        Me._menuHelpBuy.Enabled = CType(resources.GetObject("mnuHelpBuy.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpBuy, -1)
+        Me._menuHelpBuy.Index = 8
+        Me._menuHelpBuy.OwnerDraw = True
+        Me._menuHelpBuy.Shortcut = CType(resources.GetObject("mnuHelpBuy.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpBuy.ShowShortcut = CType(resources.GetObject("mnuHelpBuy.ShowShortcut"), Boolean)
+        Me._menuHelpBuy.Text = resources.GetString("mnuHelpBuy.Text")
+        Me._menuHelpBuy.Visible = CType(resources.GetObject("mnuHelpBuy.Visible"), Boolean)
+        '
+        '_menuHelpTipOfDay
+        '
+        Me._menuHelpTipOfDay.Enabled = CType(resources.GetObject("mnuHelpTipDay.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpTipOfDay, -1)
+        Me._menuHelpTipOfDay.Index = 9
+        Me._menuHelpTipOfDay.OwnerDraw = True
+        Me._menuHelpTipOfDay.Shortcut = CType(resources.GetObject("mnuHelpTipDay.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpTipOfDay.ShowShortcut = CType(resources.GetObject("mnuHelpTipDay.ShowShortcut"), Boolean)
+        Me._menuHelpTipOfDay.Text = resources.GetString("mnuHelpTipDay.Text")
+        Me._menuHelpTipOfDay.Visible = CType(resources.GetObject("mnuHelpTipDay.Visible"), Boolean)
+        '
+        '_menuHelpSubscribe
+        '
+        Me._menuHelpSubscribe.Enabled = CType(resources.GetObject("mnuHelpSubscribe.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpSubscribe, -1)
+        Me._menuHelpSubscribe.Index = 10
+        Me._menuHelpSubscribe.OwnerDraw = True
+        Me._menuHelpSubscribe.Shortcut = CType(resources.GetObject("mnuHelpSubscribe.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpSubscribe.ShowShortcut = CType(resources.GetObject("mnuHelpSubscribe.ShowShortcut"), Boolean)
+        Me._menuHelpSubscribe.Text = resources.GetString("mnuHelpSubscribe.Text")
+        Me._menuHelpSubscribe.Visible = CType(resources.GetObject("mnuHelpSubscribe.Visible"), Boolean)
+        '
+        '_menuHelpEnterCode
+        '
+        Me._menuHelpEnterCode.Enabled = CType(resources.GetObject("mnuHelpEnterCode.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpEnterCode, -1)
+        Me._menuHelpEnterCode.Index = 11
+        Me._menuHelpEnterCode.OwnerDraw = True
+        Me._menuHelpEnterCode.Shortcut = CType(resources.GetObject("mnuHelpEnterCode.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpEnterCode.ShowShortcut = CType(resources.GetObject("mnuHelpEnterCode.ShowShortcut"), Boolean)
+        Me._menuHelpEnterCode.Text = resources.GetString("mnuHelpEnterCode.Text")
+        Me._menuHelpEnterCode.Visible = CType(resources.GetObject("mnuHelpEnterCode.Visible"), Boolean)
+        '
+        '_menuHelpSeparatorThree
+        '
+        Me._menuHelpSeparatorThree.Enabled = CType(resources.GetObject("MenuItem6.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpSeparatorThree, -1)
+        Me._menuHelpSeparatorThree.Index = 12
+        Me._menuHelpSeparatorThree.OwnerDraw = True
+        Me._menuHelpSeparatorThree.Shortcut = CType(resources.GetObject("MenuItem6.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpSeparatorThree.ShowShortcut = CType(resources.GetObject("MenuItem6.ShowShortcut"), Boolean)
+        Me._menuHelpSeparatorThree.Text = resources.GetString("MenuItem6.Text")
+        Me._menuHelpSeparatorThree.Visible = CType(resources.GetObject("MenuItem6.Visible"), Boolean)
+        '
+        '_menuHelpLicense
+        '
+        Me._menuHelpLicense.Enabled = CType(resources.GetObject("mnuHelpLicense.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpLicense, -1)
+        Me._menuHelpLicense.Index = 13
+        Me._menuHelpLicense.OwnerDraw = True
+        Me._menuHelpLicense.Shortcut = CType(resources.GetObject("mnuHelpLicense.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpLicense.ShowShortcut = CType(resources.GetObject("mnuHelpLicense.ShowShortcut"), Boolean)
+        Me._menuHelpLicense.Text = resources.GetString("mnuHelpLicense.Text")
+        Me._menuHelpLicense.Visible = CType(resources.GetObject("mnuHelpLicense.Visible"), Boolean)
+        '
+        '_menuHelpAbout
+        '
+        Me._menuHelpAbout.Enabled = CType(resources.GetObject("mnuHelpAbout.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHelpAbout, -1)
+        Me._menuHelpAbout.Index = 14
+        Me._menuHelpAbout.OwnerDraw = True
+        Me._menuHelpAbout.Shortcut = CType(resources.GetObject("mnuHelpAbout.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHelpAbout.ShowShortcut = CType(resources.GetObject("mnuHelpAbout.ShowShortcut"), Boolean)
+        Me._menuHelpAbout.Text = resources.GetString("mnuHelpAbout.Text")
+        Me._menuHelpAbout.Visible = CType(resources.GetObject("mnuHelpAbout.Visible"), Boolean)
+        '
+        '_menuBookmarksAdd
+        '
+        Me._menuBookmarksAdd.Enabled = CType(resources.GetObject("mnuBookmarksAdd.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuBookmarksAdd, -1)
+        Me._menuBookmarksAdd.Index = -1
+        Me._menuBookmarksAdd.OwnerDraw = True
+        Me._menuBookmarksAdd.Shortcut = CType(resources.GetObject("mnuBookmarksAdd.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuBookmarksAdd.ShowShortcut = CType(resources.GetObject("mnuBookmarksAdd.ShowShortcut"), Boolean)
+        Me._menuBookmarksAdd.Text = resources.GetString("mnuBookmarksAdd.Text")
+        Me._menuBookmarksAdd.Visible = CType(resources.GetObject("mnuBookmarksAdd.Visible"), Boolean)
+        '
+        '_menuBookmarksRemove
+        '
+        Me._menuBookmarksRemove.Enabled = CType(resources.GetObject("mnuBookmarksRemove.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuBookmarksRemove, -1)
+        Me._menuBookmarksRemove.Index = -1
+        Me._menuBookmarksRemove.OwnerDraw = True
+        Me._menuBookmarksRemove.Shortcut = CType(resources.GetObject("mnuBookmarksRemove.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuBookmarksRemove.ShowShortcut = CType(resources.GetObject("mnuBookmarksRemove.ShowShortcut"), Boolean)
+        Me._menuBookmarksRemove.Text = resources.GetString("mnuBookmarksRemove.Text")
+        Me._menuBookmarksRemove.Visible = CType(resources.GetObject("mnuBookmarksRemove.Visible"), Boolean)
+        '
+        '_menuBookmarksSeparator
+        '
+        Me._menuBookmarksSeparator.Enabled = CType(resources.GetObject("MenuItem19.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuBookmarksSeparator, -1)
+        Me._menuBookmarksSeparator.Index = -1
+        Me._menuBookmarksSeparator.OwnerDraw = True
+        Me._menuBookmarksSeparator.Shortcut = CType(resources.GetObject("MenuItem19.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuBookmarksSeparator.ShowShortcut = CType(resources.GetObject("MenuItem19.ShowShortcut"), Boolean)
+        Me._menuBookmarksSeparator.Text = resources.GetString("MenuItem19.Text")
+        Me._menuBookmarksSeparator.Visible = CType(resources.GetObject("MenuItem19.Visible"), Boolean)
         '
         'PaneSplitter
         '
@@ -1727,36 +1727,36 @@ Partial Friend Class PadForm
         Me.HintToolTip.SetToolTip(Me.PaneSplitter, resources.GetString("Splitter1.ToolTip"))
         Me.PaneSplitter.Visible = CType(resources.GetObject("Splitter1.Visible"), Boolean)
         '
-        'AutoSaveTimer
+        '_timer
         '
-        Me.AutoSaveTimer.Interval = 700
+        Me._timer.Interval = 700
         '
-        'NoteEditor
+        '_secondaryEditor
         '
-        Me.NoteEditor.AccessibleDescription = CType(resources.GetObject("RichTextBox2.AccessibleDescription"), String)
-        Me.NoteEditor.AccessibleName = CType(resources.GetObject("RichTextBox2.AccessibleName"), String)
-        Me.NoteEditor.Anchor = CType(resources.GetObject("RichTextBox2.Anchor"), System.Windows.Forms.AnchorStyles)
-        Me.NoteEditor.AutoSize = CType(resources.GetObject("RichTextBox2.AutoSize"), Boolean)
-        Me.NoteEditor.BackgroundImage = CType(resources.GetObject("RichTextBox2.BackgroundImage"), System.Drawing.Image)
-        Me.NoteEditor.BulletIndent = CType(resources.GetObject("RichTextBox2.BulletIndent"), Integer)
-        Me.NoteEditor.Dock = CType(resources.GetObject("RichTextBox2.Dock"), System.Windows.Forms.DockStyle)
-        Me.NoteEditor.Enabled = CType(resources.GetObject("RichTextBox2.Enabled"), Boolean)
-        Me.NoteEditor.Font = CType(resources.GetObject("RichTextBox2.Font"), System.Drawing.Font)
-        Me.NoteEditor.ImeMode = CType(resources.GetObject("RichTextBox2.ImeMode"), System.Windows.Forms.ImeMode)
-        Me.NoteEditor.Location = CType(resources.GetObject("RichTextBox2.Location"), System.Drawing.Point)
-        Me.NoteEditor.MaxLength = CType(resources.GetObject("RichTextBox2.MaxLength"), Integer)
-        Me.NoteEditor.Multiline = CType(resources.GetObject("RichTextBox2.Multiline"), Boolean)
-        Me.NoteEditor.Name = "RichTextBox2"
-        Me.NoteEditor.RightMargin = CType(resources.GetObject("RichTextBox2.RightMargin"), Integer)
-        Me.NoteEditor.RightToLeft = CType(resources.GetObject("RichTextBox2.RightToLeft"), System.Windows.Forms.RightToLeft)
-        Me.NoteEditor.ScrollBars = CType(resources.GetObject("RichTextBox2.ScrollBars"), System.Windows.Forms.RichTextBoxScrollBars)
-        Me.NoteEditor.Size = CType(resources.GetObject("RichTextBox2.Size"), System.Drawing.Size)
-        Me.NoteEditor.TabIndex = CType(resources.GetObject("RichTextBox2.TabIndex"), Integer)
-        Me.NoteEditor.Text = resources.GetString("RichTextBox2.Text")
-        Me.HintToolTip.SetToolTip(Me.NoteEditor, resources.GetString("RichTextBox2.ToolTip"))
-        Me.NoteEditor.Visible = CType(resources.GetObject("RichTextBox2.Visible"), Boolean)
-        Me.NoteEditor.WordWrap = CType(resources.GetObject("RichTextBox2.WordWrap"), Boolean)
-        Me.NoteEditor.ZoomFactor = CType(resources.GetObject("RichTextBox2.ZoomFactor"), Single)
+        Me._secondaryEditor.AccessibleDescription = CType(resources.GetObject("RichTextBox2.AccessibleDescription"), String)
+        Me._secondaryEditor.AccessibleName = CType(resources.GetObject("RichTextBox2.AccessibleName"), String)
+        Me._secondaryEditor.Anchor = CType(resources.GetObject("RichTextBox2.Anchor"), System.Windows.Forms.AnchorStyles)
+        Me._secondaryEditor.AutoSize = CType(resources.GetObject("RichTextBox2.AutoSize"), Boolean)
+        Me._secondaryEditor.BackgroundImage = CType(resources.GetObject("RichTextBox2.BackgroundImage"), System.Drawing.Image)
+        Me._secondaryEditor.BulletIndent = CType(resources.GetObject("RichTextBox2.BulletIndent"), Integer)
+        Me._secondaryEditor.Dock = CType(resources.GetObject("RichTextBox2.Dock"), System.Windows.Forms.DockStyle)
+        Me._secondaryEditor.Enabled = CType(resources.GetObject("RichTextBox2.Enabled"), Boolean)
+        Me._secondaryEditor.Font = CType(resources.GetObject("RichTextBox2.Font"), System.Drawing.Font)
+        Me._secondaryEditor.ImeMode = CType(resources.GetObject("RichTextBox2.ImeMode"), System.Windows.Forms.ImeMode)
+        Me._secondaryEditor.Location = CType(resources.GetObject("RichTextBox2.Location"), System.Drawing.Point)
+        Me._secondaryEditor.MaxLength = CType(resources.GetObject("RichTextBox2.MaxLength"), Integer)
+        Me._secondaryEditor.Multiline = CType(resources.GetObject("RichTextBox2.Multiline"), Boolean)
+        Me._secondaryEditor.Name = "RichTextBox2"
+        Me._secondaryEditor.RightMargin = CType(resources.GetObject("RichTextBox2.RightMargin"), Integer)
+        Me._secondaryEditor.RightToLeft = CType(resources.GetObject("RichTextBox2.RightToLeft"), System.Windows.Forms.RightToLeft)
+        Me._secondaryEditor.ScrollBars = CType(resources.GetObject("RichTextBox2.ScrollBars"), System.Windows.Forms.RichTextBoxScrollBars)
+        Me._secondaryEditor.Size = CType(resources.GetObject("RichTextBox2.Size"), System.Drawing.Size)
+        Me._secondaryEditor.TabIndex = CType(resources.GetObject("RichTextBox2.TabIndex"), Integer)
+        Me._secondaryEditor.Text = resources.GetString("RichTextBox2.Text")
+        Me.HintToolTip.SetToolTip(Me._secondaryEditor, resources.GetString("RichTextBox2.ToolTip"))
+        Me._secondaryEditor.Visible = CType(resources.GetObject("RichTextBox2.Visible"), Boolean)
+        Me._secondaryEditor.WordWrap = CType(resources.GetObject("RichTextBox2.WordWrap"), Boolean)
+        Me._secondaryEditor.ZoomFactor = CType(resources.GetObject("RichTextBox2.ZoomFactor"), Single)
         '
         'StatusBarControl
         '
@@ -1770,7 +1770,7 @@ Partial Friend Class PadForm
         Me.StatusBarControl.ImeMode = CType(resources.GetObject("StatusBar1.ImeMode"), System.Windows.Forms.ImeMode)
         Me.StatusBarControl.Location = CType(resources.GetObject("StatusBar1.Location"), System.Drawing.Point)
         Me.StatusBarControl.Name = "StatusBar1"
-        Me.StatusBarControl.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.CaretPositionPanel})
+        Me.StatusBarControl.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me._systemStatusPanel})
         Me.StatusBarControl.RightToLeft = CType(resources.GetObject("StatusBar1.RightToLeft"), System.Windows.Forms.RightToLeft)
         Me.StatusBarControl.ShowPanels = True
         Me.StatusBarControl.Size = CType(resources.GetObject("StatusBar1.Size"), System.Drawing.Size)
@@ -1779,15 +1779,15 @@ Partial Friend Class PadForm
         Me.HintToolTip.SetToolTip(Me.StatusBarControl, resources.GetString("StatusBar1.ToolTip"))
         Me.StatusBarControl.Visible = CType(resources.GetObject("StatusBar1.Visible"), Boolean)
         '
-        'CaretPositionPanel
+        '_systemStatusPanel
         '
-        Me.CaretPositionPanel.Alignment = CType(resources.GetObject("SystemStatusPanel.Alignment"), System.Windows.Forms.HorizontalAlignment)
-        Me.CaretPositionPanel.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Spring
-        Me.CaretPositionPanel.Icon = CType(resources.GetObject("SystemStatusPanel.Icon"), System.Drawing.Icon)
-        Me.CaretPositionPanel.MinWidth = CType(resources.GetObject("SystemStatusPanel.MinWidth"), Integer)
-        Me.CaretPositionPanel.Text = resources.GetString("SystemStatusPanel.Text")
-        Me.CaretPositionPanel.ToolTipText = resources.GetString("SystemStatusPanel.ToolTipText")
-        Me.CaretPositionPanel.Width = CType(resources.GetObject("SystemStatusPanel.Width"), Integer)
+        Me._systemStatusPanel.Alignment = CType(resources.GetObject("SystemStatusPanel.Alignment"), System.Windows.Forms.HorizontalAlignment)
+        Me._systemStatusPanel.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Spring
+        Me._systemStatusPanel.Icon = CType(resources.GetObject("SystemStatusPanel.Icon"), System.Drawing.Icon)
+        Me._systemStatusPanel.MinWidth = CType(resources.GetObject("SystemStatusPanel.MinWidth"), Integer)
+        Me._systemStatusPanel.Text = resources.GetString("SystemStatusPanel.Text")
+        Me._systemStatusPanel.ToolTipText = resources.GetString("SystemStatusPanel.ToolTipText")
+        Me._systemStatusPanel.Width = CType(resources.GetObject("SystemStatusPanel.Width"), Integer)
         '
         'BrowserHost
         '
@@ -1799,7 +1799,7 @@ Partial Friend Class PadForm
         Me.BrowserHost.AutoScrollMinSize = CType(resources.GetObject("AxWebBrowser1.AutoScrollMinSize"), System.Drawing.Size)
         Me.BrowserHost.BackgroundImage = CType(resources.GetObject("AxWebBrowser1.BackgroundImage"), System.Drawing.Image)
         Me.BrowserHost.BrowserContextMenu = False
-        Me.BrowserHost.ContextMenu = Me.EditContextMenu
+        Me.BrowserHost.ContextMenu = Me._contextMenuHtml
         Me.BrowserHost.Dock = CType(resources.GetObject("AxWebBrowser1.Dock"), System.Windows.Forms.DockStyle)
         Me.BrowserHost.Enabled = CType(resources.GetObject("AxWebBrowser1.Enabled"), Boolean)
         Me.BrowserHost.Font = CType(resources.GetObject("AxWebBrowser1.Font"), System.Drawing.Font)
@@ -1812,31 +1812,31 @@ Partial Friend Class PadForm
         Me.HintToolTip.SetToolTip(Me.BrowserHost, resources.GetString("AxWebBrowser1.ToolTip"))
         Me.BrowserHost.Visible = CType(resources.GetObject("AxWebBrowser1.Visible"), Boolean)
         '
-        'EditorTextBox
+        '_fieldLineTextBox
         '
-        Me.EditorTextBox.AccessibleDescription = CType(resources.GetObject("txtFieldLine.AccessibleDescription"), String)
-        Me.EditorTextBox.AccessibleName = CType(resources.GetObject("txtFieldLine.AccessibleName"), String)
-        Me.EditorTextBox.Anchor = CType(resources.GetObject("txtFieldLine.Anchor"), System.Windows.Forms.AnchorStyles)
-        Me.EditorTextBox.AutoSize = CType(resources.GetObject("txtFieldLine.AutoSize"), Boolean)
-        Me.EditorTextBox.BackgroundImage = CType(resources.GetObject("txtFieldLine.BackgroundImage"), System.Drawing.Image)
-        Me.EditorTextBox.Dock = CType(resources.GetObject("txtFieldLine.Dock"), System.Windows.Forms.DockStyle)
-        Me.EditorTextBox.Enabled = CType(resources.GetObject("txtFieldLine.Enabled"), Boolean)
-        Me.EditorTextBox.Font = CType(resources.GetObject("txtFieldLine.Font"), System.Drawing.Font)
-        Me.EditorTextBox.ImeMode = CType(resources.GetObject("txtFieldLine.ImeMode"), System.Windows.Forms.ImeMode)
-        Me.EditorTextBox.Location = CType(resources.GetObject("txtFieldLine.Location"), System.Drawing.Point)
-        Me.EditorTextBox.MaxLength = CType(resources.GetObject("txtFieldLine.MaxLength"), Integer)
-        Me.EditorTextBox.Multiline = CType(resources.GetObject("txtFieldLine.Multiline"), Boolean)
-        Me.EditorTextBox.Name = "txtFieldLine"
-        Me.EditorTextBox.PasswordChar = CType(resources.GetObject("txtFieldLine.PasswordChar"), Char)
-        Me.EditorTextBox.RightToLeft = CType(resources.GetObject("txtFieldLine.RightToLeft"), System.Windows.Forms.RightToLeft)
-        Me.EditorTextBox.ScrollBars = CType(resources.GetObject("txtFieldLine.ScrollBars"), System.Windows.Forms.ScrollBars)
-        Me.EditorTextBox.Size = CType(resources.GetObject("txtFieldLine.Size"), System.Drawing.Size)
-        Me.EditorTextBox.TabIndex = CType(resources.GetObject("txtFieldLine.TabIndex"), Integer)
-        Me.EditorTextBox.Text = resources.GetString("txtFieldLine.Text")
-        Me.EditorTextBox.TextAlign = CType(resources.GetObject("txtFieldLine.TextAlign"), System.Windows.Forms.HorizontalAlignment)
-        Me.HintToolTip.SetToolTip(Me.EditorTextBox, resources.GetString("txtFieldLine.ToolTip"))
-        Me.EditorTextBox.Visible = CType(resources.GetObject("txtFieldLine.Visible"), Boolean)
-        Me.EditorTextBox.WordWrap = CType(resources.GetObject("txtFieldLine.WordWrap"), Boolean)
+        Me._fieldLineTextBox.AccessibleDescription = CType(resources.GetObject("txtFieldLine.AccessibleDescription"), String)
+        Me._fieldLineTextBox.AccessibleName = CType(resources.GetObject("txtFieldLine.AccessibleName"), String)
+        Me._fieldLineTextBox.Anchor = CType(resources.GetObject("txtFieldLine.Anchor"), System.Windows.Forms.AnchorStyles)
+        Me._fieldLineTextBox.AutoSize = CType(resources.GetObject("txtFieldLine.AutoSize"), Boolean)
+        Me._fieldLineTextBox.BackgroundImage = CType(resources.GetObject("txtFieldLine.BackgroundImage"), System.Drawing.Image)
+        Me._fieldLineTextBox.Dock = CType(resources.GetObject("txtFieldLine.Dock"), System.Windows.Forms.DockStyle)
+        Me._fieldLineTextBox.Enabled = CType(resources.GetObject("txtFieldLine.Enabled"), Boolean)
+        Me._fieldLineTextBox.Font = CType(resources.GetObject("txtFieldLine.Font"), System.Drawing.Font)
+        Me._fieldLineTextBox.ImeMode = CType(resources.GetObject("txtFieldLine.ImeMode"), System.Windows.Forms.ImeMode)
+        Me._fieldLineTextBox.Location = CType(resources.GetObject("txtFieldLine.Location"), System.Drawing.Point)
+        Me._fieldLineTextBox.MaxLength = CType(resources.GetObject("txtFieldLine.MaxLength"), Integer)
+        Me._fieldLineTextBox.Multiline = CType(resources.GetObject("txtFieldLine.Multiline"), Boolean)
+        Me._fieldLineTextBox.Name = "txtFieldLine"
+        Me._fieldLineTextBox.PasswordChar = CType(resources.GetObject("txtFieldLine.PasswordChar"), Char)
+        Me._fieldLineTextBox.RightToLeft = CType(resources.GetObject("txtFieldLine.RightToLeft"), System.Windows.Forms.RightToLeft)
+        Me._fieldLineTextBox.ScrollBars = CType(resources.GetObject("txtFieldLine.ScrollBars"), System.Windows.Forms.ScrollBars)
+        Me._fieldLineTextBox.Size = CType(resources.GetObject("txtFieldLine.Size"), System.Drawing.Size)
+        Me._fieldLineTextBox.TabIndex = CType(resources.GetObject("txtFieldLine.TabIndex"), Integer)
+        Me._fieldLineTextBox.Text = resources.GetString("txtFieldLine.Text")
+        Me._fieldLineTextBox.TextAlign = CType(resources.GetObject("txtFieldLine.TextAlign"), System.Windows.Forms.HorizontalAlignment)
+        Me.HintToolTip.SetToolTip(Me._fieldLineTextBox, resources.GetString("txtFieldLine.ToolTip"))
+        Me._fieldLineTextBox.Visible = CType(resources.GetObject("txtFieldLine.Visible"), Boolean)
+        Me._fieldLineTextBox.WordWrap = CType(resources.GetObject("txtFieldLine.WordWrap"), Boolean)
         '
         'FontFamilyComboBox
         '
@@ -1911,191 +1911,191 @@ Partial Friend Class PadForm
         Me.HintToolTip.SetToolTip(Me.ToolCoolbar, resources.GetString("tbCoolbar.ToolTip"))
         Me.ToolCoolbar.Visible = CType(resources.GetObject("tbCoolbar.Visible"), Boolean)
         '
-        'LanguageComboBox
+        '_searchComboBox
         '
-        Me.LanguageComboBox.AccessibleDescription = CType(resources.GetObject("cboSearchTool.AccessibleDescription"), String)
-        Me.LanguageComboBox.AccessibleName = CType(resources.GetObject("cboSearchTool.AccessibleName"), String)
-        Me.LanguageComboBox.Anchor = CType(resources.GetObject("cboSearchTool.Anchor"), System.Windows.Forms.AnchorStyles)
-        Me.LanguageComboBox.BackgroundImage = CType(resources.GetObject("cboSearchTool.BackgroundImage"), System.Drawing.Image)
-        Me.LanguageComboBox.Dock = CType(resources.GetObject("cboSearchTool.Dock"), System.Windows.Forms.DockStyle)
-        Me.LanguageComboBox.Enabled = CType(resources.GetObject("cboSearchTool.Enabled"), Boolean)
-        Me.LanguageComboBox.Font = CType(resources.GetObject("cboSearchTool.Font"), System.Drawing.Font)
-        Me.LanguageComboBox.ImeMode = CType(resources.GetObject("cboSearchTool.ImeMode"), System.Windows.Forms.ImeMode)
-        Me.LanguageComboBox.IntegralHeight = CType(resources.GetObject("cboSearchTool.IntegralHeight"), Boolean)
-        Me.LanguageComboBox.ItemHeight = CType(resources.GetObject("cboSearchTool.ItemHeight"), Integer)
-        Me.LanguageComboBox.Location = CType(resources.GetObject("cboSearchTool.Location"), System.Drawing.Point)
-        Me.LanguageComboBox.MaxDropDownItems = CType(resources.GetObject("cboSearchTool.MaxDropDownItems"), Integer)
-        Me.LanguageComboBox.MaxLength = CType(resources.GetObject("cboSearchTool.MaxLength"), Integer)
-        Me.LanguageComboBox.Name = "cboSearchTool"
-        Me.LanguageComboBox.RightToLeft = CType(resources.GetObject("cboSearchTool.RightToLeft"), System.Windows.Forms.RightToLeft)
-        Me.LanguageComboBox.Size = CType(resources.GetObject("cboSearchTool.Size"), System.Drawing.Size)
-        Me.LanguageComboBox.TabIndex = CType(resources.GetObject("cboSearchTool.TabIndex"), Integer)
-        Me.LanguageComboBox.Text = resources.GetString("cboSearchTool.Text")
-        Me.HintToolTip.SetToolTip(Me.LanguageComboBox, resources.GetString("cboSearchTool.ToolTip"))
-        Me.LanguageComboBox.Visible = CType(resources.GetObject("cboSearchTool.Visible"), Boolean)
+        Me._searchComboBox.AccessibleDescription = CType(resources.GetObject("cboSearchTool.AccessibleDescription"), String)
+        Me._searchComboBox.AccessibleName = CType(resources.GetObject("cboSearchTool.AccessibleName"), String)
+        Me._searchComboBox.Anchor = CType(resources.GetObject("cboSearchTool.Anchor"), System.Windows.Forms.AnchorStyles)
+        Me._searchComboBox.BackgroundImage = CType(resources.GetObject("cboSearchTool.BackgroundImage"), System.Drawing.Image)
+        Me._searchComboBox.Dock = CType(resources.GetObject("cboSearchTool.Dock"), System.Windows.Forms.DockStyle)
+        Me._searchComboBox.Enabled = CType(resources.GetObject("cboSearchTool.Enabled"), Boolean)
+        Me._searchComboBox.Font = CType(resources.GetObject("cboSearchTool.Font"), System.Drawing.Font)
+        Me._searchComboBox.ImeMode = CType(resources.GetObject("cboSearchTool.ImeMode"), System.Windows.Forms.ImeMode)
+        Me._searchComboBox.IntegralHeight = CType(resources.GetObject("cboSearchTool.IntegralHeight"), Boolean)
+        Me._searchComboBox.ItemHeight = CType(resources.GetObject("cboSearchTool.ItemHeight"), Integer)
+        Me._searchComboBox.Location = CType(resources.GetObject("cboSearchTool.Location"), System.Drawing.Point)
+        Me._searchComboBox.MaxDropDownItems = CType(resources.GetObject("cboSearchTool.MaxDropDownItems"), Integer)
+        Me._searchComboBox.MaxLength = CType(resources.GetObject("cboSearchTool.MaxLength"), Integer)
+        Me._searchComboBox.Name = "cboSearchTool"
+        Me._searchComboBox.RightToLeft = CType(resources.GetObject("cboSearchTool.RightToLeft"), System.Windows.Forms.RightToLeft)
+        Me._searchComboBox.Size = CType(resources.GetObject("cboSearchTool.Size"), System.Drawing.Size)
+        Me._searchComboBox.TabIndex = CType(resources.GetObject("cboSearchTool.TabIndex"), Integer)
+        Me._searchComboBox.Text = resources.GetString("cboSearchTool.Text")
+        Me.HintToolTip.SetToolTip(Me._searchComboBox, resources.GetString("cboSearchTool.ToolTip"))
+        Me._searchComboBox.Visible = CType(resources.GetObject("cboSearchTool.Visible"), Boolean)
         '
-        'PopupContextMenu
+        '_contextMenuNodeDrag
         '
-        Me.PopupContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.ClickMenuItem30, Me.ClickMenuItem31, Me.ClickMenuItem32, Me.PlainMenuItem16, Me.ClickMenuItem35, Me.ClickMenuItem39, Me.ClickMenuItem36, Me.PlainMenuItem12, Me.PlainMenuItem13})
-        Me.PopupContextMenu.RightToLeft = CType(resources.GetObject("ctmNodeDrag.RightToLeft"), System.Windows.Forms.RightToLeft)
+        Me._contextMenuNodeDrag.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me._menuNodeCopyHere, Me._menuNodeMoveHere, Me._menuNodeLinkHere, Me._menuNodeSeparatorTwo, Me._menuCopyBranchHere, Me._menuMoveBranchHere, Me._menuLinkBranchHere, Me._menuNodeSeparator, Me._menuNodeCancel})
+        Me._contextMenuNodeDrag.RightToLeft = CType(resources.GetObject("ctmNodeDrag.RightToLeft"), System.Windows.Forms.RightToLeft)
         '
-        'ClickMenuItem30
+        '_menuNodeCopyHere
         '
-        Me.ClickMenuItem30.Enabled = CType(resources.GetObject("ctmNDCopyHere.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem30, -1)
-        Me.ClickMenuItem30.Index = 0
-        Me.ClickMenuItem30.OwnerDraw = True
-        Me.ClickMenuItem30.Shortcut = CType(resources.GetObject("ctmNDCopyHere.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem30.ShowShortcut = CType(resources.GetObject("ctmNDCopyHere.ShowShortcut"), Boolean)
-        Me.ClickMenuItem30.Text = resources.GetString("ctmNDCopyHere.Text")
-        Me.ClickMenuItem30.Visible = CType(resources.GetObject("ctmNDCopyHere.Visible"), Boolean)
+        Me._menuNodeCopyHere.Enabled = CType(resources.GetObject("ctmNDCopyHere.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuNodeCopyHere, -1)
+        Me._menuNodeCopyHere.Index = 0
+        Me._menuNodeCopyHere.OwnerDraw = True
+        Me._menuNodeCopyHere.Shortcut = CType(resources.GetObject("ctmNDCopyHere.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuNodeCopyHere.ShowShortcut = CType(resources.GetObject("ctmNDCopyHere.ShowShortcut"), Boolean)
+        Me._menuNodeCopyHere.Text = resources.GetString("ctmNDCopyHere.Text")
+        Me._menuNodeCopyHere.Visible = CType(resources.GetObject("ctmNDCopyHere.Visible"), Boolean)
         '
-        'ClickMenuItem31
+        '_menuNodeMoveHere
         '
-        Me.ClickMenuItem31.Enabled = CType(resources.GetObject("ctmNDMoveHere.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem31, -1)
-        Me.ClickMenuItem31.Index = 1
-        Me.ClickMenuItem31.OwnerDraw = True
-        Me.ClickMenuItem31.Shortcut = CType(resources.GetObject("ctmNDMoveHere.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem31.ShowShortcut = CType(resources.GetObject("ctmNDMoveHere.ShowShortcut"), Boolean)
-        Me.ClickMenuItem31.Text = resources.GetString("ctmNDMoveHere.Text")
-        Me.ClickMenuItem31.Visible = CType(resources.GetObject("ctmNDMoveHere.Visible"), Boolean)
+        Me._menuNodeMoveHere.Enabled = CType(resources.GetObject("ctmNDMoveHere.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuNodeMoveHere, -1)
+        Me._menuNodeMoveHere.Index = 1
+        Me._menuNodeMoveHere.OwnerDraw = True
+        Me._menuNodeMoveHere.Shortcut = CType(resources.GetObject("ctmNDMoveHere.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuNodeMoveHere.ShowShortcut = CType(resources.GetObject("ctmNDMoveHere.ShowShortcut"), Boolean)
+        Me._menuNodeMoveHere.Text = resources.GetString("ctmNDMoveHere.Text")
+        Me._menuNodeMoveHere.Visible = CType(resources.GetObject("ctmNDMoveHere.Visible"), Boolean)
         '
-        'ClickMenuItem32
+        '_menuNodeLinkHere
         '
-        Me.ClickMenuItem32.Enabled = CType(resources.GetObject("ctmNDLinkHere.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem32, -1)
-        Me.ClickMenuItem32.Index = 2
-        Me.ClickMenuItem32.OwnerDraw = True
-        Me.ClickMenuItem32.Shortcut = CType(resources.GetObject("ctmNDLinkHere.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem32.ShowShortcut = CType(resources.GetObject("ctmNDLinkHere.ShowShortcut"), Boolean)
-        Me.ClickMenuItem32.Text = resources.GetString("ctmNDLinkHere.Text")
-        Me.ClickMenuItem32.Visible = CType(resources.GetObject("ctmNDLinkHere.Visible"), Boolean)
+        Me._menuNodeLinkHere.Enabled = CType(resources.GetObject("ctmNDLinkHere.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuNodeLinkHere, -1)
+        Me._menuNodeLinkHere.Index = 2
+        Me._menuNodeLinkHere.OwnerDraw = True
+        Me._menuNodeLinkHere.Shortcut = CType(resources.GetObject("ctmNDLinkHere.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuNodeLinkHere.ShowShortcut = CType(resources.GetObject("ctmNDLinkHere.ShowShortcut"), Boolean)
+        Me._menuNodeLinkHere.Text = resources.GetString("ctmNDLinkHere.Text")
+        Me._menuNodeLinkHere.Visible = CType(resources.GetObject("ctmNDLinkHere.Visible"), Boolean)
         '
-        'PlainMenuItem16
+        '_menuNodeSeparatorTwo
         '
-        Me.PlainMenuItem16.Enabled = CType(resources.GetObject("MenuItem11.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem16, -1)
-        Me.PlainMenuItem16.Index = 3
-        Me.PlainMenuItem16.OwnerDraw = True
-        Me.PlainMenuItem16.Shortcut = CType(resources.GetObject("MenuItem11.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem16.ShowShortcut = CType(resources.GetObject("MenuItem11.ShowShortcut"), Boolean)
-        Me.PlainMenuItem16.Text = resources.GetString("MenuItem11.Text")
-        Me.PlainMenuItem16.Visible = CType(resources.GetObject("MenuItem11.Visible"), Boolean)
+        Me._menuNodeSeparatorTwo.Enabled = CType(resources.GetObject("MenuItem11.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuNodeSeparatorTwo, -1)
+        Me._menuNodeSeparatorTwo.Index = 3
+        Me._menuNodeSeparatorTwo.OwnerDraw = True
+        Me._menuNodeSeparatorTwo.Shortcut = CType(resources.GetObject("MenuItem11.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuNodeSeparatorTwo.ShowShortcut = CType(resources.GetObject("MenuItem11.ShowShortcut"), Boolean)
+        Me._menuNodeSeparatorTwo.Text = resources.GetString("MenuItem11.Text")
+        Me._menuNodeSeparatorTwo.Visible = CType(resources.GetObject("MenuItem11.Visible"), Boolean)
         '
-        'ClickMenuItem35
+        '_menuCopyBranchHere
         '
-        Me.ClickMenuItem35.Enabled = CType(resources.GetObject("ctmNDCopyBranchHere.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem35, -1)
-        Me.ClickMenuItem35.Index = 4
-        Me.ClickMenuItem35.OwnerDraw = True
-        Me.ClickMenuItem35.Shortcut = CType(resources.GetObject("ctmNDCopyBranchHere.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem35.ShowShortcut = CType(resources.GetObject("ctmNDCopyBranchHere.ShowShortcut"), Boolean)
-        Me.ClickMenuItem35.Text = resources.GetString("ctmNDCopyBranchHere.Text")
-        Me.ClickMenuItem35.Visible = CType(resources.GetObject("ctmNDCopyBranchHere.Visible"), Boolean)
+        Me._menuCopyBranchHere.Enabled = CType(resources.GetObject("ctmNDCopyBranchHere.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuCopyBranchHere, -1)
+        Me._menuCopyBranchHere.Index = 4
+        Me._menuCopyBranchHere.OwnerDraw = True
+        Me._menuCopyBranchHere.Shortcut = CType(resources.GetObject("ctmNDCopyBranchHere.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuCopyBranchHere.ShowShortcut = CType(resources.GetObject("ctmNDCopyBranchHere.ShowShortcut"), Boolean)
+        Me._menuCopyBranchHere.Text = resources.GetString("ctmNDCopyBranchHere.Text")
+        Me._menuCopyBranchHere.Visible = CType(resources.GetObject("ctmNDCopyBranchHere.Visible"), Boolean)
         '
-        'ClickMenuItem39
+        '_menuMoveBranchHere
         '
-        Me.ClickMenuItem39.Enabled = CType(resources.GetObject("ctmNDMoveBranchHere.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem39, -1)
-        Me.ClickMenuItem39.Index = 5
-        Me.ClickMenuItem39.OwnerDraw = True
-        Me.ClickMenuItem39.Shortcut = CType(resources.GetObject("ctmNDMoveBranchHere.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem39.ShowShortcut = CType(resources.GetObject("ctmNDMoveBranchHere.ShowShortcut"), Boolean)
-        Me.ClickMenuItem39.Text = resources.GetString("ctmNDMoveBranchHere.Text")
-        Me.ClickMenuItem39.Visible = CType(resources.GetObject("ctmNDMoveBranchHere.Visible"), Boolean)
+        Me._menuMoveBranchHere.Enabled = CType(resources.GetObject("ctmNDMoveBranchHere.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuMoveBranchHere, -1)
+        Me._menuMoveBranchHere.Index = 5
+        Me._menuMoveBranchHere.OwnerDraw = True
+        Me._menuMoveBranchHere.Shortcut = CType(resources.GetObject("ctmNDMoveBranchHere.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuMoveBranchHere.ShowShortcut = CType(resources.GetObject("ctmNDMoveBranchHere.ShowShortcut"), Boolean)
+        Me._menuMoveBranchHere.Text = resources.GetString("ctmNDMoveBranchHere.Text")
+        Me._menuMoveBranchHere.Visible = CType(resources.GetObject("ctmNDMoveBranchHere.Visible"), Boolean)
         '
-        'ClickMenuItem36
+        '_menuLinkBranchHere
         '
-        Me.ClickMenuItem36.Enabled = CType(resources.GetObject("ctmNDLinkBranchHere.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem36, -1)
-        Me.ClickMenuItem36.Index = 6
-        Me.ClickMenuItem36.OwnerDraw = True
-        Me.ClickMenuItem36.Shortcut = CType(resources.GetObject("ctmNDLinkBranchHere.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ClickMenuItem36.ShowShortcut = CType(resources.GetObject("ctmNDLinkBranchHere.ShowShortcut"), Boolean)
-        Me.ClickMenuItem36.Text = resources.GetString("ctmNDLinkBranchHere.Text")
-        Me.ClickMenuItem36.Visible = CType(resources.GetObject("ctmNDLinkBranchHere.Visible"), Boolean)
+        Me._menuLinkBranchHere.Enabled = CType(resources.GetObject("ctmNDLinkBranchHere.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuLinkBranchHere, -1)
+        Me._menuLinkBranchHere.Index = 6
+        Me._menuLinkBranchHere.OwnerDraw = True
+        Me._menuLinkBranchHere.Shortcut = CType(resources.GetObject("ctmNDLinkBranchHere.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuLinkBranchHere.ShowShortcut = CType(resources.GetObject("ctmNDLinkBranchHere.ShowShortcut"), Boolean)
+        Me._menuLinkBranchHere.Text = resources.GetString("ctmNDLinkBranchHere.Text")
+        Me._menuLinkBranchHere.Visible = CType(resources.GetObject("ctmNDLinkBranchHere.Visible"), Boolean)
         '
-        'PlainMenuItem12
+        '_menuNodeSeparator
         '
-        Me.PlainMenuItem12.Enabled = CType(resources.GetObject("MenuItem7.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem12, -1)
-        Me.PlainMenuItem12.Index = 7
-        Me.PlainMenuItem12.OwnerDraw = True
-        Me.PlainMenuItem12.Shortcut = CType(resources.GetObject("MenuItem7.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem12.ShowShortcut = CType(resources.GetObject("MenuItem7.ShowShortcut"), Boolean)
-        Me.PlainMenuItem12.Text = resources.GetString("MenuItem7.Text")
-        Me.PlainMenuItem12.Visible = CType(resources.GetObject("MenuItem7.Visible"), Boolean)
+        Me._menuNodeSeparator.Enabled = CType(resources.GetObject("MenuItem7.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuNodeSeparator, -1)
+        Me._menuNodeSeparator.Index = 7
+        Me._menuNodeSeparator.OwnerDraw = True
+        Me._menuNodeSeparator.Shortcut = CType(resources.GetObject("MenuItem7.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuNodeSeparator.ShowShortcut = CType(resources.GetObject("MenuItem7.ShowShortcut"), Boolean)
+        Me._menuNodeSeparator.Text = resources.GetString("MenuItem7.Text")
+        Me._menuNodeSeparator.Visible = CType(resources.GetObject("MenuItem7.Visible"), Boolean)
         '
-        'PlainMenuItem13
+        '_menuNodeCancel
         '
-        Me.PlainMenuItem13.Enabled = CType(resources.GetObject("ctmNDCancel.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.PlainMenuItem13, -1)
-        Me.PlainMenuItem13.Index = 8
-        Me.PlainMenuItem13.OwnerDraw = True
-        Me.PlainMenuItem13.Shortcut = CType(resources.GetObject("ctmNDCancel.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.PlainMenuItem13.ShowShortcut = CType(resources.GetObject("ctmNDCancel.ShowShortcut"), Boolean)
-        Me.PlainMenuItem13.Text = resources.GetString("ctmNDCancel.Text")
-        Me.PlainMenuItem13.Visible = CType(resources.GetObject("ctmNDCancel.Visible"), Boolean)
+        Me._menuNodeCancel.Enabled = CType(resources.GetObject("ctmNDCancel.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuNodeCancel, -1)
+        Me._menuNodeCancel.Index = 8
+        Me._menuNodeCancel.OwnerDraw = True
+        Me._menuNodeCancel.Shortcut = CType(resources.GetObject("ctmNDCancel.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuNodeCancel.ShowShortcut = CType(resources.GetObject("ctmNDCancel.ShowShortcut"), Boolean)
+        Me._menuNodeCancel.Text = resources.GetString("ctmNDCancel.Text")
+        Me._menuNodeCancel.Visible = CType(resources.GetObject("ctmNDCancel.Visible"), Boolean)
         '
         'FileOpenDialog
         '
         Me.FileOpenDialog.Filter = resources.GetString("OpenFileDialog1.Filter")
         Me.FileOpenDialog.Title = resources.GetString("OpenFileDialog1.Title")
         '
-        'BoldToolButton
+        '_toolBarNewBranch
         '
-        Me.BoldToolButton.Enabled = CType(resources.GetObject("btnNewBranch.Enabled"), Boolean)
-        Me.BoldToolButton.ImageIndex = CType(resources.GetObject("btnNewBranch.ImageIndex"), Integer)
-        Me.BoldToolButton.Text = resources.GetString("btnNewBranch.Text")
-        Me.BoldToolButton.ToolTipText = resources.GetString("btnNewBranch.ToolTipText")
-        Me.BoldToolButton.Visible = CType(resources.GetObject("btnNewBranch.Visible"), Boolean)
+        Me._toolBarNewBranch.Enabled = CType(resources.GetObject("btnNewBranch.Enabled"), Boolean)
+        Me._toolBarNewBranch.ImageIndex = CType(resources.GetObject("btnNewBranch.ImageIndex"), Integer)
+        Me._toolBarNewBranch.Text = resources.GetString("btnNewBranch.Text")
+        Me._toolBarNewBranch.ToolTipText = resources.GetString("btnNewBranch.ToolTipText")
+        Me._toolBarNewBranch.Visible = CType(resources.GetObject("btnNewBranch.Visible"), Boolean)
         '
-        'ItalicToolButton
+        '_toolBarRedo
         '
-        Me.ItalicToolButton.Enabled = CType(resources.GetObject("btnRedo.Enabled"), Boolean)
-        Me.ItalicToolButton.ImageIndex = CType(resources.GetObject("btnRedo.ImageIndex"), Integer)
-        Me.ItalicToolButton.Text = resources.GetString("btnRedo.Text")
-        Me.ItalicToolButton.ToolTipText = resources.GetString("btnRedo.ToolTipText")
-        Me.ItalicToolButton.Visible = CType(resources.GetObject("btnRedo.Visible"), Boolean)
+        Me._toolBarRedo.Enabled = CType(resources.GetObject("btnRedo.Enabled"), Boolean)
+        Me._toolBarRedo.ImageIndex = CType(resources.GetObject("btnRedo.ImageIndex"), Integer)
+        Me._toolBarRedo.Text = resources.GetString("btnRedo.Text")
+        Me._toolBarRedo.ToolTipText = resources.GetString("btnRedo.ToolTipText")
+        Me._toolBarRedo.Visible = CType(resources.GetObject("btnRedo.Visible"), Boolean)
         '
-        'EditContextMenu
+        '_contextMenuHtml
         '
-        Me.EditContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.TimeDateMenuItem, Me.ZoomMenuItem})
-        Me.EditContextMenu.RightToLeft = CType(resources.GetObject("ContextMenuHTML.RightToLeft"), System.Windows.Forms.RightToLeft)
+        Me._contextMenuHtml.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me._menuHtmlView, Me._menuHtmlPrint})
+        Me._contextMenuHtml.RightToLeft = CType(resources.GetObject("ContextMenuHTML.RightToLeft"), System.Windows.Forms.RightToLeft)
         '
-        'TimeDateMenuItem
+        '_menuHtmlView
         '
-        Me.TimeDateMenuItem.Enabled = CType(resources.GetObject("ContextMenuHTMLView.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.TimeDateMenuItem, -1)
-        Me.TimeDateMenuItem.Index = 0
-        Me.TimeDateMenuItem.OwnerDraw = True
-        Me.TimeDateMenuItem.Shortcut = CType(resources.GetObject("ContextMenuHTMLView.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.TimeDateMenuItem.ShowShortcut = CType(resources.GetObject("ContextMenuHTMLView.ShowShortcut"), Boolean)
-        Me.TimeDateMenuItem.Text = resources.GetString("ContextMenuHTMLView.Text")
-        Me.TimeDateMenuItem.Visible = CType(resources.GetObject("ContextMenuHTMLView.Visible"), Boolean)
+        Me._menuHtmlView.Enabled = CType(resources.GetObject("ContextMenuHTMLView.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHtmlView, -1)
+        Me._menuHtmlView.Index = 0
+        Me._menuHtmlView.OwnerDraw = True
+        Me._menuHtmlView.Shortcut = CType(resources.GetObject("ContextMenuHTMLView.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHtmlView.ShowShortcut = CType(resources.GetObject("ContextMenuHTMLView.ShowShortcut"), Boolean)
+        Me._menuHtmlView.Text = resources.GetString("ContextMenuHTMLView.Text")
+        Me._menuHtmlView.Visible = CType(resources.GetObject("ContextMenuHTMLView.Visible"), Boolean)
         '
-        'ZoomMenuItem
+        '_menuHtmlPrint
         '
-        Me.ZoomMenuItem.Enabled = CType(resources.GetObject("ContextMenuHTMLPrint.Enabled"), Boolean)
-        Me.ToolbarMenu.SetImageIndex(Me.ZoomMenuItem, -1)
-        Me.ZoomMenuItem.Index = 1
-        Me.ZoomMenuItem.OwnerDraw = True
-        Me.ZoomMenuItem.Shortcut = CType(resources.GetObject("ContextMenuHTMLPrint.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.ZoomMenuItem.ShowShortcut = CType(resources.GetObject("ContextMenuHTMLPrint.ShowShortcut"), Boolean)
-        Me.ZoomMenuItem.Text = resources.GetString("ContextMenuHTMLPrint.Text")
-        Me.ZoomMenuItem.Visible = CType(resources.GetObject("ContextMenuHTMLPrint.Visible"), Boolean)
+        Me._menuHtmlPrint.Enabled = CType(resources.GetObject("ContextMenuHTMLPrint.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuHtmlPrint, -1)
+        Me._menuHtmlPrint.Index = 1
+        Me._menuHtmlPrint.OwnerDraw = True
+        Me._menuHtmlPrint.Shortcut = CType(resources.GetObject("ContextMenuHTMLPrint.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuHtmlPrint.ShowShortcut = CType(resources.GetObject("ContextMenuHTMLPrint.ShowShortcut"), Boolean)
+        Me._menuHtmlPrint.Text = resources.GetString("ContextMenuHTMLPrint.Text")
+        Me._menuHtmlPrint.Visible = CType(resources.GetObject("ContextMenuHTMLPrint.Visible"), Boolean)
         '
-        'TrayContextMenu
+        '_contextMenuHighlight
         '
-        Me.TrayContextMenu.RightToLeft = CType(resources.GetObject("ctmHighlight.RightToLeft"), System.Windows.Forms.RightToLeft)
+        Me._contextMenuHighlight.RightToLeft = CType(resources.GetObject("ctmHighlight.RightToLeft"), System.Windows.Forms.RightToLeft)
         '
-        'ToolbarMenu
+        '_enhancedMenu
         '
-        Me.ToolbarMenu.ColorsControl = System.Drawing.SystemColors.Control
-        Me.ToolbarMenu.ColorsHighlight = System.Drawing.SystemColors.Highlight
-        Me.ToolbarMenu.ColorsWindow = System.Drawing.SystemColors.Window
-        Me.ToolbarMenu.ImageListMarks = Nothing
+        Me._enhancedMenu.ColorsControl = System.Drawing.SystemColors.Control
+        Me._enhancedMenu.ColorsHighlight = System.Drawing.SystemColors.Highlight
+        Me._enhancedMenu.ColorsWindow = System.Drawing.SystemColors.Window
+        Me._enhancedMenu.ImageListMarks = Nothing
         '
         'PadForm
         '
@@ -2108,7 +2108,7 @@ Partial Friend Class PadForm
         Me.AutoScrollMinSize = CType(resources.GetObject("$this.AutoScrollMinSize"), System.Drawing.Size)
         Me.BackgroundImage = CType(resources.GetObject("$this.BackgroundImage"), System.Drawing.Image)
         Me.ClientSize = CType(resources.GetObject("$this.ClientSize"), System.Drawing.Size)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.LanguageComboBox, Me.FontSizeComboBox, Me.FontFamilyComboBox, Me.PaneSplitter, Me.BrowserHost, Me.TreeView1, Me.EditorTextBox, Me.NoteEditor, Me.StatusBarControl, Me.Editor, Me.ToolCoolbar})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me._searchComboBox, Me.FontSizeComboBox, Me.FontFamilyComboBox, Me.PaneSplitter, Me.BrowserHost, Me.TreeView1, Me._fieldLineTextBox, Me._secondaryEditor, Me.StatusBarControl, Me.Editor, Me.ToolCoolbar})
         Me.Dock = CType(resources.GetObject("$this.Dock"), System.Windows.Forms.DockStyle)
         Me.DockPadding.Left = 2
         Me.DockPadding.Right = 2
@@ -2127,7 +2127,7 @@ Partial Friend Class PadForm
         Me.Text = resources.GetString("$this.Text")
         Me.HintToolTip.SetToolTip(Me, resources.GetString("$this.ToolTip"))
         Me.Visible = CType(resources.GetObject("$this.Visible"), Boolean)
-        CType(Me.CaretPositionPanel, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me._systemStatusPanel, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
     End Sub

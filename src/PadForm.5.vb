@@ -26,8 +26,8 @@ Partial Friend Class PadForm
         'initialise the colour themes
         SetBackcolors()
 
-        AutoSaveTimer.Interval = 1000
-        AutoSaveTimer.Enabled = True
+        _timer.Interval = 1000
+        _timer.Enabled = True
 
         Me.Text = AppCaption.GetCaption(GetShortName(Base.gstrDataFileName))
         InitStatusBar()
@@ -41,8 +41,8 @@ Partial Friend Class PadForm
         With TreeView1
             .ImageList = objTools.ilTreeIcons
         End With
-        ToolbarMenu.ImageList = objTools.ilMenuIcons256
-        ToolbarMenu.ImageListMarks = objTools.ilTreeIcons
+        _enhancedMenu.ImageList = objTools.ilMenuIcons256
+        _enhancedMenu.ImageListMarks = objTools.ilTreeIcons
 
         'Load the config
         Dim lobjConfig As AppBasic.InitalXMLConfig
@@ -52,10 +52,10 @@ Partial Friend Class PadForm
 
             ToolCoolbar.LoadToolbarPositions(lobjConfig, IPIconsPack.ResFuncs.GetToolbarIndentity())
             ' Bands 0 to 3 must exist once positions are loaded, or these lines throw.
-            InsertImageMenuItem.Checked = ToolCoolbar.Bands(0).Visible
-            InsertTableMenuItem.Checked = ToolCoolbar.Bands(1).Visible
-            InsertLinkMenuItem.Checked = ToolCoolbar.Bands(2).Visible
-            InsertHorizontalRuleMenuItem.Checked = ToolCoolbar.Bands(3).Visible
+            _menuViewToolbar1.Checked = ToolCoolbar.Bands(0).Visible
+            _menuViewToolbar2.Checked = ToolCoolbar.Bands(1).Visible
+            _menuViewToolbar3.Checked = ToolCoolbar.Bands(2).Visible
+            _menuViewToolbar4.Checked = ToolCoolbar.Bands(3).Visible
 
             Base.gstrSortOrder = .GetValue("Tree Sort Order", "ALPHA")
             ' If "Show Startup Page" is False, only the startup topic name is read. Otherwise the
@@ -97,14 +97,14 @@ Partial Friend Class PadForm
             _alwaysOnTop = CBool(.GetValue("AlwaysOnTop", "False"))    '29/Feb/04
             WinOnly.WinOnly.AlwaysOnTop(Me, _alwaysOnTop)
 
-            _searchBox = New AppBasic.SearchWithHistory(LanguageComboBox, lobjConfig)
+            _searchBox = New AppBasic.SearchWithHistory(_searchComboBox, lobjConfig)
         End With
         lobjConfig = Nothing
 
         ' InStrGet returns 0 when the text is not found. The caption is upper-cased first, so
         ' "Trial" in any case keeps the item visible.
         If AppBasic.strman.InStrGet(AppCaption.GetCaption("").ToUpper, "TRIAL") = 0 Then
-            ClickMenuItem18.Visible = False
+            _menuHelpBuy.Visible = False
         End If
 
         'Changed 26/May/04
@@ -430,7 +430,7 @@ Partial Friend Class PadForm
 
 #Region " Popup Menu Events "
 
-    Private Sub OnAddBranchClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddItemMenu.Click, ClickMenuItem27.Click
+    Private Sub OnAddBranchClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddItemMenu.Click, _menuFileNewBranch.Click
         AddBranch("")
     End Sub
 
@@ -515,7 +515,7 @@ Partial Friend Class PadForm
         AddBranch = True
     End Function
 
-    Private Sub OnRenameBranchClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem01.Click
+    Private Sub OnRenameBranchClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuItemRename.Click
         BugFuncs.AddDebugComment("frmPad.mnuItemRename_Click")
 
         Dim lstrNewTopicName As String

@@ -6,7 +6,7 @@ Imports ProbHand
 Partial Friend Class PadForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub SelectivePrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem02.Click
+    Private Sub SelectivePrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuFileSelectivePrint.Click
         BugFuncs.AddDebugComment("frmPad.mnuFileSelectivePrint_Click")
         'Force the current RichTextBox clean before printing
         SaveCurrentRtf()
@@ -18,7 +18,7 @@ Partial Friend Class PadForm
         doSP.ShowDialog()
     End Sub
 
-    Private Sub CutSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem04.Click
+    Private Sub CutSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuEditCut.Click
         If Editor.Visible = True Then
             With Editor
                 .Cut()
@@ -29,7 +29,7 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Private Sub CopySelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem05.Click
+    Private Sub CopySelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuEditCopy.Click
         BugFuncs.AddDebugComment("frmPad.mnuEditCopy_Click")
         If Editor.Visible = True Then
             With Editor
@@ -41,7 +41,7 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Private Sub PasteSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem06.Click
+    Private Sub PasteSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuEditPaste.Click
         Dim img As Bitmap
         Dim idat As System.Windows.Forms.IDataObject
         Dim pastefmt As String
@@ -74,7 +74,7 @@ Partial Friend Class PadForm
         UpdateToolbarState()
     End Sub
 
-    Private Sub SelectAllText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem08.Click
+    Private Sub SelectAllText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuEditSelectAll.Click
         If Editor.Visible = True Then
             With Editor
                 .SelectAll()
@@ -85,7 +85,7 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Private Sub RedoEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem09.Click
+    Private Sub RedoEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuEditRedo.Click
         With Editor
             .Redo()
             .Focus()
@@ -93,7 +93,7 @@ Partial Friend Class PadForm
         UpdateToolbarState()
     End Sub
 
-    Private Sub UndoEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem10.Click
+    Private Sub UndoEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuEditUndo.Click
         With Editor
             .Undo()
             .Focus()
@@ -101,7 +101,7 @@ Partial Friend Class PadForm
         UpdateToolbarState()
     End Sub
 
-    Private Sub RefreshMenuState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectMenuItem01.Select
+    Private Sub RefreshMenuState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuEdit.Select
         UpdateToolbarState()
     End Sub
 
@@ -120,7 +120,7 @@ Partial Friend Class PadForm
         UpdateToolbarState()
     End Sub
 
-    Private Sub ExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem03.Click
+    Private Sub ExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuFileExit.Click
         'Do nothing but save if necessary
         BugFuncs.AddDebugComment("frmPad.mnuFileExit_Click")
         Close()
@@ -135,7 +135,7 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Private Sub DeleteBranch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem11.Click
+    Private Sub DeleteBranch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuItemDelete.Click
         Dim NewCode As String
         Dim iDoContinue As Integer
         Dim strSQL As String
@@ -208,27 +208,27 @@ Partial Friend Class PadForm
         cmd.Execute()
     End Sub
 
-    Private Sub CutClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem13.Click
+    Private Sub CutClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuRtfCut.Click
         CutSelection(Nothing, Nothing)
     End Sub
 
-    Private Sub UndoClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem12.Click
+    Private Sub UndoClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuRtfUndo.Click
         UndoEdit(Nothing, Nothing)
     End Sub
 
-    Private Sub CopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem14.Click
+    Private Sub CopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuRtfCopy.Click
         CopySelection(Nothing, Nothing)
     End Sub
 
-    Private Sub PasteClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem15.Click
+    Private Sub PasteClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuRtfPaste.Click
         PasteSelection(Nothing, Nothing)
     End Sub
 
-    Private Sub SelectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem16.Click
+    Private Sub SelectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuRtfSelectAll.Click
         SelectAllText(Nothing, Nothing)
     End Sub
 
-    Private Sub ClearSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem17.Click
+    Private Sub ClearSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuRtfDelete.Click
         If Editor.Visible = True Then
             With Editor
                 .SelectedText = ""
@@ -237,11 +237,11 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Private Sub ShowHelpContents(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem18.Click
+    Private Sub ShowHelpContents(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHelpBuy.Click
         System.Windows.Forms.Help.ShowHelp(Me, HelpLinks.HelpFileName(), HelpLinks.GetHelpIndex(HelpLinks.HelpTopic.Contents))
     End Sub
 
-    Private Sub ShowAbout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem07.Click
+    Private Sub ShowAbout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHelpAbout.Click
         BugFuncs.AddDebugComment("frmPad.mnuHelpAbout_Click")
         Application.DoEvents()
         Dim dosplash As New frmAbout
@@ -251,7 +251,7 @@ Partial Friend Class PadForm
         End With
     End Sub
 
-    Private Sub AddRootBranch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem19.Click
+    Private Sub AddRootBranch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuFileNewRoot.Click
         AddNewRootBranch(System.String.Empty)
     End Sub
 
@@ -397,11 +397,11 @@ Partial Friend Class PadForm
         cmd.Execute()
     End Sub
 
-    Private Sub ShowHelpIndex(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem20.Click
+    Private Sub ShowHelpIndex(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHelpGettingStarted.Click
         System.Windows.Forms.Help.ShowHelp(Me, HelpLinks.HelpFileName(), HelpLinks.GetHelpIndex(HelpLinks.HelpTopic.Index))
     End Sub
 
-    Private Sub ShowStartupDocument(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem21.Click
+    Private Sub ShowStartupDocument(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHelpStartup.Click
 
         BugFuncs.AddDebugComment("frmPad.mnuHelpStartup_Click")
 
@@ -484,7 +484,7 @@ Partial Friend Class PadForm
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub ShowLicense(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem22.Click
+    Private Sub ShowLicense(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHelpLicense.Click
         BugFuncs.AddDebugComment("frmPad.mnuHelpLicense_Click")
         Dim dolic As New AppBasic.LicenceBox
         With dolic
@@ -509,18 +509,18 @@ Partial Friend Class PadForm
         End With
     End Sub
 
-    Private Sub ShowHelpFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem23.Click
+    Private Sub ShowHelpFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHelpSupport.Click
         System.Windows.Forms.Help.ShowHelp(Me, HelpLinks.HelpFileName(), HelpLinks.GetHelpIndex(HelpLinks.HelpTopic.FindNodes))
     End Sub
 
-    Private Sub UpdateEditState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoSaveTimer.Tick
+    Private Sub UpdateEditState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _timer.Tick
         ' The timer refreshes the toolbar only in pad view with the browser showing.
         If _viewMode = PadLayout.PAD And BrowserHost.Visible = True Then
             UpdateToolbarState()
         End If
     End Sub
 
-    Private Sub CheckForUpdates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem24.Click
+    Private Sub CheckForUpdates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHelpCheckForUpdates.Click
         'check for multiple instances
         BugFuncs.AddDebugComment("frmPad.mnuHelpCFU_Click")
         Application.DoEvents()
@@ -576,13 +576,13 @@ Partial Friend Class PadForm
         UpdateToolbarState()
     End Sub
 
-    Private Sub ShowTipOfDay(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem25.Click
+    Private Sub ShowTipOfDay(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHelpTipOfDay.Click
         BugFuncs.AddDebugComment("frmPad.mnuHelpTipDay_Click")
         Application.DoEvents()
         ShowTipOfTheDay(True)
     End Sub
 
-    Private Sub ShowOptions(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem26.Click
+    Private Sub ShowOptions(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuToolsOptions.Click
         BugFuncs.AddDebugComment("frmPad.mnuToolsOptions_Click")
         ' Takes the code from the tree, but only in pad view.
         If _viewMode = PadLayout.PAD AndAlso TreeView1.SelectedNode IsNot Nothing Then

@@ -137,7 +137,7 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub OnRtfFontClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem28.Click
+    Private Sub OnRtfFontClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuRtfFont.Click
 
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuRTFFont_Click")
 
@@ -164,7 +164,7 @@ Partial Friend Class PadForm
     ''' printtemplate.html, which must sit beside the executable, or a copy of the editor RTF
     ''' through the print setup dialog.
     ''' </summary>
-    Private Sub OnFilePrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem29.Click
+    Private Sub OnFilePrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuFilePrint.Click
 
         Dim dlgResult As DialogResult
         Dim strFileName As String
@@ -190,20 +190,20 @@ Partial Friend Class PadForm
 
         Else
 
-            ' NoteEditor is emptied before the copy so that no text from an earlier print remains.
+            ' _secondaryEditor is emptied before the copy so that no text from an earlier print remains.
             ' Editor itself is left untouched.
-            Me.NoteEditor.SelectedRtf = ""
-            Me.NoteEditor.Rtf = ""
-            Me.NoteEditor.SelectedRtf = Me.Editor.Rtf
-            AppCaption.PrepareForPrint(Me.NoteEditor)
+            Me._secondaryEditor.SelectedRtf = ""
+            Me._secondaryEditor.Rtf = ""
+            Me._secondaryEditor.SelectedRtf = Me.Editor.Rtf
+            AppCaption.PrepareForPrint(Me._secondaryEditor)
 
-            Me.PrintDocument = New WinOnly.RichTextPrintDocument(Me.NoteEditor, False)
+            Me.PrintDocument = New WinOnly.RichTextPrintDocument(Me._secondaryEditor, False)
             Me.PrintDocument.DefaultPageSettings = Base.m_PageSettings
 
-            With Me.PrintSetupDialog
+            With Me._printDialog
                 .Document = Me.PrintDocument
                 ' The Selection option is offered only when the copy has selected text.
-                If Me.NoteEditor.SelectionLength > 0 Then
+                If Me._secondaryEditor.SelectionLength > 0 Then
                     .AllowSelection = True
                 End If
                 .Document.DefaultPageSettings = Base.m_PageSettings
@@ -248,7 +248,7 @@ Partial Friend Class PadForm
     End Sub
 
     ''' <summary>
-    ''' Records the target and dragged nodes, then shows PopupContextMenu at the drop point. The
+    ''' Records the target and dragged nodes, then shows _contextMenuNodeDrag at the drop point. The
     ''' tree and the database are changed only by the Move, Copy and Link handlers. With no node
     ''' under the point, the target is the selected node, which DragOver keeps on the node under the
     ''' pointer.
@@ -271,7 +271,7 @@ Partial Friend Class PadForm
             End If
             Me.DraggedNode = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
             Dim newPos As Point = TreeView1.PointToClient(New Point(e.X, e.Y))
-            PopupContextMenu.Show(TreeView1, newPos)
+            _contextMenuNodeDrag.Show(TreeView1, newPos)
         End If
 
     End Sub
@@ -313,7 +313,7 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub OnDropMenuCollapse(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupContextMenu.Collapse
+    Private Sub OnDropMenuCollapse(ByVal sender As Object, ByVal e As System.EventArgs) Handles _contextMenuNodeDrag.Collapse
         _suppressRefresh = False
         If TreeView1.SelectedNode IsNot Nothing Then OnTreeViewAfterSelect(Nothing, Nothing)
     End Sub
@@ -334,7 +334,7 @@ Partial Friend Class PadForm
     ''' target's first child, and only then removes the original node. If either HelpLinks.IsDescendantOfTopic check
     ''' returns True, nothing changes.
     ''' </summary>
-    Private Sub OnMoveHereClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem31.Click
+    Private Sub OnMoveHereClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuNodeMoveHere.Click
 
         Dim dbConnection As ADODB.Connection
         Dim lngNewIndentLevel As Long
@@ -420,7 +420,7 @@ Partial Friend Class PadForm
     ''' Copies each topic in the cloned subtree into a new record with a new code, then retags the
     ''' tree node with that code.
     ''' </summary>
-    Private Sub OnCopyHereClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem30.Click
+    Private Sub OnCopyHereClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuNodeCopyHere.Click
 
         Dim lngNewIndentLevel As Long
         Dim blnDuplicateNode As Boolean
@@ -521,7 +521,7 @@ Partial Friend Class PadForm
     ''' … SELECT copies Title, SeqNum, InUse and ImgIdx from the source row and writes a new Level,
     ''' code and parent.
     ''' </summary>
-    Private Sub OnLinkHereClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem32.Click
+    Private Sub OnLinkHereClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuNodeLinkHere.Click
 
         Dim lngNewIndentLevel As Long
         Dim lngNewNodeCount As Integer

@@ -20,7 +20,7 @@ Partial Friend Class PadForm
     End Function
 #Region " Menu event handler "
     'For the file maintenance screen
-    Private Sub ShowBranchProperties(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem33.Click
+    Private Sub ShowBranchProperties(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuItemProperties.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuItemProperties_Click")
         Dim x As String
         Dim frmProps As branchprops
@@ -59,7 +59,7 @@ Partial Friend Class PadForm
             TreeView1.SelectedNode.Expand()
         End If
     End Sub
-    Private Sub RefreshTree(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem34.Click
+    Private Sub RefreshTree(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuToolsRefresh.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuToolsRefresh_Click")
 
         SetBusyCursor(Me, True)
@@ -83,7 +83,7 @@ Partial Friend Class PadForm
         End If
         SetBusyCursor(Me, False)
     End Sub
-    Private Sub CopyBranchHere(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem35.Click
+    Private Sub CopyBranchHere(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuCopyBranchHere.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDCopyBranchHere_Click")
         Dim y As Long
         Dim newNode As New TreeNode
@@ -116,7 +116,7 @@ Partial Friend Class PadForm
             End If
         End If
     End Sub
-    Private Sub LinkBranchHere(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem36.Click
+    Private Sub LinkBranchHere(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuLinkBranchHere.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDLinkBranchHere_Click")
         Dim dbTopicPaste As New ADODB.Connection
         Dim strSQLq As String
@@ -163,7 +163,7 @@ Partial Friend Class PadForm
             End If
         End If
     End Sub
-    Private Sub DeleteBranches(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem37.Click
+    Private Sub DeleteBranches(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuItemDeleteBranches.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuItemDeleteBranches_Click")
         Dim iNumOfBranchesToDelete As Integer
         Dim iCounter As Integer
@@ -317,13 +317,13 @@ Partial Friend Class PadForm
                 ' bolmnuEditTabItemDis is always True, so these tests read "has children". With
                 ' children, item 11 is disabled and 37 enabled. Without children, the reverse.
                 ' Every other item is enabled. Items are matched by caption text.
-                If x.Text = ClickMenuItem11.Text And hasChildBranches = bolmnuEditTabItemDis Then
+                If x.Text = _menuItemDelete.Text And hasChildBranches = bolmnuEditTabItemDis Then
                     x.Enabled = False
-                ElseIf x.Text = ClickMenuItem37.Text And hasChildBranches = bolmnuEditTabItemDis Then
+                ElseIf x.Text = _menuItemDeleteBranches.Text And hasChildBranches = bolmnuEditTabItemDis Then
                     x.Enabled = True
-                ElseIf x.Text = ClickMenuItem11.Text And hasChildBranches = False Then
+                ElseIf x.Text = _menuItemDelete.Text And hasChildBranches = False Then
                     x.Enabled = True
-                ElseIf x.Text = ClickMenuItem37.Text And hasChildBranches = False Then
+                ElseIf x.Text = _menuItemDeleteBranches.Text And hasChildBranches = False Then
                     x.Enabled = False
                 Else
                     x.Enabled = True
@@ -332,39 +332,39 @@ Partial Friend Class PadForm
             Next
         End If
     End Sub
-    Private Sub UpdateDragMenuState(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupContextMenu.Popup
+    Private Sub UpdateDragMenuState(ByVal sender As Object, ByVal e As System.EventArgs) Handles _contextMenuNodeDrag.Popup
         Dim bolNDoptionDis As Boolean = True
         ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNodeDrag_Popup")
         'based on the child nodes one is allowed to copy only
 
         If DraggedNode.GetNodeCount(True) > 0 Then
-            ClickMenuItem35.Enabled = True
-            ClickMenuItem36.Enabled = True
-            ClickMenuItem30.Enabled = True
-            ClickMenuItem31.Enabled = True
+            _menuCopyBranchHere.Enabled = True
+            _menuLinkBranchHere.Enabled = True
+            _menuNodeCopyHere.Enabled = True
+            _menuNodeMoveHere.Enabled = True
 
             If DropTargetNode IsNot Nothing Then
                 ' Item 31 is turned off when either test below returns True for the drop target.
                 If HelpLinks.IsDescendantOfTopic(DropTargetNode, TreeView1.SelectedNode.Tag) = bolNDoptionDis Then
                     'if the target is a child of the select node
-                    ClickMenuItem31.Enabled = False
+                    _menuNodeMoveHere.Enabled = False
                 ElseIf HelpLinks.IsDescendantOfTopic(DropTargetNode, DraggedNode.Tag) = bolNDoptionDis Then
-                    ClickMenuItem31.Enabled = False
+                    _menuNodeMoveHere.Enabled = False
                 End If
             End If
-            ClickMenuItem32.Enabled = True
+            _menuNodeLinkHere.Enabled = True
 
-            ClickMenuItem39.Enabled = False
+            _menuMoveBranchHere.Enabled = False
         Else
-            ClickMenuItem35.Enabled = True
-            ClickMenuItem36.Enabled = True
-            ClickMenuItem30.Enabled = False
-            ClickMenuItem31.Enabled = False
-            ClickMenuItem32.Enabled = False
-            ClickMenuItem39.Enabled = True
+            _menuCopyBranchHere.Enabled = True
+            _menuLinkBranchHere.Enabled = True
+            _menuNodeCopyHere.Enabled = False
+            _menuNodeMoveHere.Enabled = False
+            _menuNodeLinkHere.Enabled = False
+            _menuMoveBranchHere.Enabled = True
         End If
     End Sub
-    Private Sub ShowPageSetup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem38.Click
+    Private Sub ShowPageSetup(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuFilePageSetup.Click
         Application.DoEvents()
         Dim oPageSetupDlg As PageSetupDialog
         'set the page's setting to the defaults that are already setup
@@ -390,7 +390,7 @@ Partial Friend Class PadForm
             _lastMouseLocation.X = .X
         End With
     End Sub
-    Private Sub MoveBranchHere(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem39.Click
+    Private Sub MoveBranchHere(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuMoveBranchHere.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDMoveBranchHere_Click")
         Dim dbTopicMove As New ADODB.Connection
         Dim m_sql As String
@@ -446,7 +446,7 @@ Partial Friend Class PadForm
             End If
         End If
     End Sub
-    Private Sub ExpandAllBranches(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem40.Click
+    Private Sub ExpandAllBranches(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuToolsExpandAll.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuToolsExpandAll_Click")
         Dim MyNode As TreeNode = New TreeNode
         SetBusyCursor(Me, True)
@@ -464,7 +464,7 @@ Partial Friend Class PadForm
         TreeView1.EndUpdate()
         SetBusyCursor(Me, False)
     End Sub
-    Private Sub CollapseAllBranches(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem41.Click
+    Private Sub CollapseAllBranches(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuToolsCollapseAll.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuToolsCollapseAll_Click")
         Dim MyNode As TreeNode = New TreeNode
         SetBusyCursor(Me, True)
@@ -497,7 +497,7 @@ Partial Friend Class PadForm
     ''' <summary>
     ''' find and replace
     ''' </summary>
-    Private Sub ShowFindReplace(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem42.Click
+    Private Sub ShowFindReplace(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuEditFindReplace.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuEditFindReplace_Click")
         Dim x As ReplaceDialog
 
@@ -532,11 +532,11 @@ Partial Friend Class PadForm
 
             ' The menu is rebuilt from scratch, keeping only the add item, the remove item and the
             ' separator.
-            Me.PlainMenuItem18.MenuItems.Clear()
-            Me.PlainMenuItem18.MenuItems.AddRange(New MenuItem() {Me.ClickMenuItem43, Me.NewPageMenuItem, Me.FileSeparatorMenuItem})
-            Me.ToolbarMenu.SetImageIndex(Me.ClickMenuItem43, -1)
-            Me.ToolbarMenu.SetImageIndex(Me.NewPageMenuItem, -1)
-            Me.ToolbarMenu.SetImageIndex(Me.FileSeparatorMenuItem, -1)
+            Me._menuBookmarks.MenuItems.Clear()
+            Me._menuBookmarks.MenuItems.AddRange(New MenuItem() {Me._menuBookmarksAdd, Me._menuBookmarksRemove, Me._menuBookmarksSeparator})
+            Me._enhancedMenu.SetImageIndex(Me._menuBookmarksAdd, -1)
+            Me._enhancedMenu.SetImageIndex(Me._menuBookmarksRemove, -1)
+            Me._enhancedMenu.SetImageIndex(Me._menuBookmarksSeparator, -1)
 
             xintImgIdx = strman.Val(.GetValue("ItemCount", ""))
 
@@ -562,14 +562,14 @@ Partial Friend Class PadForm
                     tmpMenuItems(i) = New MenuItem(strImgIdx, h, Shortcut.None)
                     ' Bookmark icons are placed 1000 above the other image list icons. For
                     ' example, image 3 maps to 1003.
-                    Me.ToolbarMenu.SetImageIndex(tmpMenuItems(i), m_sImgIdx + 1000)
+                    Me._enhancedMenu.SetImageIndex(tmpMenuItems(i), m_sImgIdx + 1000)
                     i = i + 1
                 End If
             Next
             ' x turns True only when at least one bookmark was found. Without it, tmpMenuItems
             ' would still be Nothing here.
             If x = y Then
-                Me.PlainMenuItem18.MenuItems.AddRange(tmpMenuItems)
+                Me._menuBookmarks.MenuItems.AddRange(tmpMenuItems)
             End If
         End With
         o = Nothing
@@ -609,7 +609,7 @@ Partial Friend Class PadForm
         SaveCurrentRtf()
         HelpLinks.SelectTopicNode((lc), TreeView1, PadLayout.Normal)
     End Sub
-    Private Sub AddBookmark(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClickMenuItem43.Click
+    Private Sub AddBookmark(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuBookmarksAdd.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuBookmarksAdd_Click")
         Dim frmBM As RTFStand.AddBookmark
 
@@ -637,7 +637,7 @@ Partial Friend Class PadForm
     ''' <summary>
     ''' remove a bookmark
     ''' </summary>
-    Private Sub RemoveBookmark(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewPageMenuItem.Click
+    Private Sub RemoveBookmark(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuBookmarksRemove.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuBookmarksRemove_Click")
         Dim frmRBM As RTFStand.GenBookMarkMaint
         frmRBM = New RTFStand.GenBookMarkMaint(Me._iconResource.ilTreeIcons, lstrDBID)
@@ -653,7 +653,7 @@ Partial Friend Class PadForm
         ''refresh the menu
         RebuildBookmarksMenu()
     End Sub
-    Private Sub ImportRtfFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveMenuItem.Click
+    Private Sub ImportRtfFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuFileImportRtf.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuFileImportRTF_Click")
 
         SetBusyCursor(Me, True)
@@ -664,20 +664,20 @@ Partial Friend Class PadForm
 
         SetBusyCursor(Me, False)
     End Sub
-    Private Sub OnAddBookmarkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintMenuItem.Click
+    Private Sub OnAddBookmarkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuItemAddBookmark.Click
         ' Reuses the bookmark handler with no sender, so both entry points behave the same.
         AddBookmark(Nothing, Nothing)
     End Sub
-    Private Sub OnImportRtfClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles FindMenuItem.Click
+    Private Sub OnImportRtfClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuRtfImportRtf.Click
         ImportRtfFile(Nothing, Nothing)
     End Sub
     Private Sub InitStatusBar()
         'Setup and control the Progress Bar
         ProgressIndicator = New AppBasic.ProgressPanel
-        EncodingPanel = New StatusBarPanel
+        _rightMostStatusPanel = New StatusBarPanel
         'add the panels to the status bar
         Me.StatusBarControl.Panels.AddRange(New AppBasic.ProgressPanel() {ProgressIndicator})
-        Me.StatusBarControl.Panels.AddRange(New StatusBarPanel() {EncodingPanel})
+        Me.StatusBarControl.Panels.AddRange(New StatusBarPanel() {_rightMostStatusPanel})
         With ProgressIndicator
             .ForeColor = System.Drawing.SystemColors.Desktop
             .Maximum = 100
@@ -688,7 +688,7 @@ Partial Friend Class PadForm
             .Text = ""
             .Value = 0
         End With
-        EncodingPanel.MinWidth = 100
+        _rightMostStatusPanel.MinWidth = 100
         StatusBarControl.SizingGrip = True
     End Sub
 

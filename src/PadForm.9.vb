@@ -68,10 +68,10 @@ Partial Friend Class PadForm
         ' with it (the selection's current one) is not toggled.
         If iType <> 0 Then FontStyle = FontStyle.Regular
 
-        ' The work is done on a scratch copy in NoteEditor and written back in one step at the
+        ' The work is done on a scratch copy in _secondaryEditor and written back in one step at the
         ' end, so Editor changes only once however many characters there are.
-        NoteEditor.Rtf = Editor.SelectedRtf
-        N = NoteEditor.Text.Length
+        _secondaryEditor.Rtf = Editor.SelectedRtf
+        N = _secondaryEditor.Text.Length
         ProgressIndicator.Maximum = N
         ProgressIndicator.Minimum = 0
         ProgressIndicator.Value = 0
@@ -135,54 +135,54 @@ Partial Friend Class PadForm
             ' half turns bold.
             For P = 0 To N - 1
 
-                SelectRange(NoteEditor, P, 1)
+                SelectRange(_secondaryEditor, P, 1)
                 Dim NewFont As Font
                 Select Case iType
                     Case 0 'The font size has changed but nothing else
-                        NewFont = NoteEditor.SelectionFont
+                        NewFont = _secondaryEditor.SelectionFont
                     Case 1 'The typeface has changed too
-                        With NoteEditor.SelectionFont
+                        With _secondaryEditor.SelectionFont
                             Try 'Most probably a font issue doing this
                                 NewFont = New Font(sNewFontTypeface, .Size, .Style)
                             Catch
                                 Console.WriteLine("Error")
                                 ' The character keeps its typeface.
-                                NewFont = NoteEditor.SelectionFont
+                                NewFont = _secondaryEditor.SelectionFont
                                 bFontFamilyFailed = True
                             End Try
                         End With
                     Case 2 'The size has changed
-                        With NoteEditor.SelectionFont
+                        With _secondaryEditor.SelectionFont
                             NewFont = New Font(.FontFamily.Name, fNewFontTypeface, .Style)
                         End With
                 End Select
                 Dim cS As FontStyle = NewFont.Style
                 If FontStyle = FontStyle.Bold Then
-                    If NoteEditor.SelectionFont.Bold = True Then
+                    If _secondaryEditor.SelectionFont.Bold = True Then
                         cS = cS And Not FontStyle.Bold
                     Else
                         cS = cS Or FontStyle.Bold
                     End If
                 ElseIf FontStyle = FontStyle.Italic Then
-                    If NoteEditor.SelectionFont.Italic = True Then
+                    If _secondaryEditor.SelectionFont.Italic = True Then
                         cS = cS And Not FontStyle.Italic
                     Else
                         cS = cS Or FontStyle.Italic
                     End If
                 ElseIf FontStyle = FontStyle.Strikeout Then
-                    If NoteEditor.SelectionFont.Strikeout = True Then
+                    If _secondaryEditor.SelectionFont.Strikeout = True Then
                         cS = cS And Not FontStyle.Strikeout
                     Else
                         cS = cS Or FontStyle.Strikeout
                     End If
                 ElseIf FontStyle = FontStyle.Underline Then
-                    If NoteEditor.SelectionFont.Underline = True Then
+                    If _secondaryEditor.SelectionFont.Underline = True Then
                         cS = cS And Not FontStyle.Underline
                     Else
                         cS = cS Or FontStyle.Underline
                     End If
                 End If
-                NoteEditor.SelectionFont = New Font(NewFont.FontFamily, NewFont.Size, cS)
+                _secondaryEditor.SelectionFont = New Font(NewFont.FontFamily, NewFont.Size, cS)
                 ' The UI is pumped and the progress bar moved at most once every five seconds, so
                 ' progress shows in jumps on long selections.
                 If DateDiffGet(AppBasic.strman.DateInterval.Second, prevTime, Now) > 5 Then
@@ -192,22 +192,22 @@ Partial Friend Class PadForm
                 End If
 
             Next
-            NoteEditor.Select(0, GetTextLen(NoteEditor))
-            Editor.SelectedRtf = NoteEditor.SelectedRtf
+            _secondaryEditor.Select(0, GetTextLen(_secondaryEditor))
+            Editor.SelectedRtf = _secondaryEditor.SelectedRtf
             ' RTFEnd holds the old start and RTFStart the old length, so this puts the original
             ' selection back after the write-back.
             SelectRange(Editor, RTFEnd, RTFStart)
         End If
         Editor.Focus()
         ' Clears the scratch copy so the styled text is not kept between calls.
-        NoteEditor.Rtf = ""
+        _secondaryEditor.Rtf = ""
         ProgressIndicator.Value = 0
         _isDragging = False
         UpdateFormattingButtons(False, bFontFamilyFailed)
 
     End Sub
 
-    Private Sub OnSpellingClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WordWrapMenuItem.Click
+    Private Sub OnSpellingClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuToolsSpelling.Click
         AddDebugComment("frmPad.mnuToolsSpelling_Click")
         If Editor.Visible = True Then
             'Opens the spell checker
@@ -289,12 +289,12 @@ Partial Friend Class PadForm
         Dim ClickEventHandlerT As EventHandler = AddressOf Me.OnTemplateMenuItemClick 'Set the handler
 
         'Clear all the items
-        FileMenu.MenuItems.Clear()
+        _menuTemplates.MenuItems.Clear()
 
         Dim allMenuItems() As MenuItem
         Dim indexAllMenus As Integer
 
-        FileMenu.MenuItems.AddRange(New MenuItem() {AboutMenuItem, FontSizeMenuItem, ReadOnlyMenuItem, UndoMenuItem, ToggleSeparator, ToolsSeparator})
+        _menuTemplates.MenuItems.AddRange(New MenuItem() {_menuTemplatesSelect, _menuTemplatesOrganise, _menuTemplatesRapidEntry, _menuTemplateToRtf, _menuTemplateTextSize, _menuTemplatesSeparator})
         With InitXML
             Dim lngItemCount As Long = CLng(Val(.GetValue("ItemCount", "")))
             Dim lngNameKey As Integer
@@ -321,7 +321,7 @@ Partial Friend Class PadForm
                     ' "&2" and so on have no gaps even when keys are missing. The ampersand makes
                     ' the number an access key.
                     allMenuItems(indexAllMenus) = New MenuItem("&" & indexAllMenus + 1 & " " & strItemName, ClickEventHandlerT, Shortcut.None)
-                    ToolbarMenu.SetImageIndex(allMenuItems(indexAllMenus), intImageListIndex + 1000)
+                    _enhancedMenu.SetImageIndex(allMenuItems(indexAllMenus), intImageListIndex + 1000)
                     indexAllMenus = indexAllMenus + 1
                 End If
             Next
@@ -331,7 +331,7 @@ Partial Friend Class PadForm
         Dim MnuTemplateSep As MenuItem 'Separator bar
 
         'Add the menu items to the list
-        If boolItemsFound = True Then FileMenu.MenuItems.AddRange(allMenuItems)
+        If boolItemsFound = True Then _menuTemplates.MenuItems.AddRange(allMenuItems)
 
         'Make the Separator
         MnuTemplateSep = New MenuItem
@@ -340,15 +340,15 @@ Partial Friend Class PadForm
         'Make the View Source item
         TemplateViewSource = New MenuItem
         TemplateViewSource.Text = LangText.GetString("Pad_mnuTemplateViewSource") 'Creates the Menu Template Options
-        ToolbarMenu.SetImageIndex(TemplateViewSource, -1)
+        _enhancedMenu.SetImageIndex(TemplateViewSource, -1)
 
 
         'Add them into the main menu
         If boolItemsFound = True Then
-            ToolbarMenu.SetImageIndex(MnuTemplateSep, -1)
-            FileMenu.MenuItems.Add(MnuTemplateSep)
+            _enhancedMenu.SetImageIndex(MnuTemplateSep, -1)
+            _menuTemplates.MenuItems.Add(MnuTemplateSep)
         End If
-        FileMenu.MenuItems.Add(TemplateViewSource)
+        _menuTemplates.MenuItems.Add(TemplateViewSource)
 
 
     End Sub
@@ -452,7 +452,7 @@ Partial Friend Class PadForm
         cmd.Execute()
     End Sub
 
-    Private Sub OnTemplatesSelectClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutMenuItem.Click
+    Private Sub OnTemplatesSelectClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuTemplatesSelect.Click
         AddDebugComment("frmPad.mnuTemplatesSelect_Click")
         Dim F As New TemplateSelection
         F.Owner = Me
@@ -522,7 +522,7 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Private Sub OnTemplateToRtfClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoMenuItem.Click
+    Private Sub OnTemplateToRtfClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuTemplateToRtf.Click
         AddDebugComment("frmPad.mnuTemplateToRTF_Click")
         Dim R As DialogResult
         R = MessageBox.Show(LangText.GetString("Pad_TempToRTFWarn").Replace("[CR2]", System.Environment.NewLine & System.Environment.NewLine), AppCaption.GetCaption("IdeasPad"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) 'Are you sure you want to convert this template to a free floating RTF document: This cannot be undone.
@@ -550,22 +550,22 @@ Partial Friend Class PadForm
 
 #Region " Shows/Hides the script browser and rtf box "
 
-    Private Sub UpdateMenuEnabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles FileMenu.Popup
+    Private Sub UpdateMenuEnabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuTemplates.Popup
         If Editor.Visible = True Then
-            UndoMenuItem.Enabled = False
+            _menuTemplateToRtf.Enabled = False
             TemplateViewSource.Enabled = False
-            ToggleSeparator.Enabled = False
-            ZoomInMenuItem.Enabled = False
-            ZoomOutMenuItem.Enabled = False
+            _menuTemplateTextSize.Enabled = False
+            _menuTemplateTextSizeLarger.Enabled = False
+            _menuTemplateTextSizeSmaller.Enabled = False
         Else
-            UndoMenuItem.Enabled = True
+            _menuTemplateToRtf.Enabled = True
             ' In the browser view, converting to RTF is offered only when the first topic record
             ' has a value. _topicRecords must hold at least one element when the menu opens.
-            If _topicRecords(0).Value = "" Then UndoMenuItem.Enabled = False
+            If _topicRecords(0).Value = "" Then _menuTemplateToRtf.Enabled = False
             TemplateViewSource.Enabled = True
-            ToggleSeparator.Enabled = True
-            ZoomInMenuItem.Enabled = True
-            ZoomOutMenuItem.Enabled = True
+            _menuTemplateTextSize.Enabled = True
+            _menuTemplateTextSizeLarger.Enabled = True
+            _menuTemplateTextSizeSmaller.Enabled = True
         End If
     End Sub
 

@@ -3,78 +3,78 @@ Option Explicit On
 Partial Friend Class PadForm
     Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
-    Friend WithEvents NewPageMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents FileSeparatorMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents SaveMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents EditSeparatorMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents PrintMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents ViewSeparatorMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents FindMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuBookmarksRemove As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuBookmarksSeparator As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileImportRtf As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileSeparatorThree As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemAddBookmark As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemSeparatorThree As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuRtfImportRtf As System.Windows.Forms.MenuItem
     Friend WithEvents StatusBarControl As AppBasic.ProgressStatusBar
     Friend WithEvents ProgressIndicator As AppBasic.ProgressPanel
-    Friend WithEvents CaretPositionPanel As System.Windows.Forms.StatusBarPanel
-    Friend WithEvents EncodingPanel As System.Windows.Forms.StatusBarPanel
-    Friend WithEvents BoldToolButton As System.Windows.Forms.ToolBarButton
-    Friend WithEvents ItalicToolButton As System.Windows.Forms.ToolBarButton
-    Friend WithEvents FontMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents WordWrapMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents RecentFilesSeparator As System.Windows.Forms.MenuItem
+    Friend WithEvents _systemStatusPanel As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents _rightMostStatusPanel As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents _toolBarNewBranch As System.Windows.Forms.ToolBarButton
+    Friend WithEvents _toolBarRedo As System.Windows.Forms.ToolBarButton
+    Friend WithEvents _menuEditFindTopic As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuToolsSpelling As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuToolsSeparatorTwo As System.Windows.Forms.MenuItem
     Friend WithEvents BrowserHost As WinOnly.WebOCHostCtrl
-    Friend WithEvents FileMenu As System.Windows.Forms.MenuItem
-    Friend WithEvents AboutMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents ToolsSeparator As System.Windows.Forms.MenuItem
-    Friend WithEvents UndoMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents RedoMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents CutSeparator As System.Windows.Forms.MenuItem
-    Friend WithEvents CopySeparator As System.Windows.Forms.MenuItem
-    Friend WithEvents PasteMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents DeleteMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents SelectAllMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents EditContextMenu As System.Windows.Forms.ContextMenu
-    Friend WithEvents TimeDateMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents ZoomMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents EditorTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents FontSizeMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents HelpMenu As System.Windows.Forms.MenuItem
-    Friend WithEvents AutoSaveTimer As System.Windows.Forms.Timer
-    Friend WithEvents ExportMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents ImportMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents PreferencesMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents ReadOnlyMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents LineNumbersMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents StatusBarMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents ToggleSeparator As System.Windows.Forms.MenuItem
-    Friend WithEvents ZoomInMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents ZoomOutMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplates As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplatesSelect As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplatesSeparator As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplateToRtf As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuEditFindTemplateTopic As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileImport As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileExport As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileImportWizard As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileExportTempData As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileExportWizard As System.Windows.Forms.MenuItem
+    Friend WithEvents _contextMenuHtml As System.Windows.Forms.ContextMenu
+    Friend WithEvents _menuHtmlView As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuHtmlPrint As System.Windows.Forms.MenuItem
+    Friend WithEvents _fieldLineTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents _menuTemplatesOrganise As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemTemplate As System.Windows.Forms.MenuItem
+    Friend WithEvents _timer As System.Windows.Forms.Timer
+    Friend WithEvents _menuItemSetAsStartup As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuHelpTopics As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileExportRtf As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplatesRapidEntry As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuHelpSubscribe As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuHelpEnterCode As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplateTextSize As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplateTextSizeLarger As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplateTextSizeSmaller As System.Windows.Forms.MenuItem
     Friend WithEvents ColorPickerDialog As System.Windows.Forms.ColorDialog
-    Friend WithEvents BoldMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents ItalicMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents UnderlineMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents StrikethroughMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents AlignLeftMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents TrayContextMenu As System.Windows.Forms.ContextMenu
-    Friend WithEvents ReplaceMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents GoToLineMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents HeaderSeparator As System.Windows.Forms.MenuItem
-    Friend WithEvents InsertDateMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents DocumentStatsMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents ToolbarMenu As WinOnly.EnhancedMenu
+    Friend WithEvents _menuRtfInsertGraphics As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuRtfBullets As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuHelpInstallPack As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuEditDelete As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemMoveToRoot As System.Windows.Forms.MenuItem
+    Friend WithEvents _contextMenuHighlight As System.Windows.Forms.ContextMenu
+    Friend WithEvents _menuItemMoveBranchDown As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemMoveBranchUp As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemSeparatorTwo As System.Windows.Forms.MenuItem
+    Friend WithEvents MoveBranchTopItem As System.Windows.Forms.MenuItem
+    Friend WithEvents MoveBranchBottomItem As System.Windows.Forms.MenuItem
+    Friend WithEvents _enhancedMenu As WinOnly.EnhancedMenu
     Friend WithEvents ToolCoolbar As AppBasic.Coolbar
     Friend WithEvents FontFamilyComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents FontSizeComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents TemplatesMenu As System.Windows.Forms.MenuItem
-    Friend WithEvents TemplatesSeparator As System.Windows.Forms.MenuItem
-    Friend WithEvents InsertImageMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents InsertTableMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents InsertLinkMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents InsertHorizontalRuleMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents SpellCheckMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents SpellCheckSeparator As System.Windows.Forms.MenuItem
-    Friend WithEvents LanguageComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents _menuView As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbars As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbar1 As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbar2 As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbar3 As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbar4 As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbarReset As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbarsSeparator As System.Windows.Forms.MenuItem
+    Friend WithEvents _searchComboBox As System.Windows.Forms.ComboBox
     Private WithEvents PrintDocument As WinOnly.RichTextPrintDocument
-    Friend WithEvents ReopenMenu As System.Windows.Forms.MenuItem
-    Friend WithEvents LayoutMenu As System.Windows.Forms.MenuItem
-    Friend WithEvents LayoutSeparator As System.Windows.Forms.MenuItem
-    Friend WithEvents CloseMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuInsert As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFormat As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewSeparator As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewWordWrap As System.Windows.Forms.MenuItem
 #End Region
 End Class

@@ -15,7 +15,7 @@ Public Class FindingTests
     End Function
 
     Private Shared Sub ClickSearch(ByVal frm As PadForm, ByVal strText As String)
-        frm.LanguageComboBox.Text = strText
+        frm._searchComboBox.Text = strText
         ClickButton(frm, 3, "Search")
     End Sub
 
@@ -27,7 +27,7 @@ Public Class FindingTests
     End Sub
 
     Private Shared Function Spell(ByVal frm As PadForm) As Form
-        frm.WordWrapMenuItem.PerformClick()
+        frm._menuToolsSpelling.PerformClick()
         Dim ldlg As Form = Application.OpenForms.OfType(Of RTFStand.spellchecker)().Single()
         WaitFor(Function() ldlg.IsDisposed OrElse Control(Of TextBox)(ldlg, "txtWord").Text <> "")
         Return ldlg
@@ -42,7 +42,7 @@ Public Class FindingTests
         TestPad.NewPad()
         Dim lfrm As PadForm = TestPad.OpenWindow()
         AddTopic(lfrm, "Pets", "cat and Cat and dog")
-        lfrm.ClickMenuItem42.PerformClick()
+        lfrm._menuEditFindReplace.PerformClick()
         Dim ldlg As Form = Application.OpenForms.OfType(Of RTFStand.ReplaceDialog)().Single()
         Control(Of TextBox)(ldlg, "txtFind").Text = "cat"
         Control(Of TextBox)(ldlg, "txtReplace").Text = "bird"
@@ -73,7 +73,7 @@ Public Class FindingTests
         Assert.Equal("Apple tart|Cherry", lstrGroups)
         Assert.Equal("Cherry", lfrm.TreeView1.SelectedNode.Text)
         Assert.Equal("red like an apple", lfrm.Editor.Text.TrimEnd())
-        Assert.Equal("apple,banana", String.Join(",", lfrm.LanguageComboBox.Items.Cast(Of String)()))
+        Assert.Equal("apple,banana", String.Join(",", lfrm._searchComboBox.Items.Cast(Of String)()))
         TestPad.CloseWindow(lfrm)
     End Sub
 
@@ -87,10 +87,10 @@ Public Class FindingTests
                            lstrGroups = Results(f)
                            f.Close()
                        End Sub)
-        lfrm.FontMenuItem.PerformClick()
+        lfrm._menuEditFindTopic.PerformClick()
         Assert.Equal("", lstrGroups)
-        lfrm.LanguageComboBox.Text = "TART"
-        lfrm.FontMenuItem.PerformClick()
+        lfrm._searchComboBox.Text = "TART"
+        lfrm._menuEditFindTopic.PerformClick()
         Assert.Equal("Apple tart|", lstrGroups)
         TestPad.CloseWindow(lfrm)
     End Sub
@@ -115,7 +115,7 @@ Public Class FindingTests
                            llst.SelectedIndex = 0
                            Control(Of Button)(f, "Go To").PerformClick()
                        End Sub)
-        lfrm.RedoMenuItem.PerformClick()
+        lfrm._menuEditFindTemplateTopic.PerformClick()
         Assert.Equal("Ann - ContactAddress1: Leeds", lstrFound)
         Assert.Equal("Contact", lstrTemplates)
         Assert.Equal("Ann", lfrm.TreeView1.SelectedNode.Text)
@@ -131,15 +131,15 @@ Public Class FindingTests
         AddTopic(lfrm, "Second", "two")
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
         TestPad.Answer(AddressOf TestPad.Accept)
-        lfrm.PrintMenuItem.PerformClick()
+        lfrm._menuItemAddBookmark.PerformClick()
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(1)
         TestPad.Answer(AddressOf TestPad.Accept)
-        lfrm.ClickMenuItem43.PerformClick()
+        lfrm._menuBookmarksAdd.PerformClick()
         TestPad.CloseWindow(lfrm)
 
         ' From the startup page a bookmark opens its topic, and a line typed stays when the next one moves on.
         lfrm = TestPad.OpenWindow()
-        Dim lactOpen As Action(Of String) = Sub(t) lfrm.PlainMenuItem18.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = t).PerformClick()
+        Dim lactOpen As Action(Of String) = Sub(t) lfrm._menuBookmarks.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = t).PerformClick()
         lactOpen("First")
         Assert.Equal("First", lfrm.TreeView1.SelectedNode.Text)
         Assert.Equal("one", lfrm.Editor.Text.TrimEnd())
@@ -153,8 +153,8 @@ Public Class FindingTests
                            Control(Of Button)(f, "Remove").PerformClick()
                            Control(Of Button)(f, "Close").PerformClick()
                        End Sub)
-        lfrm.NewPageMenuItem.PerformClick()
-        Assert.Equal({"First"}, lfrm.PlainMenuItem18.MenuItems.Cast(Of MenuItem)().Skip(3).Select(Function(m) m.Text).ToArray())
+        lfrm._menuBookmarksRemove.PerformClick()
+        Assert.Equal({"First"}, lfrm._menuBookmarks.MenuItems.Cast(Of MenuItem)().Skip(3).Select(Function(m) m.Text).ToArray())
         TestPad.CloseWindow(lfrm)
     End Sub
 

@@ -41,7 +41,7 @@ Public Class ImportExportTests
         AddTopic(lfrm, "Plain")
         Selected(lfrm, "Rich").Editor.Focus()
         TestPad.Answer(FileNamed(lstrRtf))
-        lfrm.SaveMenuItem.PerformClick()
+        lfrm._menuFileImportRtf.PerformClick()
         Selected(lfrm, "Plain").Editor.Focus()
         ' A click on the tree's empty space leaves no topic selected; the topic shown takes the text.
         lfrm.TreeView1.SelectedNode = Nothing
@@ -78,7 +78,7 @@ Public Class ImportExportTests
         AddTopic(lfrm, "Beta", "second note")
         AddTopic(lfrm, "Gamma", "third note")
         Selected(lfrm, "Alpha")
-        ExportAll(lfrm.PreferencesMenuItem, IO.Path.Combine(lstrFolder, "out.rtf"))
+        ExportAll(lfrm._menuFileExportRtf, IO.Path.Combine(lstrFolder, "out.rtf"))
         ExportAll(lfrm.FileExportTxt, IO.Path.Combine(lstrFolder, "out.txt"))
         ExportAll(lfrm.FileExportTempRtfData, IO.Path.Combine(lstrFolder, "out.xml"))
         TestPad.CloseWindow(lfrm)
@@ -128,7 +128,7 @@ Public Class ImportExportTests
         Contact(lfrm, "Bob Jones")
         AddTopic(lfrm, "Plain", "plain note")
         TestPad.Answer(Later(TestPad.Clicked("Export...")), FileNamed(IO.Path.Combine(lstrFolder, "data.txt")), AddressOf TestPad.Accept)
-        lfrm.DeleteMenuItem.PerformClick()
+        lfrm._menuFileExportTempData.PerformClick()
         TestPad.Answer(Later(TestPad.Clicked("Export...")), FileNamed(IO.Path.Combine(lstrFolder, "data.xml")), AddressOf TestPad.Accept)
         lfrm.FileExportTempDataXml.PerformClick()
         TestPad.CloseWindow(lfrm)
@@ -150,7 +150,7 @@ Public Class ImportExportTests
                                  Next
                                  TestPad.Typed(strFile)(f)
                              End Sub), TestPad.Clicked("OK"))
-        frm.SelectAllMenuItem.PerformClick()
+        frm._menuFileExportWizard.PerformClick()
     End Sub
 
     Private Shared Function ImportPad(ByVal frm As PadForm, ByVal strFile As String) As Import
@@ -159,7 +159,7 @@ Public Class ImportExportTests
                                  lfrmImport = CType(f, Import)
                                  TestPad.Clicked("Browse...")(f)
                              End Sub), FileNamed(strFile), Later(TestPad.Clicked("Import")), TestPad.Clicked("OK"))
-        frm.PasteMenuItem.PerformClick()
+        frm._menuFileImportWizard.PerformClick()
         Return lfrmImport
     End Function
 
@@ -171,7 +171,7 @@ Public Class ImportExportTests
         AddChild(lfrm, "Beta")
         Selected(lfrm, "Alpha")
         TestPad.Answer(AddressOf TestPad.Accept)
-        lfrm.PrintMenuItem.PerformClick()
+        lfrm._menuItemAddBookmark.PerformClick()
         ExportPad(lfrm, lstrFile)
         TestPad.CloseWindow(lfrm)
 
@@ -182,7 +182,7 @@ Public Class ImportExportTests
         Assert.Equal("Beta", lfrm.TreeView1.Nodes(0).Nodes(0).Text)
         Selected(lfrm, "Alpha")
         Assert.Equal("alpha note", lfrm.Editor.Text.Trim())
-        Assert.Contains("Alpha", lfrm.PlainMenuItem18.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text.Replace("&", "")))
+        Assert.Contains("Alpha", lfrm._menuBookmarks.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text.Replace("&", "")))
         TestPad.CloseWindow(lfrm)
     End Sub
 
@@ -230,7 +230,7 @@ Public Class ImportExportTests
         AddTopic(lfrm, "Letter", "Dear reader" & vbLf & "kind regards")
         lfrm.Editor.Select(0, 0)
         TestPad.Answer(PrintTo(IO.Path.Combine(lstrFolder, "all.ps"), False))
-        lfrm.ClickMenuItem29.PerformClick()
+        lfrm._menuFilePrint.PerformClick()
         Assert.Matches("^\s*Dear reader\s+kind regards\s+Printed with", PrintedText(IO.Path.Combine(lstrFolder, "all.ps")))
 
         lfrm.Editor.Select(12, 4)
@@ -248,7 +248,7 @@ Public Class ImportExportTests
         Contact(lfrm, "Ann Smith", "Leeds")
         ' The page's right-click menu, on its text and its boxes.
         Dim lmnuPage As ContextMenu = Boxes(lfrm)(0).ContextMenu
-        Assert.All(TestPad.AllControls(lfrm.BrowserHost).Where(Function(c) TypeOf c Is Label OrElse TypeOf c Is TextBox), Sub(c) Assert.Same(lfrm.EditContextMenu, c.ContextMenu))
+        Assert.All(TestPad.AllControls(lfrm.BrowserHost).Where(Function(c) TypeOf c Is Label OrElse TypeOf c Is TextBox), Sub(c) Assert.Same(lfrm._contextMenuHtml, c.ContextMenu))
         lmnuPage.MenuItems(0).PerformClick()
         Dim lfrmSource As Form = Application.OpenForms(Application.OpenForms.Count - 1)
         Assert.Contains("value=""Ann Smith""", lfrmSource.Controls(0).Text)
@@ -270,12 +270,12 @@ Public Class ImportExportTests
                            TestPad.AllControls(f).OfType(Of RadioButton)().First(Function(r) r.Text.Replace("&", "") = "Landscape").Checked = True
                            TestPad.Accept(f)
                        End Sub)
-        lfrm.ClickMenuItem38.PerformClick()
+        lfrm._menuFilePageSetup.PerformClick()
         TestPad.Answer({Later(Sub(f)
                                   TestPad.AllControls(f).OfType(Of TreeView)().First().Nodes(0).Checked = False
                                   TestPad.Clicked("Print...")(f)
                               End Sub)}.Concat(PrintTo(lstrFile, False)).ToArray)
-        lfrm.ClickMenuItem02.PerformClick()
+        lfrm._menuFileSelectivePrint.PerformClick()
         TestPad.CloseWindow(lfrm)
         Assert.Matches("^\s*Beta\s+second note\s*$", PrintedText(lstrFile))
         Dim lmat As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(IO.File.ReadAllText(lstrFile), "%%DocumentMedia: \S+ (\d+) (\d+)")

@@ -63,13 +63,13 @@ Public Class MainWindowTests
         AddRoot(lfrm, "   ")
         Assert.Equal(0, lfrm.TreeView1.Nodes.Count)
         TestPad.Answer(TestPad.Typed("a~b"), TestPad.Clicked("OK"))
-        lfrm.ClickMenuItem19.PerformClick()
+        lfrm._menuFileNewRoot.PerformClick()
         Assert.Equal(0, lfrm.TreeView1.Nodes.Count)
 
         AddRoot(lfrm, "Parent")
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
         TestPad.Answer(TestPad.Typed("Child"))
-        lfrm.ClickMenuItem27.PerformClick()
+        lfrm._menuFileNewBranch.PerformClick()
         Dim lnodChild As TreeNode = lfrm.TreeView1.Nodes(0).Nodes(0)
         Assert.Equal("Child", lnodChild.Text)
         Assert.Same(lnodChild, lfrm.TreeView1.SelectedNode)
@@ -86,19 +86,19 @@ Public Class MainWindowTests
         AddChild(lfrm, "Child")
 
         TestPad.Answer(TestPad.Typed("Renamed"))
-        lfrm.ClickMenuItem01.PerformClick()
+        lfrm._menuItemRename.PerformClick()
         Assert.Equal("Renamed", lfrm.TreeView1.SelectedNode.Text)
         Assert.Equal(1L, TestPad.PadValue("SELECT count(*) FROM Topics WHERE Title = @v", "Renamed"))
 
         ' A topic with children is refused.
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0)
         TestPad.Answer(TestPad.Clicked("OK"))
-        lfrm.ClickMenuItem11.PerformClick()
+        lfrm._menuItemDelete.PerformClick()
         Assert.Equal(1L, TestPad.PadValue("SELECT count(*) FROM Topics WHERE Title = @v", "Parent"))
 
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(0).Nodes(0)
         TestPad.Answer(TestPad.Clicked("Yes"))
-        lfrm.ClickMenuItem11.PerformClick()
+        lfrm._menuItemDelete.PerformClick()
         Assert.Equal(0, lfrm.TreeView1.Nodes(0).Nodes.Count)
         Assert.Equal(0L, TestPad.PadValue("SELECT count(*) FROM Topics WHERE Title = @v", "Renamed"))
         TestPad.CloseWindow(lfrm)
@@ -115,7 +115,7 @@ Public Class MainWindowTests
         AddChild(lfrm, "Bottom")
         lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(1)
         TestPad.Answer(TestPad.Clicked("Yes"))
-        lfrm.ClickMenuItem37.PerformClick()
+        lfrm._menuItemDeleteBranches.PerformClick()
         Assert.Equal("Keep", Titles(lfrm.TreeView1.Nodes))
         Assert.Equal(1L, TestPad.PadValue("SELECT count(*) FROM Topics WHERE Title <> @v", ""))
         TestPad.CloseWindow(lfrm)
@@ -130,12 +130,12 @@ Public Class MainWindowTests
         AddChild(lfrm, "Middle")
         AddChild(lfrm, "Bottom")
         lfrm.TreeView1.Nodes(0).Text = "Changed only on screen"
-        lfrm.ClickMenuItem34.PerformClick()
+        lfrm._menuToolsRefresh.PerformClick()
         Assert.Equal("Top", lfrm.TreeView1.Nodes(0).Text)
 
-        lfrm.ClickMenuItem41.PerformClick()
+        lfrm._menuToolsCollapseAll.PerformClick()
         Assert.False(lfrm.TreeView1.Nodes(0).IsExpanded)
-        lfrm.ClickMenuItem40.PerformClick()
+        lfrm._menuToolsExpandAll.PerformClick()
         Assert.True(lfrm.TreeView1.Nodes(0).Nodes(0).IsExpanded)
         TestPad.CloseWindow(lfrm)
     End Sub

@@ -33,7 +33,7 @@ Public Class OptionsHelpTests
                            lst.SelectedIndex = lst.FindStringExact("14")
                            TestPad.Clicked("OK")(f)
                        End Sub)
-        lfrm.ClickMenuItem26.PerformClick()
+        lfrm._menuToolsOptions.PerformClick()
         For i As Integer = 1 To 2
             Assert.Equal(14.0F, lfrm.Editor.Font.Size)
             Assert.Equal("Zeta", lfrm.TreeView1.Nodes(0).Text)
@@ -50,8 +50,8 @@ Public Class OptionsHelpTests
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", IO.Path.Combine(lstrBin, "HelpViewer.exe"))
         Dim lfrm As PadForm = TestPad.OpenWindow()
         Dim lintPages As Integer = 0 ' one at a time: viewers write to one log
-        For Each lobjItem As MenuItem In {lfrm.ClickMenuItem20, lfrm.ClickMenuItem23, lfrm.ClickMenuItem18, lfrm.FontSizeMenuItem, lfrm.ImportMenuItem}
-            If lobjItem Is lfrm.FontSizeMenuItem Then TestPad.Answer(AddressOf HelpAndClose)
+        For Each lobjItem As MenuItem In {lfrm._menuHelpGettingStarted, lfrm._menuHelpSupport, lfrm._menuHelpBuy, lfrm._menuTemplatesOrganise, lfrm._menuHelpTopics}
+            If lobjItem Is lfrm._menuTemplatesOrganise Then TestPad.Answer(AddressOf HelpAndClose)
             lobjItem.PerformClick()
             lintPages += 1
             For i As Integer = 1 To 50
@@ -72,7 +72,7 @@ Public Class OptionsHelpTests
         Dim lfrm As PadForm = TestPad.OpenWindow()
         Assert.Equal("9", AppBasic.apphealth.GetSetting("Last Tip of the Day"))
         lst.Clear()
-        For Each lobjItem As MenuItem In {lfrm.ClickMenuItem07, lfrm.ClickMenuItem25, lfrm.ClickMenuItem22, lfrm.LineNumbersMenuItem}
+        For Each lobjItem As MenuItem In {lfrm._menuHelpAbout, lfrm._menuHelpTipOfDay, lfrm._menuHelpLicense, lfrm._menuHelpSubscribe}
             TestPad.Answer(Seen(lst))
             lobjItem.PerformClick()
         Next
@@ -90,14 +90,14 @@ Public Class OptionsHelpTests
         Dim lfrm As PadForm = TestPad.OpenWindow()
         Dim lst As New List(Of String)
         TestPad.Answer(TestPad.Typed("ABCD-1234-EFGH"), Seen(lst))
-        lfrm.StatusBarMenuItem.PerformClick()
+        lfrm._menuHelpEnterCode.PerformClick()
         Assert.Contains("not accepted", lst(0))
         Assert.Contains("Trial", lfrm.Text)
-        Assert.True(lfrm.ClickMenuItem18.Visible)
+        Assert.True(lfrm._menuHelpBuy.Visible)
         TestPad.Answer(Seen(lst))
         lfrm.Close()
         Assert.Contains("trial version", lst(1))
-        Assert.Contains("Help > " & lfrm.StatusBarMenuItem.Text.Replace("&", "").TrimEnd("."c), lst(1))
+        Assert.Contains("Help > " & lfrm._menuHelpEnterCode.Text.Replace("&", "").TrimEnd("."c), lst(1))
     End Sub
 
     <Fact>
@@ -112,12 +112,12 @@ Public Class OptionsHelpTests
         For Each lstrVersion As String In {"1.0.0", "1.2"}
             IO.File.WriteAllText(lstrManifest, <settings><add key="AppVersion" value=<%= lstrVersion %>/><add key="Download" value=<%= lstrPack %>/></settings>.ToString)
             TestPad.Answer(Seen(lst))
-            lfrm.ClickMenuItem24.PerformClick()
+            lfrm._menuHelpCheckForUpdates.PerformClick()
         Next
         Assert.Contains("latest version", lst(0))
         Assert.Contains("1.2 is available", lst(1))
         TestPad.Answer(Later(TestPad.Clicked("Download")), Seen(lst))
-        lfrm.ClickMenuItem24.PerformClick()
+        lfrm._menuHelpCheckForUpdates.PerformClick()
         Try
             Assert.True(AppBasic.apphealth.gbooNeedToRestartProgAfterCFU)
             Assert.Equal("pack", IO.File.ReadAllText(IO.Path.Combine(AppBasic.UpdateFuncs.gstrCFUTempDir, "pack.zip")))
@@ -133,7 +133,7 @@ Public Class OptionsHelpTests
         Dim lstrReport As String = IO.Path.Combine(TestPad.NewPad(), "report.txt")
         Dim lfrm As PadForm = TestPad.OpenWindow()
         ' Clicks the third panel, then right-clicks the status bar.
-        Raise(lfrm.StatusBarControl, "OnPanelClick", New StatusBarPanelClickEventArgs(lfrm.EncodingPanel, MouseButtons.Left, 1, 0, 0))
+        Raise(lfrm.StatusBarControl, "OnPanelClick", New StatusBarPanelClickEventArgs(lfrm._rightMostStatusPanel, MouseButtons.Left, 1, 0, 0))
         TestPad.Answer(TestPad.Typed("Report Problem"),
                        Later(Sub(f)
                                  TestPad.AllControls(f).OfType(Of TextBox)().Last().Text = "It broke"

@@ -85,7 +85,7 @@ Friend Module TestPad
     ''' <summary>Adds a root topic of this title through File > New Root.</summary>
     Friend Sub AddRoot(ByVal frm As PadForm, ByVal strTitle As String)
         Answer(Typed(strTitle))
-        frm.ClickMenuItem19.PerformClick()
+        frm._menuFileNewRoot.PerformClick()
     End Sub
 
     ''' <summary>Adds a topic of this title under the selected topic (the tree menu's New Branch).</summary>
@@ -132,7 +132,7 @@ Friend Module TestPad
             Accept(f)
         End Sub
         Answer({lactPick, lactOption}.Concat(more).ToArray)
-        frm.AboutMenuItem.PerformClick()
+        frm._menuTemplatesSelect.PerformClick()
         Application.DoEvents()
     End Sub
 
