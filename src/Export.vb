@@ -6,7 +6,7 @@ Friend Class Export
     Inherits System.Windows.Forms.Form
 
     ''' <summary>The pad window the wizard works for (owner of its messages).</summary>
-    Friend Hidden As PadForm
+    Friend PadWindow As PadForm
 
     Private ReadOnly _tree As New CheckBox
     Private ReadOnly _bookmarks As New CheckBox

@@ -202,7 +202,7 @@ Friend Module HelpLinks
     ''' A prefix no topic uses yet (one more than the highest), so a new link to existing content
     ''' gets a code of its own.
     ''' </summary>
-    Friend Function GetClientRelease() As Long
+    Friend Function GetNextTopicPrefix() As Long
         Dim llngPrefix As Long = 0
         For Each lRow As TopicRow In ReadTopicRows()
             llngPrefix = Math.Max(llngPrefix, GetTopicPrefix(lRow.Code))
@@ -210,12 +210,8 @@ Friend Module HelpLinks
         Return llngPrefix + 1
     End Function
 
-    Friend Function GetCurrentPadCode() As String
-        Return CStr(GetClientRelease())
-    End Function
-
     ''' <summary>The number of topics directly under a topic.</summary>
-    Friend Function countdescendants(ByVal strTopicCode As String) As Integer
+    Friend Function CountChildren(ByVal strTopicCode As String) As Integer
         strTopicCode = (strTopicCode & "").Trim
         Return ReadTopicRows().Where(Function(r) String.Equals(r.ParentCode, strTopicCode, StringComparison.OrdinalIgnoreCase)).Count()
     End Function
@@ -224,7 +220,7 @@ Friend Module HelpLinks
     ''' The number of topics linked to this topic's content, this one included (1 = it is the only
     ''' one). The topic itself counts whether or not its row has already been deleted.
     ''' </summary>
-    Friend Function countparents(ByVal strTopicCode As String) As String
+    Friend Function CountContentLinks(ByVal strTopicCode As String) As String
         strTopicCode = (strTopicCode & "").Trim
         Dim lstrLinkCode As String = GetLinkCode(strTopicCode)
         Return CStr(1 + ReadTopicRows().Where(Function(r) String.Equals(GetLinkCode(r.Code), lstrLinkCode, StringComparison.OrdinalIgnoreCase) _
@@ -328,7 +324,7 @@ Friend Module HelpLinks
     ''' The level a topic has in the pad (a root is 1), followed up its parents in the Topics table,
     ''' so a parent change already written counts. 0 for no node; the tree level for a node not stored.
     ''' </summary>
-    Friend Function GetMaxNodeNum(ByVal objNode As TreeNode) As Long
+    Friend Function GetTopicLevel(ByVal objNode As TreeNode) As Long
         If objNode Is Nothing Then Return 0
         Dim lcolParents As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         For Each lRow As TopicRow In ReadTopicRows()
@@ -435,11 +431,6 @@ Friend Module HelpLinks
         Return LockingText(ReadTopicDetail(strLinkCode).LockingFlag)
     End Function
 
-    ''' <summary>The LockingFlag a new topic's content starts with.</summary>
-    Friend Function LookupDefaultTemplate(ByVal strLinkCode As String) As String
-        Return GetLockingText(strLinkCode)
-    End Function
-
     ''' <summary>
     ''' The template file of a template ID from the user's template list ("FileName" of the entry
     ''' with that "ID"), else the shipped template form with that ID; bProgramTemplate tells a shipped
@@ -456,8 +447,7 @@ Friend Module HelpLinks
         Next
         ' The shipped template forms need not be in the list.
         Dim laForms() As IPTemplates._main.resources = Nothing
-        Dim lobjTemplates As New IPTemplates._main
-        lobjTemplates.HTMLForms(laForms)
+        Call New IPTemplates._main().HTMLForms(laForms)
         For Each lobjForm As IPTemplates._main.resources In laForms
             If String.Equals(lobjForm.ID, strTemplateID.Trim, StringComparison.OrdinalIgnoreCase) Then
                 bProgramTemplate = True
@@ -505,7 +495,7 @@ Friend Module HelpLinks
     ''' Like UpdateDBToRTFB without switching the view: for a topic just given a template, gives the
     ''' template file (when strDocument is empty) and the field values to fill in; bTopicSaved is set.
     ''' </summary>
-    Friend Function SaveTopicDetail(ByVal strLinkCode As String, ByVal rtb As RichTextBox, ByVal objBrowser As WinOnly.WebOCHostCtrl, ByVal frm As PadForm, _
+    Friend Function ReadTemplateDetail(ByVal strLinkCode As String, ByVal rtb As RichTextBox, ByVal objBrowser As WinOnly.WebOCHostCtrl, ByVal frm As PadForm, _
                                     ByRef strDocument As String, ByRef bTopicSaved As Boolean, ByRef strFieldData As String, ByVal lngNodeLevel As Integer) As String
         Dim lDetail As TopicDetailRow = ReadTopicDetail(strLinkCode)
         Dim lbooProgram As Boolean

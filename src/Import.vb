@@ -7,7 +7,7 @@ Friend Class Import
     Inherits System.Windows.Forms.Form
 
     ''' <summary>The pad window the wizard works for (owner of its messages).</summary>
-    Friend Hidden As PadForm
+    Friend PadWindow As PadForm
     Friend Tree As Boolean = False
     Friend Bookmarks As Boolean = False
     Friend Settings As Boolean = False
@@ -141,7 +141,7 @@ Friend Class Import
         Dim levels As New Dictionary(Of String, Integer)
         Dim lngTopicNum As Long = HelpLinks.GetLastTopicNumber()
         ' One new prefix for the whole import; the topic numbers keep the codes apart.
-        Dim lstrPadCode As String = HelpLinks.GetCurrentPadCode()
+        Dim lstrPadCode As String = CStr(HelpLinks.GetNextTopicPrefix())
         Dim added As Integer = 0
         Dim lcnDB As ADODB.Connection = DialogPadData.OpenPad()
         Try

@@ -28,7 +28,7 @@ Partial Friend Class PadForm
             .Owner = Me
             .SetViewMode(_viewMode)
             .frmForm = Me
-            .TreeView1 = TreeView1
+            .PadTree = TreeView1
             .ShowDialog()
         End With
 
@@ -46,7 +46,7 @@ Partial Friend Class PadForm
 
         With New Import
             .Owner = Me
-            .Hidden = Me
+            .PadWindow = Me
             .ShowDialog()
 
             ' These flags are read only after the modal wizard closes, and each one refreshes just
@@ -125,7 +125,7 @@ Partial Friend Class PadForm
 
         With New Export
             .Owner = Me
-            .Hidden = Me
+            .PadWindow = Me
             .ShowDialog()
         End With
 

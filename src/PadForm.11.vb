@@ -221,7 +221,7 @@ Partial Friend Class PadForm
         Application.DoEvents()
         Dim sprtfr As New SelectivePrint
         sprtfr.Filetype = SelectivePrint.ExportTo.RTF
-        sprtfr.syssp = SelectivePrint.sysprint.Export
+        sprtfr.SPMode = SelectivePrint.PrintMode.Export
         sprtfr.Owner = Me
         sprtfr.ShowDialog()
 
@@ -234,7 +234,7 @@ Partial Friend Class PadForm
 
         Dim sprtfr As New SelectivePrint
         sprtfr.Filetype = SelectivePrint.ExportTo.XML
-        sprtfr.syssp = SelectivePrint.sysprint.Export
+        sprtfr.SPMode = SelectivePrint.PrintMode.Export
         sprtfr.Owner = Me
         sprtfr.ShowDialog()
     End Sub

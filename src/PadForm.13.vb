@@ -41,7 +41,7 @@ Partial Friend Class PadForm
         ' The code is kept because the tree is rebuilt below and the node is then found again by
         ' this code.
         _selectedTopicCode = TreeView1.SelectedNode.Tag
-        AddDebugComment("frmPad.mnuItemMoveToRoot_Click - " & CStr(iLevel) & " " & HelpLinks.GetMaxNodeNum(TreeView1.SelectedNode) & " " & _selectedTopicCode)
+        AddDebugComment("frmPad.mnuItemMoveToRoot_Click - " & CStr(iLevel) & " " & HelpLinks.GetTopicLevel(TreeView1.SelectedNode) & " " & _selectedTopicCode)
         cnSelect.Execute(SQLString)
         Dim ResultsOfCopy As Integer
         ResultsOfCopy = -1
@@ -72,7 +72,7 @@ Partial Friend Class PadForm
         ReDim Preserve NewNodeArray(ResultsOfCopy)
         Dim objThisNode As TreeNode
         For Each objThisNode In NewNodeArray
-            iLevel = HelpLinks.GetMaxNodeNum(objThisNode)
+            iLevel = HelpLinks.GetTopicLevel(objThisNode)
             SQLString = "Update Topics set [Level] = " & CStr(iLevel) & " WHERE TopicCode='" & Replace(CStr(objThisNode.Tag), "'", "''") & "';"
             AddDebugComment("frmPad.mnuItemMoveToRoot_Click - " & iLevel & " " & _selectedTopicCode)
             cnSelect.Execute(SQLString)

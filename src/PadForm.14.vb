@@ -401,7 +401,7 @@ Partial Friend Class PadForm
         Application.DoEvents()
         Dim oSelectivePrint As New SelectivePrint
         oSelectivePrint.Scope = SelectivePrint.PrintScope.PrintCurrentSection
-        oSelectivePrint.SPMode = SelectivePrint.sysprint.Export
+        oSelectivePrint.SPMode = SelectivePrint.PrintMode.Export
         oSelectivePrint.Owner = Me
         oSelectivePrint.ShowDialog()
     End Sub

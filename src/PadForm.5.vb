@@ -440,7 +440,7 @@ Partial Friend Class PadForm
         SaveCurrentRtf()
 
         Dim llngMaxNodeID As Long
-        llngMaxNodeID = HelpLinks.GetMaxNodeNum(TreeView1.SelectedNode) + 1
+        llngMaxNodeID = HelpLinks.GetTopicLevel(TreeView1.SelectedNode) + 1
         Try
             If TreeView1.SelectedNode Is Nothing Then
                 System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_MustSelectParent").Replace("[CR]", Environment.NewLine), AppCaption.GetCaption(""), MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -477,7 +477,7 @@ Partial Friend Class PadForm
             'FLEX:8 & Max 7 chars
             _newTopicCode = "T" & AppBasic.strman.FormatNumberGet(Base.glngLastTopicNum, "0000000")
             'Prefix Client Release
-            _newTopicCode = CStr(HelpLinks.GetClientRelease()) & "T" & AppBasic.strman.FormatNumberGet(Base.glngLastTopicNum, "0000000")
+            _newTopicCode = CStr(HelpLinks.GetNextTopicPrefix()) & "T" & AppBasic.strman.FormatNumberGet(Base.glngLastTopicNum, "0000000")
 
             TreeView1.BeginUpdate()
             Dim lobjNewNode As TreeNode

@@ -13,7 +13,7 @@ Partial Friend Class PadForm
         ' Lets pending window messages finish before the modal dialog opens.
         Application.DoEvents()
         Dim doSP As New SelectivePrint
-        doSP.SPMode = SelectivePrint.sysprint.Print
+        doSP.SPMode = SelectivePrint.PrintMode.Print
         doSP.Owner = Me
         doSP.ShowDialog()
     End Sub
@@ -152,7 +152,7 @@ Partial Friend Class PadForm
         Cursor = Cursors.WaitCursor
 
         'Check if children exist first
-        If HelpLinks.countdescendants(NewCode) > 0 Then
+        If HelpLinks.CountChildren(NewCode) > 0 Then
             'Reset the cursor back to default
             Cursor = Cursors.Default
             MessageBox.Show(LangText.GetString("Pad_MustDeleteChilds"), gProgName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -160,7 +160,7 @@ Partial Friend Class PadForm
         End If
 
         Dim tmpS As String = ""
-        Dim strxxPadIsOpen As String = HelpLinks.countparents(NewCode)
+        Dim strxxPadIsOpen As String = HelpLinks.CountContentLinks(NewCode)
         ' One parent means this is the only link, so the user is warned that the content goes too.
         If CDbl(strxxPadIsOpen) = 1 Then
             tmpS = LangText.GetString("Pad_WarnNotLinked") & System.Environment.NewLine & System.Environment.NewLine
@@ -308,7 +308,7 @@ Partial Friend Class PadForm
                 glngLastTopicNum = HelpLinks.GetLastTopicNumber()
                 glngLastTopicNum += 1
                 ' Example: topic number 42 gives the pad code followed by "T0000042".
-                NewCode = HelpLinks.GetCurrentPadCode() & "T" & FormatNumberGet(glngLastTopicNum, "0000000")
+                NewCode = HelpLinks.GetNextTopicPrefix() & "T" & FormatNumberGet(glngLastTopicNum, "0000000")
 
                 dcConnX = New ADODB.ConnectionClass
                 dcConnX.Open(gstrConnectionString, "", "", ADODB.ConnectOptionEnum.adConnectUnspecified)
@@ -334,7 +334,7 @@ Partial Friend Class PadForm
                     initialcontent = AppShutdown.GetDefaultContent()
                 End If
                 NewCodeL = HelpLinks.GetLinkCode(NewCode)
-                NodePath = HelpLinks.LookupDefaultTemplate(NewCodeL)
+                NodePath = HelpLinks.GetLockingText(NewCodeL)
 
                 Try
                     ' The detail text is set only when content is non-blank. Otherwise it stays

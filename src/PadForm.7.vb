@@ -367,7 +367,7 @@ Partial Friend Class PadForm
             dbConnection.Open(Base.gstrConnectionString)
 
             ' One deeper than the value for the target. For example, a target at 2 gives 3.
-            lngNewIndentLevel = HelpLinks.GetMaxNodeNum(DropTargetNode) + 1
+            lngNewIndentLevel = HelpLinks.GetTopicLevel(DropTargetNode) + 1
 
             strSQLStatement = "UPDATE Topics SET ParentTopicCode = '" & SqlQuote(DropTargetNode.Tag) & "'" & ", [Level] = " & lngNewIndentLevel & " WHERE TopicCode='" & SqlQuote(DraggedNode.Tag) & "';"
             dbConnection.Execute(strSQLStatement)
@@ -388,7 +388,7 @@ Partial Friend Class PadForm
             Call HelpLinks.CollectSubtreeNodes(DropTargetNode.Nodes(0), til, iArrayCounter, False)
             ReDim Preserve til(iArrayCounter)
             For Each tn2 As TreeNode In til
-                lngNewIndentLevel = HelpLinks.GetMaxNodeNum(tn2)
+                lngNewIndentLevel = HelpLinks.GetTopicLevel(tn2)
                 strSQLStatement = "Update Topics set [Level] = " & lngNewIndentLevel & " WHERE TopicCode='" & SqlQuote(tn2.Tag) & "';"
                 ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDMoveHere_Click - " & CType(lngNewIndentLevel, String) & " " & tn2.Tag)
                 dbConnection.Execute(strSQLStatement)
@@ -474,9 +474,9 @@ Partial Friend Class PadForm
                     Base.glngLastTopicNum = HelpLinks.GetLastTopicNum() + 1
                     _newTopicCode = "T" & AppBasic.strman.FormatNumberGet(Base.glngLastTopicNum, "0000000")
 
-                    lngNewTopic = HelpLinks.GetClientRelease()
+                    lngNewTopic = HelpLinks.GetNextTopicPrefix()
 
-                    ' When HelpLinks.GetClientRelease() returns the same value again, the counter moves on
+                    ' When HelpLinks.GetNextTopicPrefix() returns the same value again, the counter moves on
                     ' instead. For example, 5 then 5 gives prefixes 5 and 6, so each copy in this
                     ' loop gets a distinct prefix.
                     If lngNewTopic = lngNewTopicCounter Then
@@ -490,7 +490,7 @@ Partial Friend Class PadForm
                     _newTopicCode = lngNewTopicCounter & "T" & AppBasic.strman.FormatNumberGet(Base.glngLastTopicNum, "0000000")
 
                     _parentTopicCode = t2.Parent.Tag
-                    lngNewIndentLevel = HelpLinks.GetMaxNodeNum(t2.Parent) + 1
+                    lngNewIndentLevel = HelpLinks.GetTopicLevel(t2.Parent) + 1
                     ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDCopyHere_Click - " & lngNewIndentLevel & " " & _newTopicCode & " " & _parentTopicCode & " " & t2.Tag & " " & t2.ImageIndex)
                     HelpLinks.AddNewTopic(lngNewIndentLevel, t2.Text, _newTopicCode, _parentTopicCode, CStr(t2.Tag), t2.ImageIndex, "", NodePath, 0, "Default")
 
@@ -554,9 +554,9 @@ Partial Friend Class PadForm
             Base.glngLastTopicNum = HelpLinks.GetLastTopicNum() + 1
 
             _parentTopicCode = DropTargetNode.Tag
-            lngNewIndentLevel = HelpLinks.GetMaxNodeNum(DropTargetNode) + 1
+            lngNewIndentLevel = HelpLinks.GetTopicLevel(DropTargetNode) + 1
             TopicSuffix = HelpLinks.GetLinkCode(CStr(DraggedNode.Tag))
-            lngTopicPrefix = HelpLinks.GetClientRelease()
+            lngTopicPrefix = HelpLinks.GetNextTopicPrefix()
             ' The new code is the prefix followed by the suffix. For example, prefix 4 gives "4"
             ' plus whatever suffix HelpLinks.GetLinkCode returned.
             _newTopicCode = lngTopicPrefix & TopicSuffix
@@ -580,10 +580,10 @@ Partial Friend Class PadForm
 
                 _parentTopicCode = tn2.Parent.Tag
                 ' One deeper than the node's new parent.
-                lngNewIndentLevel = HelpLinks.GetMaxNodeNum(tn2.Parent) + 1
+                lngNewIndentLevel = HelpLinks.GetTopicLevel(tn2.Parent) + 1
                 TopicSuffix = HelpLinks.GetLinkCode(CStr(tn2.Tag))
-                lngLatestPrefix = HelpLinks.GetClientRelease()
-                ' The prefix goes up by one only when HelpLinks.GetClientRelease() returns the prefix already in
+                lngLatestPrefix = HelpLinks.GetNextTopicPrefix()
+                ' The prefix goes up by one only when HelpLinks.GetNextTopicPrefix() returns the prefix already in
                 ' use. For example, prefix 4 with a returned 4 gives 5 for this row.
                 If lngLatestPrefix = lngTopicPrefix Then
                     lngTopicPrefix = lngTopicPrefix + 1

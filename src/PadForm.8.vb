@@ -98,7 +98,7 @@ Partial Friend Class PadForm
                 glngLastTopicNum = HelpLinks.GetLastTopicNum() + 1
                 'new branch parent = selected branch
                 'new branch level = parent level +1
-                _newTopicCode = HelpLinks.GetClientRelease() & "T" & strman.FormatNumberGet(glngLastTopicNum, "0000000")
+                _newTopicCode = HelpLinks.GetNextTopicPrefix() & "T" & strman.FormatNumberGet(glngLastTopicNum, "0000000")
                 _parentTopicCode = DropTargetNode.Tag
                 'now add the new rows
                 newNode.Text = DraggedNode.Text
@@ -108,7 +108,7 @@ Partial Friend Class PadForm
                 DropTargetNode.Nodes.Add(newNode)
                 DropTargetNode.Expand()
                 '**********************************************************************
-                y = HelpLinks.GetMaxNodeNum(DropTargetNode) + 1
+                y = HelpLinks.GetTopicLevel(DropTargetNode) + 1
                 ' Writes the database row after the tree node is added. The new node carries the
                 ' new code, not the dragged node's tag.
                 HelpLinks.AddNewTopic(y, DraggedNode.Text, _newTopicCode, _parentTopicCode, DraggedNode.Tag, DraggedNode.ImageIndex, "", NodePath, 0, "Default")
@@ -139,10 +139,10 @@ Partial Friend Class PadForm
                 'new branch level = parent level +1
                 _parentTopicCode = DropTargetNode.Tag
                 ' The new row's [Level] is one more than the value returned for the drop target.
-                y = HelpLinks.GetMaxNodeNum(DropTargetNode) + 1
+                y = HelpLinks.GetTopicLevel(DropTargetNode) + 1
                 TopicSuffix = HelpLinks.GetLinkCode(DraggedNode.Tag)
                 ' The new code keeps the dragged topic's suffix and takes a new prefix.
-                _newTopicCode = HelpLinks.GetClientRelease() & TopicSuffix
+                _newTopicCode = HelpLinks.GetNextTopicPrefix() & TopicSuffix
                 newNode.Text = DraggedNode.Text
                 newNode.Tag = _newTopicCode
                 DropTargetNode.Nodes.Add(newNode)
@@ -211,7 +211,7 @@ Partial Friend Class PadForm
         'first delete the selected node
         strSQLq = "Delete * from Topics where TopicCode = '" & SqlText(TreeView1.SelectedNode.Tag) & "';"
         dbCon.Execute(strSQLq)
-        iNumOfBranchesToDelete = HelpLinks.countparents(TreeView1.SelectedNode.Tag)
+        iNumOfBranchesToDelete = HelpLinks.CountContentLinks(TreeView1.SelectedNode.Tag)
         If iNumOfBranchesToDelete = 1 Then
             ' TopicDetail is keyed by the value derived from the tag, not by the tag itself. It is
             ' removed only when the call above returns 1.
@@ -224,7 +224,7 @@ Partial Friend Class PadForm
         For Each TstObj In tstArray
             strSQLq = "Delete * from Topics where TopicCode = '" & SqlText(TstObj.Tag) & "';"
             dbCon.Execute(strSQLq)
-            iNumOfBranchesToDelete = HelpLinks.countparents(TstObj.Tag)
+            iNumOfBranchesToDelete = HelpLinks.CountContentLinks(TstObj.Tag)
             If iNumOfBranchesToDelete = 1 Then
                 strSQLq = "Delete * from TopicDetail where TopicCode = '" & SqlText(HelpLinks.GetLinkCode(TstObj.Tag)) & "';"
                 dbCon.Execute(strSQLq)
@@ -408,7 +408,7 @@ Partial Friend Class PadForm
                 dbTopicMove.Open(gstrConnectionString)
 
                 'first we need to get the proper parent data
-                y = HelpLinks.GetMaxNodeNum(DropTargetNode) + 1
+                y = HelpLinks.GetTopicLevel(DropTargetNode) + 1
                 'now update this record in the database
                 m_sql = "UPDATE Topics SET ParentTopicCode = '" & SqlText(DropTargetNode.Tag) & "', [Level] = " & y & " WHERE TopicCode='" & SqlText(DraggedNode.Tag) & "';"
                 dbTopicMove.Execute(m_sql)

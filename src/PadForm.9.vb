@@ -408,10 +408,10 @@ Partial Friend Class PadForm
                         ExecuteParameterized(conn, "Update TopicDetail set TemplateID=?, LockingFlag=?, ByteLen = -1, Options = 'Default' where TopicCode = ?;", _
                                              sTemplateID, NodePath, HelpLinks.GetTopicCodeText(_selectedTopicCode))
                         conn.Close()
-                        ' SaveTopicDetail runs after the connection is closed and can set
+                        ' ReadTemplateDetail runs after the connection is closed and can set
                         ' _currentFilePath. That value is written into the page when the browser
                         ' finishes loading.
-                        NodePath = HelpLinks.SaveTopicDetail(HelpLinks.GetTopicCodeText(_selectedTopicCode), Editor, BrowserHost, Me, sTitle, bTopicSaved, _currentFilePath, -1)
+                        NodePath = HelpLinks.ReadTemplateDetail(HelpLinks.GetTopicCodeText(_selectedTopicCode), Editor, BrowserHost, Me, sTitle, bTopicSaved, _currentFilePath, -1)
                         _isDirty = False
                     Else
                         NodePath = HelpLinks.GetLockingText(HelpLinks.GetTopicCodeText(_selectedTopicCode))

@@ -44,9 +44,9 @@ Friend Class RapidEntry
             Exit Sub
         End If
         Dim lintStep As Integer = Math.Max(1, Base.gintMoveBranchIncr)
-        Dim lintSeqNum As Integer = lintStep * HelpLinks.countdescendants(ParentID)
+        Dim lintSeqNum As Integer = lintStep * HelpLinks.CountChildren(ParentID)
         For Each lstrTitle As String In titles
-            Dim lstrCode As String = HelpLinks.GetCurrentPadCode() & "T" & AppBasic.strman.FormatNumberGet(HelpLinks.GetLastTopicNumber() + 1, "0000000")
+            Dim lstrCode As String = HelpLinks.GetNextTopicPrefix() & "T" & AppBasic.strman.FormatNumberGet(HelpLinks.GetLastTopicNumber() + 1, "0000000")
             Dim lstrLockingFlag As String = ""
             lintSeqNum += lintStep
             HelpLinks.AddNewTopic(DepthRank, lstrTitle, lstrCode, ParentID, "", 0, TemplateID, lstrLockingFlag, lintSeqNum, "Default")

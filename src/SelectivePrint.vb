@@ -12,7 +12,7 @@ Friend Class SelectivePrint
         XML = 2
     End Enum
 
-    Friend Enum sysprint
+    Friend Enum PrintMode
         Print = 0
         Export = 1
     End Enum
@@ -24,14 +24,8 @@ Friend Class SelectivePrint
     End Enum
 
     Friend Filetype As ExportTo = ExportTo.Text
-    Friend SPMode As sysprint = sysprint.Print
+    Friend SPMode As PrintMode = PrintMode.Print
     Friend Scope As PrintScope = PrintScope.PrintAll
-
-    Friend WriteOnly Property syssp() As sysprint
-        Set(ByVal Value As sysprint)
-            SPMode = Value
-        End Set
-    End Property
 
     Private WithEvents _topicTree As New TreeView
     Private ReadOnly _goButton As New Button
@@ -59,7 +53,7 @@ Friend Class SelectivePrint
         MyBase.OnLoad(e)
         Dim padTree As TreeView = Nothing
         If TypeOf Me.Owner Is PadForm Then padTree = CType(Me.Owner, PadForm).TreeView1
-        If SPMode = sysprint.Print Then
+        If SPMode = PrintMode.Print Then
             Me.Text = "Selective Print"
             _goButton.Text = "Print..."
         Else
@@ -99,7 +93,7 @@ Friend Class SelectivePrint
             Exit Sub
         End If
         Dim details As Dictionary(Of String, String) = DialogPadData.ReadDetails()
-        If SPMode = sysprint.Print Then
+        If SPMode = PrintMode.Print Then
             PrintTopics(checkedNodes, details)
         Else
             If Not ExportTopics(checkedNodes, details) Then Exit Sub

@@ -6,7 +6,7 @@ Friend Class TemplateSearch
     Inherits System.Windows.Forms.Form
 
     Friend frmForm As PadForm
-    Friend TreeView1 As TreeView
+    Friend PadTree As TreeView
     Private _viewMode As PadForm.PadLayout
 
     Private ReadOnly _templateList As New ComboBox
@@ -61,8 +61,7 @@ Friend Class TemplateSearch
     End Sub
 
     Private Function SelectedTopics() As IEnumerable(Of String())
-        Dim lstrID As String = _templateIDs(_templateList.SelectedIndex)
-        Return DialogPadData.TopicsOfTemplate(_topics, lstrID)
+        Return DialogPadData.TopicsOfTemplate(_topics, _templateIDs(_templateList.SelectedIndex))
     End Function
 
     ''' <summary>The fields offered are those the template's topics have, after "(any field)".</summary>
@@ -103,7 +102,7 @@ Friend Class TemplateSearch
     ''' <summary>Selecting the topic's node in the pad's tree loads the topic there.</summary>
     Private Sub GoToClick(ByVal sender As Object, ByVal e As EventArgs)
         If _results.SelectedIndex < 0 OrElse _results.SelectedIndex >= _resultCodes.Count Then Exit Sub
-        HelpLinks.SelectTopicNode(_resultCodes(_results.SelectedIndex), TreeView1, PadForm.PadLayout.Normal)
+        HelpLinks.SelectTopicNode(_resultCodes(_results.SelectedIndex), PadTree, PadForm.PadLayout.Normal)
         Me.DialogResult = DialogResult.OK
     End Sub
 

@@ -45,7 +45,7 @@ Public Class PadDatabaseTests
         lcmd.Execute()
 
         Dim lrst As New ADODB.Recordset
-        lrst.Open("SELECT Title & ' & more' AS Joined FROM Topics WHERE InUse = True;", lcnDB, 3, 1)
+        lrst.Open("SELECT Title & ' & more' AS Joined FROM Topics WHERE InUse = True;", lcnDB, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
         Assert.Equal("Ideas & more", lrst.Fields("Joined").Value)
         lrst.Close()
 

@@ -33,7 +33,7 @@ Public Class Connection
     ''' Opens the file named by Data Source in an ADO connection string; SQLite creates it when it
     ''' does not exist yet. The other keys (Provider, …) and the user, password and options are ignored.
     ''' </summary>
-    Public Sub Open(ByVal ConnectionString As String, Optional ByVal UserID As String = "", Optional ByVal Password As String = "", Optional ByVal Options As Integer = -1)
+    Public Sub Open(ByVal ConnectionString As String, Optional ByVal UserID As String = "", Optional ByVal Password As String = "", Optional ByVal Options As Integer = ConnectOptionEnum.adConnectUnspecified)
         Dim lobjAdo As New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = ConnectionString}
         Db = New SqliteConnection(New SqliteConnectionStringBuilder With {.DataSource = CStr(lobjAdo("Data Source"))}.ToString)
         Try

@@ -40,7 +40,7 @@ Public Module apphealth
         Dim lstrCmdLine As String = "/proc/" & proc.Id & "/cmdline"
         Try
             If Not IO.File.Exists(lstrCmdLine) Then Return proc.ProcessName
-            Dim lstrArgs() As String = IO.File.ReadAllText(lstrCmdLine).Split(ChrW(0))
+            Dim lstrArgs() As String = IO.File.ReadAllText(lstrCmdLine).Split(ControlChars.NullChar)
             Return IO.Path.GetFileName(lstrArgs(0)) & " " & IO.Path.GetFileName(lstrArgs.FirstOrDefault(Function(a) a.EndsWith(".exe", StringComparison.OrdinalIgnoreCase)))
         Catch ex As Exception When TypeOf ex Is IO.IOException OrElse TypeOf ex Is UnauthorizedAccessException OrElse TypeOf ex Is InvalidOperationException
             Return ""

@@ -119,7 +119,7 @@ Public Class ExRichTextBox
             If SelectionLength = 0 OrElse (font IsNot Nothing AndAlso SelectionStart <> TextLength - 1) Then Return font
             Using copy As New RichTextBox
                 copy.Rtf = MyBase.SelectedRtf
-                copy.Select(0, copy.Text.TrimEnd(ChrW(10)).Length)
+                copy.Select(0, copy.Text.TrimEnd(ControlChars.Lf).Length)
                 Return copy.SelectionFont
             End Using
         End Get

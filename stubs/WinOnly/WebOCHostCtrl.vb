@@ -89,7 +89,7 @@ Public Class WebOCHostCtrl
         Dim lastControl As Control = Nothing
         For Each part As Object In _document.Parts
             If TypeOf part Is String Then
-                Dim lines As String() = CStr(part).Split(CChar(vbLf))
+                Dim lines As String() = CStr(part).Split(ControlChars.Lf)
                 For i As Integer = 0 To lines.Length - 1
                     If i > 0 AndAlso lastControl IsNot Nothing Then _page.SetFlowBreak(lastControl, True)
                     If lines(i).Trim <> "" Then
@@ -284,7 +284,7 @@ Public Class WebOCHostCtrl
                 text.Append(" [").Append(DirectCast(part, mshtml.HTMLInputElement).value).Append("] ")
             End If
         Next
-        _printLines = New Queue(Of String)(text.ToString.Replace(vbCr, "").Split(CChar(vbLf)))
+        _printLines = New Queue(Of String)(text.ToString.Replace(vbCr, "").Split(ControlChars.Lf))
     End Sub
 
     Private Sub OnPrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
