@@ -135,11 +135,11 @@ Partial Friend Class PadForm
         Me.BrowserHost.ViewSource()
     End Sub
 
-    Private Sub InvokeBetHandler(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHtmlPrint.Click
+    Private Sub PrintHtmlPage(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHtmlPrint.Click
         OnFilePrintClick(Nothing, Nothing)
     End Sub
 
-    Private Sub ViewSourceButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TemplateViewSource.Click
+    Private Sub ViewTemplateSource(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TemplateViewSource.Click
         Me.BrowserHost.ViewSource()
     End Sub
 
@@ -306,7 +306,7 @@ Partial Friend Class PadForm
         Loop
     End Sub
 
-    Private Sub UpdateEditMenuState(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuFile.Popup
+    Private Sub UpdateFileMenuState(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuFile.Popup
         ' Saving and text import are offered only while the rich-text editor is visible.
         If Me.Editor.Visible = True Then
             _menuFileImportRtf.Enabled = True
@@ -337,8 +337,8 @@ Partial Friend Class PadForm
     End Sub
 
     Private Sub OnBrowserLeave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BrowserHost.Leave
-        ' The current content is saved on leaving the browser only while _isBold is False.
-        If Me._isBold = False Then
+        ' The current content is saved on leaving the browser only while _isHidingBrowser is False.
+        If Me._isHidingBrowser = False Then
             BugFuncs.AddDebugComment("frmPad.AxWebBrowser1_Leave")
 
             SaveCurrentRtf()

@@ -290,8 +290,8 @@ Partial Friend Class PadForm
         Catch
             ' Keeps only the address by cutting at "?subject" (matched without regard to case)
             ' and dropping "mailto:". For example, "mailto:ADDR?subject=S" gives "ADDR".
-            Dim EmailBody As String = LeftGet(MailToURL, InStrGet(MailToURL.ToUpper, "?subject".ToUpper) - 1).Replace("mailto:", "")
-            Dim UsMsgBoxCont As String = LangText.GetString("Pad_NewsFallback").Replace("[Email]", EmailBody).Replace("[CR]", Environment.NewLine)
+            Dim EmailAddress As String = LeftGet(MailToURL, InStrGet(MailToURL.ToUpper, "?subject".ToUpper) - 1).Replace("mailto:", "")
+            Dim UsMsgBoxCont As String = LangText.GetString("Pad_NewsFallback").Replace("[Email]", EmailAddress).Replace("[CR]", Environment.NewLine)
             MessageBox.Show(UsMsgBoxCont, AppCaption.gProgName(""), MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
@@ -322,10 +322,10 @@ Partial Friend Class PadForm
     Private Sub OnResizeForm(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
         ' The whole form is repainted on each size change.
         Invalidate()
-        ' This applies only before _isLoaded2 is set. A window maximized at that point is
+        ' This applies only before _isLoadHandled is set. A window maximized at that point is
         ' first restored to Normal. That restore raises SizeChanged again, but the state is
         ' then Normal, so this block does not repeat.
-        If Me.WindowState = FormWindowState.Maximized And Me._isLoaded2 = False Then
+        If Me.WindowState = FormWindowState.Maximized And Me._isLoadHandled = False Then
             Me.WindowState = FormWindowState.Normal
 
             ' This raises the Load event a second time, so Load handlers must tolerate running
@@ -345,13 +345,13 @@ Partial Friend Class PadForm
     End Sub
 
 #End Region
-    Private Sub OnPrimaryActionClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuRtfInsertGraphics.Click
+    Private Sub OnRtfInsertGraphicsClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuRtfInsertGraphics.Click
         ' Passes Nothing for sender and e, so InsertGraphic must not rely on either.
         InsertGraphic(Nothing, Nothing)
     End Sub
 
 
-    Private Sub OnSecondaryActionClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuRtfBullets.Click
+    Private Sub OnRtfBulletsClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuRtfBullets.Click
         ' Passes Nothing for sender and e, so ToggleBullets must not rely on either.
         ToggleBullets(Nothing, Nothing)
     End Sub

@@ -309,16 +309,16 @@ Partial Friend Class PadForm
     Public Function GetShortName(ByVal FileName As String) As String
         Dim lc As InitalXMLConfig
         Dim tmpVl As String
-        Dim strC As Integer = 3
+        Dim intLastKey As Integer = 3
         Dim intC As Integer
 
         ' Trial builds check keys 0 to 3 (four entries), and other builds check 0 to 19 (twenty
         ' entries).
-        If InStrGet(ProductVersion.ToUpper(), "TRIAL") = False Then strC = 19
+        If InStrGet(ProductVersion.ToUpper(), "TRIAL") = False Then intLastKey = 19
 
         lc = New InitalXMLConfig(InitalXMLConfig.XmlConfigType.Open, "", "")
         With lc
-            For intC = 0 To strC
+            For intC = 0 To intLastKey
                 tmpVl = .GetValue("FileName" & intC, "")
                 ' The first exact match wins. With no match the function returns Nothing, and a
                 ' match with no ShortName returns "".
@@ -336,8 +336,8 @@ Partial Friend Class PadForm
         RTBFuncs.SetWordWrap(Editor, _documentWordWrap)
 
         AddDebugComment("frmPad.RichTextBox1_DragEnter")
-        ' While _isDragging is set, the drop effect is left unchanged.
-        If _isDragging = True Then Exit Sub
+        ' While _isApplyingFontStyle is set, the drop effect is left unchanged.
+        If _isApplyingFontStyle = True Then Exit Sub
         If e.Data.GetDataPresent(DataFormats.Text) Or e.Data.GetDataPresent(DataFormats.Rtf) Then
             ' Only Copy is offered even for a move inside the editor, because the drop handler
             ' removes the source text itself.
@@ -354,7 +354,7 @@ Partial Friend Class PadForm
         AddDebugComment("frmPad.RichTextBox1_DragDrop")
         Busy(Me, True)
         Dim lngInsertionPoint As Integer = Editor.SelectionStart
-        If Not _isDragging = True Then
+        If Not _isApplyingFontStyle = True Then
             ' A non-empty _draggedRtf means the drag began in this editor from OnEditorMouseDown.
             ' The text is then moved by pasting it here and clearing the source, instead of being
             ' inserted as outside data.
@@ -470,7 +470,7 @@ Partial Friend Class PadForm
                 Editor.AutoWordSelection = False
             End If
         End If
-        If Not _isDragging Then
+        If Not _isApplyingFontStyle Then
             ' Only a right-button press inside a selection starts a drag. Left-button presses
             ' leave dragging to the control itself.
             If e.Button = System.Windows.Forms.MouseButtons.Right Then
@@ -498,31 +498,31 @@ Partial Friend Class PadForm
         UpdateToolbarState()
     End Sub
 
-    Private Sub OnRefreshRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuEditDelete.Click
-        ' The menu item passes Nothing for both arguments, so ClearSelection must not use them.
-        ClearSelection(Nothing, Nothing)
+    Private Sub OnEditDeleteClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuEditDelete.Click
+        ' The menu item passes Nothing for both arguments, so DeleteSelection must not use them.
+        DeleteSelection(Nothing, Nothing)
     End Sub
 
     Function IsFileOutOfDate(ByVal FileName As String, ByVal ApproxFileSize As Long) As Boolean
 
         'Test if file is different size to ApproxFileSize 
         'note file size always add two to the actual value!
-        Dim strFileContents As StreamReader
-        Dim booFileError As Boolean = False
+        Dim srFile As StreamReader
+        Dim booOutOfDate As Boolean = False
 
         ' A missing file also counts as out of date.
         If System.IO.File.Exists(FileName) <> True Then
-            booFileError = True
+            booOutOfDate = True
         Else
             ' An error opening the file is not caught here and reaches the caller.
-            strFileContents = New StreamReader(FileName)
+            srFile = New StreamReader(FileName)
             ' For example, with ApproxFileSize 100 the file must be exactly 102 bytes, or it
             ' counts as out of date.
-            If strFileContents.BaseStream.Length <> (ApproxFileSize + 2) Then booFileError = True
-            strFileContents.Close()
+            If srFile.BaseStream.Length <> (ApproxFileSize + 2) Then booOutOfDate = True
+            srFile.Close()
         End If
 
-        IsFileOutOfDate = booFileError
+        IsFileOutOfDate = booOutOfDate
     End Function
 
     Private Sub ApplyWordWrap(ByVal sender As Object, ByVal e As System.EventArgs) Handles Editor.Enter
@@ -530,9 +530,9 @@ Partial Friend Class PadForm
         Editor.WordWrap = _documentWordWrap
     End Sub
 
-    Public Sub SetBusyCursor(ByVal UseForm As System.Windows.Forms.Form, ByVal TurnOUtOrAon As Boolean)
+    Public Sub SetBusyCursor(ByVal UseForm As System.Windows.Forms.Form, ByVal isBusy As Boolean)
         Dim cc As Cursor
-        If TurnOUtOrAon = True Then
+        If isBusy = True Then
             cc = Cursors.WaitCursor
         Else
             cc = Cursors.Default

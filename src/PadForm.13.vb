@@ -105,22 +105,22 @@ Partial Friend Class PadForm
     ''' </summary>
     Private Sub OnStatusPanelClick(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.StatusBarPanelClickEventArgs) Handles StatusBarControl.PanelClick
         ' ** INVESTIGATING STATUS BAR CLICK **
-        _clockPanel = eventArgs.StatusBarPanel
-        _isHighlighted = False
+        _clickedStatusPanel = eventArgs.StatusBarPanel
+        _panelClickHandled = False
     End Sub
 
-    Private Sub OnMouseDownShowReport(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles StatusBarControl.MouseUp
+    Private Sub OnStatusBarMouseUp(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles StatusBarControl.MouseUp
         ' *** Add a mechanism for bug testing
-        If (eventArgs.Button = System.Windows.Forms.MouseButtons.Right) And (_isHighlighted = False) Then
+        If (eventArgs.Button = System.Windows.Forms.MouseButtons.Right) And (_panelClickHandled = False) Then
             Dim objIPBox As AppBasic.InputBox
             Dim objboxret As String
             Dim Bug_Reporting As BugReport
             ' Select Case True runs the first case that matches. The ProgressIndicator and
             ' _systemStatusPanel cases are empty, so only _rightMostStatusPanel opens the prompt.
             Select Case True
-                Case _clockPanel Is ProgressIndicator
-                Case _clockPanel Is _systemStatusPanel
-                Case _clockPanel Is _rightMostStatusPanel
+                Case _clickedStatusPanel Is ProgressIndicator
+                Case _clickedStatusPanel Is _systemStatusPanel
+                Case _clickedStatusPanel Is _rightMostStatusPanel
                     objIPBox = New AppBasic.InputBox
                     HelpLinks.AddPadDetailsToDebugLog()
                     Application.DoEvents()
@@ -137,7 +137,7 @@ Partial Friend Class PadForm
                     End With
             End Select
         End If
-        _isHighlighted = True
+        _panelClickHandled = True
     End Sub
 
     Private Sub OnHighlightPopup(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles _contextMenuHighlight.Popup
@@ -211,16 +211,16 @@ Partial Friend Class PadForm
         AddDebugComment("frmPad.cboFontSize_SelectedIndexChanged")
         Try
 
-            Dim strFontSize As Integer
+            Dim intFontSize As Integer
             ' Under Option Strict Off the item is converted to Integer implicitly. A non-numeric
             ' entry throws and is only logged.
-            strFontSize = FontSizeComboBox.SelectedItem
+            intFontSize = FontSizeComboBox.SelectedItem
             If Not ((Editor.SelectionFont) Is Nothing) Then
                 Dim objFont As Font
                 objFont = Editor.SelectionFont
-                ApplyFontStyle(objFont.Style, objFont.FontFamily.Name.ToString(), strFontSize)
+                ApplyFontStyle(objFont.Style, objFont.FontFamily.Name.ToString(), intFontSize)
             Else
-                ApplyFontStyle(FontStyle.Regular, Nothing, strFontSize)
+                ApplyFontStyle(FontStyle.Regular, Nothing, intFontSize)
             End If
         Catch ex As Exception
             AddDebugComment("frmPad.cboFontSize_SelectedIndexChanged - Error " & ex.ToString)
@@ -232,28 +232,26 @@ Partial Friend Class PadForm
     ''' <summary>
     ''' Focus goes back to the editor as the pointer leaves, so typing continues into the note.
     ''' </summary>
-    Private Sub OnComboFocusRequested(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FontFamilyComboBox.MouseLeave
+    Private Sub OnFontNameMouseLeave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FontFamilyComboBox.MouseLeave
         Editor.Focus()
     End Sub
-    Private Sub OnToolbarFocusRequested(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FontSizeComboBox.MouseLeave
+    Private Sub OnFontSizeMouseLeave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FontSizeComboBox.MouseLeave
         Editor.Focus()
     End Sub
 
-    Private Sub OnMoveBranchDownClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuItemMoveBranchUp.Click
+    Private Sub OnMoveBranchUpClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuItemMoveBranchUp.Click
         ' Sequence moves only make sense under SEQNUM order, and a refusal here leaves the tree
         ' untouched.
         If ConfirmSortOrderChange() = False Then Exit Sub
         ChangeTopicSeqNum((TreeView1.SelectedNode.Tag), gintMoveBranchIncr, True)
     End Sub
 
-    Private Sub OnMoveBranchUpClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuItemMoveBranchDown.Click
+    Private Sub OnMoveBranchDownClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuItemMoveBranchDown.Click
         If ConfirmSortOrderChange() = False Then Exit Sub
         ChangeTopicSeqNum((TreeView1.SelectedNode.Tag), gintMoveBranchIncr, False)
     End Sub
 
     Private Sub ChangeTopicSeqNum(ByVal strTopicCode As String, ByVal intIncrement As Integer, ByVal blnDescending As Boolean)
-
-        Const HighestSeqNum As Boolean = True
 
         Dim cnSelect As Connection
         Dim rsTopicCheck As Recordset
@@ -274,7 +272,7 @@ Partial Friend Class PadForm
         Dim strSQL As String
 
         strSQL = Sel_SeqNum_Title & Replace(strTopicCode, "'", "''") & Order_BySeqNum
-        If blnDescending = HighestSeqNum Then
+        If blnDescending Then
             strSQL = strSQL & Order_BySeqNumInv
         Else
             strSQL = strSQL & ";"
@@ -298,7 +296,7 @@ Partial Friend Class PadForm
                 ' sharing the same number are skipped. With siblings at 10, 20 and 30 and the
                 ' topic at 20, ascending finds 30 and descending finds 10.
                 If CurrentSeqNum <> "" Then
-                    If blnDescending = HighestSeqNum Then
+                    If blnDescending Then
                         ' Descending order, find the next lower one
                         If CInt(.Fields("SeqNum").Value) < CInt(CurrentSeqNum) Then
                             NextTopicCode = .Fields("TopicCode").Value
@@ -354,8 +352,6 @@ Partial Friend Class PadForm
 
     Private Sub SetTopicSeqAtEnd(ByVal strTopicCode As String, ByVal blnToTop As Boolean)
 
-        Const HighestSeqNum As Boolean = True
-
         AddDebugComment("frmPad.UpdateSeqTopOrBottom " & blnToTop)
 
         Dim cnSelect As Connection
@@ -381,7 +377,7 @@ Partial Friend Class PadForm
             ' is written.
             If Not .EOF Then
                 intNewSeqNum = CInt(.Fields("MinMaxOfSeqNum").Value)
-                If blnToTop = HighestSeqNum Then
+                If blnToTop Then
                     ' The topic goes 10 past the current end. With siblings at 10 to 50, moving to
                     ' the top gives 0 and moving to the bottom gives 60. Repeating the move keeps
                     ' extending the range, even for a topic that is already at the end.

@@ -55,9 +55,9 @@ Partial Friend Class PadForm
                     Case "Branch Properties"
                         ShowBranchProperties(Nothing, Nothing)
                     Case "Move Up"
-                        OnMoveBranchDownClick(Nothing, Nothing)
-                    Case "Move Down"
                         OnMoveBranchUpClick(Nothing, Nothing)
+                    Case "Move Down"
+                        OnMoveBranchDownClick(Nothing, Nothing)
                     Case "Move Top"
                         OnMoveTopicToTopClick(Nothing, Nothing)
                     Case "Move Bottom"
@@ -160,16 +160,16 @@ Partial Friend Class PadForm
             HelpLinks.SelectTopicNode(oFindResults.SelectedTopicCode, Me.TreeView1, PadLayout.Normal)
             ' This reads the node that the call above selected. It must come after that call.
             _selectedTopicCode = Me.TreeView1.SelectedNode.Tag
-            Dim strDocument, strDocumentPath As String
-            Dim bolDocumentOption As Boolean
-            Me.NodePath = HelpLinks.UpdateDBToRTFB(HelpLinks.GetLinkCode(_selectedTopicCode), Me.Editor, Me.BrowserHost, Me, strDocument, bolDocumentOption, strDocumentPath, -1)
+            Dim strDocument, strFieldData As String
+            Dim bolProgramTemplate As Boolean
+            Me._lockingFlag = HelpLinks.UpdateDBToRTFB(HelpLinks.GetLinkCode(_selectedTopicCode), Me.Editor, Me.BrowserHost, Me, strDocument, bolProgramTemplate, strFieldData, -1)
             ' The note was just loaded, so there are no unsaved edits.
             _isDirty = False
             If strDocument <> "" Then
                 ' The file path is kept only when one was returned. An empty path leaves the
                 ' previous value.
-                If strDocumentPath <> "" Then _currentFilePath = strDocumentPath
-                AppShutdown.ShowInBrowserWindow(strDocument, Me.BrowserHost, bolDocumentOption)
+                If strFieldData <> "" Then _pendingFieldData = strFieldData
+                AppShutdown.ShowInBrowserWindow(strDocument, Me.BrowserHost, bolProgramTemplate)
                 _viewMode = PadLayout.Normal
             End If
         End If
@@ -218,48 +218,44 @@ Partial Friend Class PadForm
     ''' Formatting items are enabled only when the editor is visible and the pad is in Normal
     ''' layout. The same rule is used for the Insert and View menus.
     ''' </summary>
-    Private Sub UpdateEditCommands(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuFormat.Popup
-        Dim bln As Boolean = True
-        Dim bln1 As Boolean
-        If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then bln1 = True Else bln1 = False
-        Me.FormatFont.Enabled = bln1
-        Me.FormatBackground.Enabled = bln1
-        Me.FormatChangeCase.Enabled = bln1
-        Me.FormatChangeCaseUpper.Enabled = bln1
-        Me.FormatChangeCaseLower.Enabled = bln1
-        Me.FormatChangeCaseProper.Enabled = bln1
+    Private Sub UpdateFormatMenu(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuFormat.Popup
+        Dim blnEnable As Boolean
+        If Me.Editor.Visible And Me._viewMode = PadLayout.Normal Then blnEnable = True Else blnEnable = False
+        Me.FormatFont.Enabled = blnEnable
+        Me.FormatBackground.Enabled = blnEnable
+        Me.FormatChangeCase.Enabled = blnEnable
+        Me.FormatChangeCaseUpper.Enabled = blnEnable
+        Me.FormatChangeCaseLower.Enabled = blnEnable
+        Me.FormatChangeCaseProper.Enabled = blnEnable
     End Sub
-    Private Sub UpdateFormatCommands(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuInsert.Popup
-        Dim bln As Boolean = True
-        Dim bln1 As Boolean
-        If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then bln1 = True Else bln1 = False
+    Private Sub UpdateInsertMenu(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuInsert.Popup
+        Dim blnEnable As Boolean
+        If Me.Editor.Visible And Me._viewMode = PadLayout.Normal Then blnEnable = True Else blnEnable = False
 
-        Me.InsertDateTime.Enabled = bln1
-        Me.InsertSymbol.Enabled = bln1
-        Me.InsertBullets.Enabled = bln1
-        Me.InsertGraphics.Enabled = bln1
-        Me.InsertLinkToFile.Enabled = bln1
-        Me.InsertHyperlink.Enabled = bln1
-        Me.InsertQuickLink.Enabled = bln1
+        Me.InsertDateTime.Enabled = blnEnable
+        Me.InsertSymbol.Enabled = blnEnable
+        Me.InsertBullets.Enabled = blnEnable
+        Me.InsertGraphics.Enabled = blnEnable
+        Me.InsertLinkToFile.Enabled = blnEnable
+        Me.InsertHyperlink.Enabled = blnEnable
+        Me.InsertQuickLink.Enabled = blnEnable
     End Sub
     Private Sub UpdateViewMenu(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuView.Popup
-        Dim bln As Boolean = True
         ' _menuViewWordWrap carries the word-wrap check state. Its click is handled by ToggleWordWrap.
         Me._menuViewWordWrap.Checked = _documentWordWrap
         Me.ViewAlwaysOnTop.Checked = Me._alwaysOnTop
 
-        Dim bln1 As Boolean
-        If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then bln1 = True Else bln1 = False
-        Me._menuViewWordWrap.Enabled = bln1
+        Dim blnEnable As Boolean
+        If Me.Editor.Visible And Me._viewMode = PadLayout.Normal Then blnEnable = True Else blnEnable = False
+        Me._menuViewWordWrap.Enabled = blnEnable
     End Sub
     ''' <summary>
     ''' This is also called from the toolbar, which does not use the menu's enabled state, so the
     ''' same visibility and layout check is repeated here.
     ''' </summary>
     Private Sub ToggleWordWrap(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuViewWordWrap.Click
-        Dim bln As Boolean = True
-        If Me.Editor.Visible = bln And Me._viewMode = PadLayout.Normal Then
-            If _documentWordWrap = bln Then _documentWordWrap = False Else _documentWordWrap = True
+        If Me.Editor.Visible And Me._viewMode = PadLayout.Normal Then
+            If _documentWordWrap Then _documentWordWrap = False Else _documentWordWrap = True
             SetWordWrap(Me.Editor, _documentWordWrap)
         End If
     End Sub
@@ -276,7 +272,7 @@ Partial Friend Class PadForm
         If oDateTime.ReturnDate <> "" Then Me.Editor.SelectedText = oDateTime.ReturnDate
     End Sub
 
-    Private Sub InsertSymbol2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertSymbol.Click
+    Private Sub InsertSymbolCharacter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertSymbol.Click
         Application.DoEvents()
         Dim oSymbol As New RTFStand.Symbol
         oSymbol.Owner = Me
@@ -291,8 +287,7 @@ Partial Friend Class PadForm
     End Sub
 
     Private Sub ToggleBullets(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertBullets.Click
-        Dim bln As Boolean = True
-        If Me.Editor.SelectionBullet = bln Then Me.Editor.SelectionBullet = False Else Me.Editor.SelectionBullet = True
+        If Me.Editor.SelectionBullet Then Me.Editor.SelectionBullet = False Else Me.Editor.SelectionBullet = True
     End Sub
     Private Sub InsertGraphic(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertGraphics.Click
         AddDebugComment("frmPad.mnuInsertGraphics_Click")
@@ -329,7 +324,7 @@ Partial Friend Class PadForm
         UpdateToolbarState()
     End Sub
 
-    Private Sub InsertLinkToFile2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertLinkToFile.Click
+    Private Sub InsertFileLink(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InsertLinkToFile.Click
         Application.DoEvents()
         Dim oLinkToFile As New RTFStand.LinkToFile
         oLinkToFile.Owner = Me
@@ -458,15 +453,15 @@ Partial Friend Class PadForm
     ''' editor is editable and the pad is in Normal layout.
     ''' </summary>
     Private Sub LoadSelectedNode()
-        Dim bolDocumentOption As Boolean
-        Dim strDocumentPath, strDocument As String
-        Me.NodePath = HelpLinks.UpdateDBToRTFB(HelpLinks.GetLinkCode(_selectedTopicCode), Me.Editor, Me.BrowserHost, Me, strDocument, bolDocumentOption, strDocumentPath, -1)
+        Dim bolProgramTemplate As Boolean
+        Dim strFieldData, strDocument As String
+        Me._lockingFlag = HelpLinks.UpdateDBToRTFB(HelpLinks.GetLinkCode(_selectedTopicCode), Me.Editor, Me.BrowserHost, Me, strDocument, bolProgramTemplate, strFieldData, -1)
         _isDirty = False
         If strDocument <> "" Then
             ' The file path is kept only when one was returned. An empty path leaves the previous
             ' value.
-            If strDocumentPath <> "" Then _currentFilePath = strDocumentPath
-            AppShutdown.ShowInBrowserWindow(strDocument, Me.BrowserHost, bolDocumentOption)
+            If strFieldData <> "" Then _pendingFieldData = strFieldData
+            AppShutdown.ShowInBrowserWindow(strDocument, Me.BrowserHost, bolProgramTemplate)
         End If
         With Me.Editor
             .ReadOnly = False

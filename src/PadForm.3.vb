@@ -64,19 +64,19 @@ Partial Friend Class PadForm
     Dim StandTextResources As New System.Resources.ResourceManager("AppBasic.AppBasic", System.Reflection.Assembly.Load("AppBasic"))
     Dim _iconResource As New IPIconsPack.Resource
 
-    Dim _currentFilePath As String = ""
+    Dim _pendingFieldData As String = ""
     Dim _isReadOnly As Boolean = True
     Dim _isModified2 As Boolean = False
-    Dim _isAutoSaveOn As Boolean = True
+    Dim _showStartupPage As Boolean = True
     Dim _suppressRefresh As Boolean = False
     Dim _selectedTopicCode As String = ""
-    Dim NodePath As String = ""
+    Dim _lockingFlag As String = ""
     Dim _isDirty As Boolean = False
-    Dim _isRefreshing As Boolean = False
-    Dim _isBold As Boolean = False
+    Dim _isHidingEditor As Boolean = False
+    Dim _isHidingBrowser As Boolean = False
     Friend _viewMode As PadLayout = PadLayout.Normal
     Dim _draggedRtf As String = ""
-    Dim _isDragging As Boolean = False
+    Dim _isApplyingFontStyle As Boolean = False
     Dim _isDoubleClick As Boolean = False
     Dim _lastMouseLocation As New Point
 End Class

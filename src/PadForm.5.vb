@@ -15,8 +15,8 @@ Partial Friend Class PadForm
 
         ' Load can be raised more than once, so the flag is set before any work and every later
         ' raise returns at once.
-        If _isLoaded2 = True Then Exit Sub
-        _isLoaded2 = True
+        If _isLoadHandled = True Then Exit Sub
+        _isLoadHandled = True
 
         Me.Icon = HelpLinks.GetIconFromFilename(Me, "mcl32.ico")
         Editor.HideSelection = False
@@ -60,10 +60,10 @@ Partial Friend Class PadForm
             Base.gstrSortOrder = .GetValue("Tree Sort Order", "ALPHA")
             ' If "Show Startup Page" is False, only the startup topic name is read. Otherwise the
             ' browser is shown instead.
-            _isAutoSaveOn = CBool(.GetValue("Show Startup Page", "TRUE"))
+            _showStartupPage = CBool(.GetValue("Show Startup Page", "TRUE"))
             Base.gintMoveBranchIncr = CInt(.GetValue("Move Branch IncrDecr", "10"))
-            If _isAutoSaveOn = False Then
-                _searchPhrase = .GetValue("Startup Topic", "")
+            If _showStartupPage = False Then
+                _startupTopicCode = .GetValue("Startup Topic", "")
             Else
                 ShowBrowser()
             End If
@@ -355,10 +355,10 @@ Partial Friend Class PadForm
         RefreshTree(Nothing, Nothing)
         RebuildBookmarksMenu()
         RefreshTemplatesMenu()
-        If _isAutoSaveOn Then
+        If _showStartupPage Then
             ShowStartupDocument(Nothing, Nothing)
-        ElseIf _searchPhrase <> "" Then
-            HelpLinks.LooptoNode(_searchPhrase, TreeView1, _viewMode)
+        ElseIf _startupTopicCode <> "" Then
+            HelpLinks.LooptoNode(_startupTopicCode, TreeView1, _viewMode)
         End If
     End Sub
 #End Region
@@ -434,13 +434,13 @@ Partial Friend Class PadForm
         AddBranch("")
     End Sub
 
-    Private Function AddBranch(ByVal e As String) As Boolean
+    Private Function AddBranch(ByVal strTemplateID As String) As Boolean
         AddBranch = False
 
         SaveCurrentRtf()
 
-        Dim llngMaxNodeID As Long
-        llngMaxNodeID = HelpLinks.GetTopicLevel(TreeView1.SelectedNode) + 1
+        Dim llngNewLevel As Long
+        llngNewLevel = HelpLinks.GetTopicLevel(TreeView1.SelectedNode) + 1
         Try
             If TreeView1.SelectedNode Is Nothing Then
                 System.Windows.Forms.MessageBox.Show(LangText.GetString("Pad_MustSelectParent").Replace("[CR]", Environment.NewLine), AppCaption.GetCaption(""), MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -493,7 +493,7 @@ Partial Friend Class PadForm
             lintNewMoveBranchIncr = Base.gintMoveBranchIncr * HelpLinks.GetMaxChildren(TreeView1.SelectedNode)
             ' The node is already in the tree before the record is stored. If this call throws,
             ' only the cursor is reset, so tree and table can differ until the tree is reloaded.
-            HelpLinks.AddNewTopic(llngMaxNodeID, lstrNewTopicName, _newTopicCode, _parentTopicCode, "", 0, e, NodePath, lintNewMoveBranchIncr, "Default")
+            HelpLinks.AddNewTopic(llngNewLevel, lstrNewTopicName, _newTopicCode, _parentTopicCode, "", 0, strTemplateID, _lockingFlag, lintNewMoveBranchIncr, "Default")
             SetBusyCursor(Me, False)
             TreeView1.SelectedNode = lobjNewNode
             _viewMode = PadLayout.NotDragging

@@ -130,7 +130,7 @@ Partial Friend Class PadForm
         BugFuncs.AddDebugComment("frmPad.RichTextBox1_Leave")
         ' Skipped during a refresh so that leaving the editor does not write while a topic is
         ' being reloaded.
-        If _isRefreshing = False Then
+        If _isHidingEditor = False Then
             SaveCurrentRtf()
         End If
     End Sub
@@ -159,16 +159,16 @@ Partial Friend Class PadForm
             Exit Sub
         End If
 
-        Dim tmpS As String = ""
-        Dim strxxPadIsOpen As String = HelpLinks.CountContentLinks(NewCode)
+        Dim WarningPrefix As String = ""
+        Dim LinkCount As String = HelpLinks.CountContentLinks(NewCode)
         ' One parent means this is the only link, so the user is warned that the content goes too.
-        If CDbl(strxxPadIsOpen) = 1 Then
-            tmpS = LangText.GetString("Pad_WarnNotLinked") & System.Environment.NewLine & System.Environment.NewLine
+        If CDbl(LinkCount) = 1 Then
+            WarningPrefix = LangText.GetString("Pad_WarnNotLinked") & System.Environment.NewLine & System.Environment.NewLine
         End If
         'Reset the cursor back to default
         Cursor = Cursors.Default
         'Update using ADO
-        iDoContinue = MessageBox.Show(tmpS _
+        iDoContinue = MessageBox.Show(WarningPrefix _
             & LangText.GetString("Pad_DoDelete"), gProgName _
             , MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If iDoContinue = DialogResult.Yes Then
@@ -179,7 +179,7 @@ Partial Friend Class PadForm
             strSQL = "Delete * from Topics where TopicCode = ?;"
             ExecuteForTopicCode(dcConnX, strSQL, NewCode)
             'Also delete the related TopicDetail
-            If CDbl(strxxPadIsOpen) = 1 Then
+            If CDbl(LinkCount) = 1 Then
                 strSQL = "Delete * from TopicDetail where TopicCode = ?;"
                 ExecuteForTopicCode(dcConnX, strSQL, HelpLinks.GetLinkCode(NewCode))
             End If
@@ -228,7 +228,7 @@ Partial Friend Class PadForm
         SelectAllText(Nothing, Nothing)
     End Sub
 
-    Private Sub ClearSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuRtfDelete.Click
+    Private Sub DeleteSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuRtfDelete.Click
         If Editor.Visible = True Then
             With Editor
                 .SelectedText = ""
@@ -255,7 +255,7 @@ Partial Friend Class PadForm
         AddNewRootBranch(System.String.Empty)
     End Sub
 
-    Private Function AddNewRootBranch(ByVal initialcontent As String) As Boolean
+    Private Function AddNewRootBranch(ByVal strTemplateID As String) As Boolean
         Dim dcConnX As New ADODB.ConnectionClass
         Dim dcHead As New ADODB.RecordsetClass
         Dim NewCode As String, NewCodeL As String, SQLstmt As String
@@ -265,7 +265,7 @@ Partial Friend Class PadForm
         Try
             ' Inside Try so that a Nothing argument does not stop the method at this point. The
             ' content is compared upper-cased from here on.
-            initialcontent = initialcontent.ToUpper
+            strTemplateID = strTemplateID.ToUpper
         Catch
         End Try
 
@@ -313,41 +313,41 @@ Partial Friend Class PadForm
                 dcConnX = New ADODB.ConnectionClass
                 dcConnX.Open(gstrConnectionString, "", "", ADODB.ConnectOptionEnum.adConnectUnspecified)
 
-                Dim currentCount As Integer
+                Dim newSeqNum As Integer
                 Try
                     ' GetNodeCount(False) counts root nodes only, so the new root sorts after
                     ' them. Example: increment 10 and 3 roots give SeqNum 40. If the multiply
                     ' overflows, the value stays 0. If the add overflows, it stays at the product.
-                    currentCount = gintMoveBranchIncr * TreeView1.GetNodeCount(False)
-                    currentCount += gintMoveBranchIncr
+                    newSeqNum = gintMoveBranchIncr * TreeView1.GetNodeCount(False)
+                    newSeqNum += gintMoveBranchIncr
                 Catch
                 End Try
 
                 ' Level 1 with an empty ParentTopicCode makes this a root row. Only SeqNum is
                 ' concatenated into the SQL. Title and code are bound as parameters.
                 SQLstmt = "INSERT INTO Topics ( [Level], Title, TopicCode, ParentTopicCode, SeqNum, InUse, ImgIdx ) Values(1, ?, ?, '', " _
-                & currentCount & ", True,0);"
+                & newSeqNum & ", True,0);"
                 ' Add the next entry in the root
                 ExecuteWithTextParameters(dcConnX, SQLstmt, strNewTitle, NewCode)
 
-                If initialcontent.Trim = "" Then
-                    initialcontent = AppShutdown.GetDefaultContent()
+                If strTemplateID.Trim = "" Then
+                    strTemplateID = AppShutdown.GetDefaultContent()
                 End If
                 NewCodeL = HelpLinks.GetLinkCode(NewCode)
-                NodePath = HelpLinks.GetLockingText(NewCodeL)
+                _lockingFlag = HelpLinks.GetLockingText(NewCodeL)
 
                 Try
                     ' The detail text is set only when content is non-blank. Otherwise it stays
                     ' Nothing and is bound as an empty string.
-                    If initialcontent.Trim <> "" Then objNewDetailContent = "<emaNtcatnoC></emaNtcatnoC>"
+                    If strTemplateID.Trim <> "" Then objNewDetailContent = "<emaNtcatnoC></emaNtcatnoC>"
                 Catch
                 End Try
 
                 SQLstmt = "INSERT INTO TopicDetail ( TopicCode, Detail, TemplateID, LockingFlag, ByteLen, Options ) " &
             "Values(?, ?, ?, ?, -1, 'Default');"
-                ' Values bind in marker order: link code, detail text, initialcontent, then
-                ' NodePath.
-                ExecuteWithTextParameters(dcConnX, SQLstmt, NewCodeL, objNewDetailContent, initialcontent, NodePath)
+                ' Values bind in marker order: link code, detail text, strTemplateID, then
+                ' _lockingFlag.
+                ExecuteWithTextParameters(dcConnX, SQLstmt, NewCodeL, objNewDetailContent, strTemplateID, _lockingFlag)
 
                 dcConnX.Close()
                 'Add to Treeview
@@ -359,7 +359,7 @@ Partial Friend Class PadForm
 
                 ' Blank only when the default content is also blank. In that case the first root
                 ' is shown before moving to the new node.
-                If initialcontent = "" Then
+                If strTemplateID = "" Then
                     If Not (_topicRecords(0).Value = "") Then
                         TreeView1.SelectedNode = TreeView1.Nodes.Item(0)
                         _viewMode = PadLayout.PAD
@@ -412,13 +412,13 @@ Partial Friend Class PadForm
         ' Clearing these makes later saves skip, because the startup view is not a topic.
         TreeView1.SelectedNode = Nothing
         _selectedTopicCode = ""
-        NodePath = ""
+        _lockingFlag = ""
 
         'Copy under the startup folder.
         'However first we need to call again into our template resource DLL
         Dim templateasm As System.Reflection.Assembly
         Dim i As Integer
-        Dim resumptionPoint As String
+        Dim targetPath As String
         Dim templatefilelist() As String
         Dim sr As StreamReader
         Dim s As Stream
@@ -434,20 +434,20 @@ Partial Friend Class PadForm
             If File.Exists(Application.StartupPath & "\" & templatefilelist(i)) = False Then
                 If templatefilelist(i) <> "" Then
                     s = templateasm.GetManifestResourceStream("IPTemplates." & templatefilelist(i))
-                    resumptionPoint = Application.StartupPath & "\" & templatefilelist(i)
+                    targetPath = Application.StartupPath & "\" & templatefilelist(i)
                     ' The type is chosen by the last four characters, case-insensitive. Bitmaps
                     ' are decoded and saved again as BMP.
                     Select Case RightGet(templatefilelist(i), 4).ToUpper
                         Case ".BMP"
                             Dim bm As Bitmap = New Bitmap(s)
-                            bm.Save(resumptionPoint, System.Drawing.Imaging.ImageFormat.Bmp)
+                            bm.Save(targetPath, System.Drawing.Imaging.ImageFormat.Bmp)
                             bm.Dispose()
                             s.Close()
                         Case Else
                             ' Read as Latin-1 and written through StreamWriter's default UTF-8.
                             ' WriteLine adds a trailing newline.
                             Dim fs1a As StreamReader = New StreamReader(s, System.Text.Encoding.GetEncoding("ISO-8859-1"))
-                            Dim fs2a As StreamWriter = New StreamWriter(resumptionPoint)
+                            Dim fs2a As StreamWriter = New StreamWriter(targetPath)
                             Dim s1 As String = fs1a.ReadToEnd
                             fs2a.WriteLine(s1)
                             fs1a.Close()
@@ -458,23 +458,23 @@ Partial Friend Class PadForm
         Next
 
         'now for the main doc
-        Dim gstrStartupHTMLFile As String
-        gstrStartupHTMLFile = IPTemp.GetStartupHTMLName()
-        s = templateasm.GetManifestResourceStream("IPTemplates." & gstrStartupHTMLFile)
+        Dim strStartupHTMLFile As String
+        strStartupHTMLFile = IPTemp.GetStartupHTMLName()
+        s = templateasm.GetManifestResourceStream("IPTemplates." & strStartupHTMLFile)
         sr = New StreamReader(s, System.Text.Encoding.GetEncoding("ISO-8859-1"))
         ' The main page is rewritten only when IsFileOutOfDate reports a difference from the
         ' resource length.
-        If IsFileOutOfDate(Application.StartupPath & "\" & gstrStartupHTMLFile, sr.BaseStream.Length) = True Then
+        If IsFileOutOfDate(Application.StartupPath & "\" & strStartupHTMLFile, sr.BaseStream.Length) = True Then
             'if the file is different in some way to the internal, write if the user authorized. 
-            resumptionPoint = Application.StartupPath & "\" & gstrStartupHTMLFile
+            targetPath = Application.StartupPath & "\" & strStartupHTMLFile
             Dim fs15 As StreamWriter
-            fs15 = New StreamWriter(resumptionPoint)
+            fs15 = New StreamWriter(targetPath)
             Dim s15 As String = sr.ReadToEnd
             fs15.WriteLine(s15)
             fs15.Close()
         End If
         sr.Close()
-        BrowserHost.Navigate(Application.StartupPath & "\" & gstrStartupHTMLFile)
+        BrowserHost.Navigate(Application.StartupPath & "\" & strStartupHTMLFile)
 
         ShowBrowser()
         ' Spelling has no meaning on the startup page, so its button is turned off.
@@ -509,7 +509,7 @@ Partial Friend Class PadForm
         End With
     End Sub
 
-    Private Sub ShowHelpFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHelpSupport.Click
+    Private Sub ShowSupportHelp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menuHelpSupport.Click
         System.Windows.Forms.Help.ShowHelp(Me, HelpLinks.HelpFileName(), HelpLinks.GetHelpIndex(HelpLinks.HelpTopic.FindNodes))
     End Sub
 
@@ -545,7 +545,7 @@ Partial Friend Class PadForm
 
     ''' <summary>
     ''' Saves only in pad view with a topic code set. When the editor is visible and unchanged,
-    ''' nothing is written. Browser-shown content is always written back. With no code, NodePath is
+    ''' nothing is written. Browser-shown content is always written back. With no code, _lockingFlag is
     ''' cleared.
     ''' </summary>
     Private Sub SaveCurrentRtf()
@@ -561,12 +561,12 @@ Partial Friend Class PadForm
                 If Editor.Visible = True And _isDirty = False Then
                     'Do nothing
                 Else
-                    HelpLinks.UpdateRTFToDB(HelpLinks.GetLinkCode(_selectedTopicCode), Editor, BrowserHost, NodePath, _bookmarkName)
+                    HelpLinks.UpdateRTFToDB(HelpLinks.GetLinkCode(_selectedTopicCode), Editor, BrowserHost, _lockingFlag, _lastFieldData)
                 End If
                 Cursor = Cursors.Default
             Else
                 _selectedTopicCode = ""
-                NodePath = ""
+                _lockingFlag = ""
             End If
         End If
     End Sub
@@ -616,18 +616,18 @@ Partial Friend Class PadForm
             Case PadLayout.PAD
                 HelpLinks.LooptoNode(_selectedTopicCode, Me.TreeView1, _viewMode)
 
-                Dim lstrTitle As String = ""
-                Dim lstrContentForPrint As String = ""
+                Dim lstrFieldData As String = ""
+                Dim lstrTemplateFile As String = ""
                 Dim llngNodeLevel As Integer = -1
-                Dim lbooFullScreenNow As Boolean
-                NodePath = HelpLinks.UpdateDBToRTFB(HelpLinks.GetLinkCode(_selectedTopicCode), Editor, BrowserHost, Me, lstrContentForPrint, lbooFullScreenNow, lstrTitle, llngNodeLevel)
+                Dim lbooProgramTemplate As Boolean
+                _lockingFlag = HelpLinks.UpdateDBToRTFB(HelpLinks.GetLinkCode(_selectedTopicCode), Editor, BrowserHost, Me, lstrTemplateFile, lbooProgramTemplate, lstrFieldData, llngNodeLevel)
                 ' The content was just loaded from the database, so there is nothing to save yet.
                 _isDirty = False
                 ' Non-empty print content means the topic is shown in the browser instead of the
                 ' editor.
-                If lstrContentForPrint <> "" Then
-                    If lstrTitle <> "" Then _currentFilePath = lstrTitle
-                    AppShutdown.ShowInBrowserWindow(lstrContentForPrint, BrowserHost, lbooFullScreenNow)
+                If lstrTemplateFile <> "" Then
+                    If lstrFieldData <> "" Then _pendingFieldData = lstrFieldData
+                    AppShutdown.ShowInBrowserWindow(lstrTemplateFile, BrowserHost, lbooProgramTemplate)
                     _viewMode = PadLayout.PAD
                 End If
             Case PadLayout.HELP

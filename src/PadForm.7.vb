@@ -4,11 +4,11 @@ Partial Friend Class PadForm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Reads the document and tree font settings from the settings object passed in as e, applies
+    ''' Reads the document and tree font settings from the settings object passed in as objSettings, applies
     ''' them to Editor and TreeView1, then fills the size and family combo boxes. Each GetValue call
     ''' is given the value to use when nothing is stored.
     ''' </summary>
-    Private Sub ApplyFonts(ByVal e As Object)
+    Private Sub ApplyFonts(ByVal objSettings As Object)
 
         Dim strDefaultFontName As String
         Dim strDefaultFontSize As String
@@ -16,17 +16,15 @@ Partial Friend Class PadForm
         Dim strTreeFontName As String
         Dim strTreeFontSize As String
         Dim strTreeFontColour As String
-        Dim objSettings As Object
-        Dim maxFontList As Integer
+        Dim intFontSize As Integer
         Dim selFontListIdx As Integer
         Dim aFontFamily As FontFamily
-        Dim maxFontFamilies As Integer
+        Dim intFamilyIndex As Integer
         Dim selFontFamilyIdx As Integer
         Dim objFontFamilies() As FontFamily
 
         ProbHand.BugFuncs.AddDebugComment("frmPad.SetFonts")
 
-        objSettings = e
         strDefaultFontName = objSettings.GetValue("Document Font Name", "Microsoft Sans Serif")
         strDefaultFontSize = objSettings.GetValue("Document Font Size", "8")
         strDefaultFontColour = objSettings.GetValue("Document Font Colour", "Black")
@@ -91,9 +89,9 @@ Partial Friend Class PadForm
         ' size is not one of them, such as 9, the first entry (8) is selected.
         selFontListIdx = -2
         With Me.FontSizeComboBox
-            For maxFontList = 8 To 29 Step 2
-                .Items.Add(maxFontList)
-                If CInt(strDefaultFontSize) = maxFontList Then
+            For intFontSize = 8 To 29 Step 2
+                .Items.Add(intFontSize)
+                If CInt(strDefaultFontSize) = intFontSize Then
                     selFontListIdx = .Items.Count - 1
                 End If
             Next
@@ -109,8 +107,8 @@ Partial Friend Class PadForm
         selFontFamilyIdx = -2
         With Me.FontFamilyComboBox
             objFontFamilies = FontFamily.Families
-            For maxFontFamilies = 0 To objFontFamilies.Length - 1
-                aFontFamily = objFontFamilies(maxFontFamilies)
+            For intFamilyIndex = 0 To objFontFamilies.Length - 1
+                aFontFamily = objFontFamilies(intFamilyIndex)
                 .Items.Add(aFontFamily.Name)
                 If strDefaultFontName = aFontFamily.Name Then
                     selFontFamilyIdx = .Items.Count - 1
@@ -256,15 +254,15 @@ Partial Friend Class PadForm
     Private Sub OnTreeDragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeView1.DragDrop
 
         Dim ptTargetNode As Point
-        Dim intInitialClickX As Integer
-        Dim intInitialClickY As Integer
+        Dim intPointerX As Integer
+        Dim intPointerY As Integer
 
         ProbHand.BugFuncs.AddDebugComment("frmPad.TreeView1_DragDrop")
 
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", True) Then
-            intInitialClickX = e.X - (Me.Location.X + 6)
-            intInitialClickY = ptTargetNode.Y - TreeView1.Location.Y
-            ptTargetNode = TreeView1.PointToClient(New Point(intInitialClickX, intInitialClickY))
+            intPointerX = e.X - (Me.Location.X + 6)
+            intPointerY = ptTargetNode.Y - TreeView1.Location.Y
+            ptTargetNode = TreeView1.PointToClient(New Point(intPointerX, intPointerY))
             Me.DropTargetNode = TreeView1.GetNodeAt(ptTargetNode)
             If DropTargetNode Is Nothing Then
                 DropTargetNode = TreeView1.SelectedNode
@@ -284,8 +282,8 @@ Partial Friend Class PadForm
     ''' </summary>
     Private Sub OnTreeDragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeView1.DragOver
 
-        Dim intInitialClickX As Integer
-        Dim intInitialClickY As Integer
+        Dim intPointerX As Integer
+        Dim intPointerY As Integer
         Dim ptTargetNode As Point
         Dim destinationNode As System.Windows.Forms.TreeNode
 
@@ -293,11 +291,11 @@ Partial Friend Class PadForm
             ProbHand.BugFuncs.AddDebugComment("frmPad.TreeView1_DragOver")
             Me._suppressRefresh = True
 
-            intInitialClickX = e.X - (Me.Location.X + 6)
+            intPointerX = e.X - (Me.Location.X + 6)
             ptTargetNode = PointToClient(New Point(e.X, e.Y))
-            intInitialClickY = ptTargetNode.Y - TreeView1.Location.Y
+            intPointerY = ptTargetNode.Y - TreeView1.Location.Y
 
-            If intInitialClickY <= 5 Then
+            If intPointerY <= 5 Then
                 ' With no node above the selection (or none selected) the selection stays.
                 destinationNode = If(TreeView1.SelectedNode Is Nothing, Nothing, TreeView1.SelectedNode.PrevVisibleNode)
             Else
@@ -423,7 +421,7 @@ Partial Friend Class PadForm
     Private Sub OnCopyHereClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuNodeCopyHere.Click
 
         Dim lngNewIndentLevel As Long
-        Dim blnDuplicateNode As Boolean
+        Dim blnFirstSeen As Boolean
         Dim iInnerCounter As Integer
         Dim lngNewTopic As Long
         Dim astrNodeTags() As String
@@ -459,15 +457,15 @@ Partial Friend Class PadForm
             ReDim astrNodeTags(0)
 
             For Each t2 As TreeNode In cNodes
-                ' blnDuplicateNode stays True only when the tag has not been seen yet. A code that
+                ' blnFirstSeen stays True only when the tag has not been seen yet. A code that
                 ' appears twice in the subtree is therefore copied once.
-                blnDuplicateNode = True
+                blnFirstSeen = True
                 For iInnerCounter = 0 To astrNodeTags.GetUpperBound(0)
                     If astrNodeTags(iInnerCounter) = t2.Tag Then
-                        blnDuplicateNode = False
+                        blnFirstSeen = False
                     End If
                 Next
-                If blnDuplicateNode = True Then
+                If blnFirstSeen = True Then
                     ReDim Preserve astrNodeTags(astrNodeTags.GetUpperBound(0) + 1)
                     astrNodeTags(astrNodeTags.GetUpperBound(0)) = t2.Tag
 
@@ -492,7 +490,7 @@ Partial Friend Class PadForm
                     _parentTopicCode = t2.Parent.Tag
                     lngNewIndentLevel = HelpLinks.GetTopicLevel(t2.Parent) + 1
                     ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDCopyHere_Click - " & lngNewIndentLevel & " " & _newTopicCode & " " & _parentTopicCode & " " & t2.Tag & " " & t2.ImageIndex)
-                    HelpLinks.AddNewTopic(lngNewIndentLevel, t2.Text, _newTopicCode, _parentTopicCode, CStr(t2.Tag), t2.ImageIndex, "", NodePath, 0, "Default")
+                    HelpLinks.AddNewTopic(lngNewIndentLevel, t2.Text, _newTopicCode, _parentTopicCode, CStr(t2.Tag), t2.ImageIndex, "", _lockingFlag, 0, "Default")
 
                     'Pointer is now against the new topic
                     t2.Tag = _newTopicCode

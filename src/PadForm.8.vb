@@ -79,7 +79,7 @@ Partial Friend Class PadForm
         Else
             'there is an empty tree
             _selectedTopicCode = ""
-            NodePath = ""
+            _lockingFlag = ""
         End If
         SetBusyCursor(Me, False)
     End Sub
@@ -111,7 +111,7 @@ Partial Friend Class PadForm
                 y = HelpLinks.GetTopicLevel(DropTargetNode) + 1
                 ' Writes the database row after the tree node is added. The new node carries the
                 ' new code, not the dragged node's tag.
-                HelpLinks.AddNewTopic(y, DraggedNode.Text, _newTopicCode, _parentTopicCode, DraggedNode.Tag, DraggedNode.ImageIndex, "", NodePath, 0, "Default")
+                HelpLinks.AddNewTopic(y, DraggedNode.Text, _newTopicCode, _parentTopicCode, DraggedNode.Tag, DraggedNode.ImageIndex, "", _lockingFlag, 0, "Default")
                 SetBusyCursor(Me, False)
             End If
         End If
@@ -295,7 +295,6 @@ Partial Friend Class PadForm
     Private Sub UpdateBranchMenuEnabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddGroupContextMenu.Popup
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuMainEditTabCall")
         RefreshItemTemplateMenu()
-        Dim bolmnuEditTabItemDis As Boolean = True
         Dim intCtr As Integer
         Dim x As MenuItem
         Dim hasChildBranches As Boolean = False
@@ -314,12 +313,12 @@ Partial Friend Class PadForm
             For intCtr = 0 To Me.AddGroupContextMenu.MenuItems.Count - 1
                 x = Me.AddGroupContextMenu.MenuItems.Item(intCtr)
 
-                ' bolmnuEditTabItemDis is always True, so these tests read "has children". With
-                ' children, item 11 is disabled and 37 enabled. Without children, the reverse.
+                ' With children, Delete is disabled and Delete Branches enabled. Without children,
+                ' the reverse.
                 ' Every other item is enabled. Items are matched by caption text.
-                If x.Text = _menuItemDelete.Text And hasChildBranches = bolmnuEditTabItemDis Then
+                If x.Text = _menuItemDelete.Text And hasChildBranches Then
                     x.Enabled = False
-                ElseIf x.Text = _menuItemDeleteBranches.Text And hasChildBranches = bolmnuEditTabItemDis Then
+                ElseIf x.Text = _menuItemDeleteBranches.Text And hasChildBranches Then
                     x.Enabled = True
                 ElseIf x.Text = _menuItemDelete.Text And hasChildBranches = False Then
                     x.Enabled = True
@@ -333,7 +332,6 @@ Partial Friend Class PadForm
         End If
     End Sub
     Private Sub UpdateDragMenuState(ByVal sender As Object, ByVal e As System.EventArgs) Handles _contextMenuNodeDrag.Popup
-        Dim bolNDoptionDis As Boolean = True
         ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNodeDrag_Popup")
         'based on the child nodes one is allowed to copy only
 
@@ -345,10 +343,10 @@ Partial Friend Class PadForm
 
             If DropTargetNode IsNot Nothing Then
                 ' Item 31 is turned off when either test below returns True for the drop target.
-                If HelpLinks.IsDescendantOfTopic(DropTargetNode, TreeView1.SelectedNode.Tag) = bolNDoptionDis Then
+                If HelpLinks.IsDescendantOfTopic(DropTargetNode, TreeView1.SelectedNode.Tag) Then
                     'if the target is a child of the select node
                     _menuNodeMoveHere.Enabled = False
-                ElseIf HelpLinks.IsDescendantOfTopic(DropTargetNode, DraggedNode.Tag) = bolNDoptionDis Then
+                ElseIf HelpLinks.IsDescendantOfTopic(DropTargetNode, DraggedNode.Tag) Then
                     _menuNodeMoveHere.Enabled = False
                 End If
             End If
@@ -488,7 +486,7 @@ Partial Friend Class PadForm
             TreeView1.SelectedNode = e.Node
         End If
     End Sub
-    Private Sub SelectFallbackNodeOnDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterCollapse
+    Private Sub SelectFallbackNodeOnCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterCollapse
         'If the selected node is null, update the selected
         If TreeView1.SelectedNode Is Nothing Then
             TreeView1.SelectedNode = e.Node
@@ -513,7 +511,6 @@ Partial Friend Class PadForm
         ProbHand.BugFuncs.AddDebugComment("frmPad.RefreshBookMarksMenu")
         Dim o As New InitalXMLConfig(InitalXMLConfig.XmlConfigType.LocalUserGroup, lstrDBID, "")
         Dim x As Boolean = False
-        Dim y As Boolean = True
         Dim z As Integer
         Dim i As Integer
         Dim tmpMenuItems() As MenuItem
@@ -568,7 +565,7 @@ Partial Friend Class PadForm
             Next
             ' x turns True only when at least one bookmark was found. Without it, tmpMenuItems
             ' would still be Nothing here.
-            If x = y Then
+            If x Then
                 Me._menuBookmarks.MenuItems.AddRange(tmpMenuItems)
             End If
         End With

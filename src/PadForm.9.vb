@@ -14,8 +14,8 @@ Partial Friend Class PadForm
     ''' <param name="sNewFontTypeface">The new font typeface</param>
     ''' <param name="fNewFontTypeface">The new font size as a float</param>
     ''' <remarks></remarks>
-    Public Sub ApplyFontStyle(ByVal FontStyle As FontStyle, Optional ByVal sNewFontTypeface As String = Nothing, Optional ByVal fNewFontTypeface As Single = 0)
-        _isDragging = True
+    Public Sub ApplyFontStyle(ByVal FontStyle As FontStyle, Optional ByVal sNewFontTypeface As String = Nothing, Optional ByVal fNewFontSize As Single = 0)
+        _isApplyingFontStyle = True
         Dim P As Integer
         Dim N As Integer
 
@@ -61,7 +61,7 @@ Partial Friend Class PadForm
 
         ' The size check comes after the typeface check, so when both are given only the size
         ' changes. With neither given, iType stays 0 and only the style is toggled.
-        If fNewFontTypeface > 0 Then
+        If fNewFontSize > 0 Then
             iType = 2
         End If
         ' A typeface or size change keeps each character's own style, so the style passed along
@@ -75,8 +75,8 @@ Partial Friend Class PadForm
         ProgressIndicator.Maximum = N
         ProgressIndicator.Minimum = 0
         ProgressIndicator.Value = 0
-        Dim RTFStart As Integer = Editor.SelectionLength  'stores next value of selection length to reset after operations 
-        Dim RTFEnd As Integer = Editor.SelectionStart  'stores next value of selection start to reset after operations
+        Dim iOldSelLength As Integer = Editor.SelectionLength  'stores next value of selection length to reset after operations 
+        Dim iOldSelStart As Integer = Editor.SelectionStart  'stores next value of selection start to reset after operations
         Dim bFontFamilyFailed As Boolean = False
         ' No text is selected, only a caret. The font is set on Editor itself, so it applies to
         ' what is typed next.
@@ -97,7 +97,7 @@ Partial Friend Class PadForm
                     End With
                 Case 2 'The size has changed
                     With Editor.SelectionFont
-                        NewFont = New Font(.FontFamily.Name, fNewFontTypeface, .Style)
+                        NewFont = New Font(.FontFamily.Name, fNewFontSize, .Style)
                     End With
             End Select
             Dim cS As FontStyle = NewFont.Style
@@ -153,7 +153,7 @@ Partial Friend Class PadForm
                         End With
                     Case 2 'The size has changed
                         With _secondaryEditor.SelectionFont
-                            NewFont = New Font(.FontFamily.Name, fNewFontTypeface, .Style)
+                            NewFont = New Font(.FontFamily.Name, fNewFontSize, .Style)
                         End With
                 End Select
                 Dim cS As FontStyle = NewFont.Style
@@ -194,15 +194,15 @@ Partial Friend Class PadForm
             Next
             _secondaryEditor.Select(0, GetTextLen(_secondaryEditor))
             Editor.SelectedRtf = _secondaryEditor.SelectedRtf
-            ' RTFEnd holds the old start and RTFStart the old length, so this puts the original
+            ' iOldSelStart holds the old start and iOldSelLength the old length, so this puts the original
             ' selection back after the write-back.
-            SelectRange(Editor, RTFEnd, RTFStart)
+            SelectRange(Editor, iOldSelStart, iOldSelLength)
         End If
         Editor.Focus()
         ' Clears the scratch copy so the styled text is not kept between calls.
         _secondaryEditor.Rtf = ""
         ProgressIndicator.Value = 0
-        _isDragging = False
+        _isApplyingFontStyle = False
         UpdateFormattingButtons(False, bFontFamilyFailed)
 
     End Sub
@@ -359,7 +359,7 @@ Partial Friend Class PadForm
         ApplyTemplate(_clickedMenuItem.Text, "", "", False)
     End Sub
 
-    Public Sub ApplyTemplate(ByVal sRapid As String, Optional ByVal sTemplateID As String = "", Optional ByVal sTitle As String = "", Optional ByVal bForceAllSelected As Boolean = False)
+    Public Sub ApplyTemplate(ByVal sTemplateName As String, Optional ByVal sTemplateID As String = "", Optional ByVal sTemplateFile As String = "", Optional ByVal bProgramTemplate As Boolean = False)
         Dim ret As DialogResult = New DialogResult
         Dim TO_Dialog As New RTFStand.TemplateOption
         Dim bTopicSaved As Boolean
@@ -375,22 +375,22 @@ Partial Friend Class PadForm
 
         'Makes sure a template ID is given, if one wasn't passed in
         If sTemplateID = "" Then
-            GetSelectedTemplate(sRapid, sTemplateID, sTitle, bForceAllSelected)
+            GetSelectedTemplate(sTemplateName, sTemplateID, sTemplateFile, bProgramTemplate)
         End If
 
-        Dim IsOKTorRTF As Boolean = True
+        Dim bShowTemplate As Boolean = True
 
-        ' _currentFilePath holds HTML text that LoadPendingHtml writes into the next page that
+        ' _pendingFieldData holds HTML text that LoadPendingHtml writes into the next page that
         ' finishes loading. It is emptied here so text left from an earlier call cannot be written
         ' into this template's page.
-        _currentFilePath = ""
+        _pendingFieldData = ""
 
         AddDebugComment("frmPad.ProcessTemplateSelection" & TO_Dialog.Choice)
         Select Case TO_Dialog.Choice
             Case "ROOT"
-                If Not AddNewRootBranch(sTemplateID) Then IsOKTorRTF = False
+                If Not AddNewRootBranch(sTemplateID) Then bShowTemplate = False
             Case "SUB"
-                If Not AddBranch(sTemplateID) Then IsOKTorRTF = False
+                If Not AddBranch(sTemplateID) Then bShowTemplate = False
             Case "OVERWRITE", "MERGE"
                 If _selectedTopicCode <> "" Then
                     Dim conn As New ADODB.ConnectionClass
@@ -404,36 +404,36 @@ Partial Friend Class PadForm
                         ' them. Overwrite does not save and replaces Detail with fixed starting
                         ' content.
                         SaveCurrentRtf()
-                        NodePath = HelpLinks.GetLockingText(HelpLinks.GetTopicCodeText(_selectedTopicCode))
+                        _lockingFlag = HelpLinks.GetLockingText(HelpLinks.GetTopicCodeText(_selectedTopicCode))
                         ExecuteParameterized(conn, "Update TopicDetail set TemplateID=?, LockingFlag=?, ByteLen = -1, Options = 'Default' where TopicCode = ?;", _
-                                             sTemplateID, NodePath, HelpLinks.GetTopicCodeText(_selectedTopicCode))
+                                             sTemplateID, _lockingFlag, HelpLinks.GetTopicCodeText(_selectedTopicCode))
                         conn.Close()
                         ' ReadTemplateDetail runs after the connection is closed and can set
-                        ' _currentFilePath. That value is written into the page when the browser
+                        ' _pendingFieldData. That value is written into the page when the browser
                         ' finishes loading.
-                        NodePath = HelpLinks.ReadTemplateDetail(HelpLinks.GetTopicCodeText(_selectedTopicCode), Editor, BrowserHost, Me, sTitle, bTopicSaved, _currentFilePath, -1)
+                        _lockingFlag = HelpLinks.ReadTemplateDetail(HelpLinks.GetTopicCodeText(_selectedTopicCode), Editor, BrowserHost, Me, sTemplateFile, bTopicSaved, _pendingFieldData, -1)
                         _isDirty = False
                     Else
-                        NodePath = HelpLinks.GetLockingText(HelpLinks.GetTopicCodeText(_selectedTopicCode))
+                        _lockingFlag = HelpLinks.GetLockingText(HelpLinks.GetTopicCodeText(_selectedTopicCode))
                         ExecuteParameterized(conn, "Update TopicDetail set TemplateID=?, Detail = '<emaNtcatnoC></emaNtcatnoC>', LockingFlag =?, ByteLen = -1, Options = 'Default' where TopicCode = ?;", _
-                                             sTemplateID, NodePath, HelpLinks.GetTopicCodeText(_selectedTopicCode))
+                                             sTemplateID, _lockingFlag, HelpLinks.GetTopicCodeText(_selectedTopicCode))
                         conn.Close()
                     End If
                 Else
                     'no topic is selected
-                    IsOKTorRTF = False
+                    bShowTemplate = False
                 End If
             Case "RAPID"
                 DoRapidEntry(sTemplateID)
-                IsOKTorRTF = False
+                bShowTemplate = False
             Case Else
-                IsOKTorRTF = False
+                bShowTemplate = False
         End Select
         ' Only ROOT, SUB, OVERWRITE and MERGE that succeed switch to the browser. RAPID, a
         ' cancelled choice, or no selected topic leave the current view as it is.
-        If IsOKTorRTF = True Then
+        If bShowTemplate = True Then
             ShowBrowser()
-            AppShutdown.ShowHTMLinBrowser(sTitle, BrowserHost, bForceAllSelected)
+            AppShutdown.ShowHTMLinBrowser(sTemplateFile, BrowserHost, bProgramTemplate)
             _viewMode = PadLayout.Normal
         End If
     End Sub
@@ -514,11 +514,11 @@ Partial Friend Class PadForm
     ''' <remarks></remarks>
     Private Sub LoadPendingHtml(ByVal sender As Object, ByVal e As Object) Handles BrowserHost.DocumentComplete
         ' The pending text is used once; it is emptied after use so later page loads, such as
-        ' refreshes, do not apply it again. _bookmarkName keeps a copy.
-        If _currentFilePath <> "" Then
-            HelpLinks.ReplaceHTML(_currentFilePath, BrowserHost)
-            _bookmarkName = _currentFilePath
-            _currentFilePath = ""  'Safe to set this to nothing as it performs a control
+        ' refreshes, do not apply it again. _lastFieldData keeps a copy.
+        If _pendingFieldData <> "" Then
+            HelpLinks.ReplaceHTML(_pendingFieldData, BrowserHost)
+            _lastFieldData = _pendingFieldData
+            _pendingFieldData = ""  'Safe to set this to nothing as it performs a control
         End If
     End Sub
 
@@ -537,10 +537,10 @@ Partial Friend Class PadForm
         conn.Open(Base.gstrConnectionString, "", "", -1)
 
         ' A node must be selected in the tree; the topic code comes from its Tag.
-        NodePath = HelpLinks.GetLockingText(HelpLinks.GetTopicCodeText(CStr(TreeView1.SelectedNode.Tag)))
+        _lockingFlag = HelpLinks.GetLockingText(HelpLinks.GetTopicCodeText(CStr(TreeView1.SelectedNode.Tag)))
 
         ExecuteParameterized(conn, "Update TopicDetail set TemplateID=' ', Detail = ' ', LockingFlag=?, ByteLen = -1, Options='Default' where TopicCode = ?;", _
-                             NodePath, HelpLinks.GetTopicCodeText(CStr(TreeView1.SelectedNode.Tag)))
+                             _lockingFlag, HelpLinks.GetTopicCodeText(CStr(TreeView1.SelectedNode.Tag)))
         conn.Close()
 
         Editor.Rtf = ""
@@ -550,7 +550,7 @@ Partial Friend Class PadForm
 
 #Region " Shows/Hides the script browser and rtf box "
 
-    Private Sub UpdateMenuEnabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuTemplates.Popup
+    Private Sub UpdateTemplatesMenuEnabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuTemplates.Popup
         If Editor.Visible = True Then
             _menuTemplateToRtf.Enabled = False
             TemplateViewSource.Enabled = False
@@ -575,9 +575,9 @@ Partial Friend Class PadForm
         ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Spelling", FontToolbarButton.Standard)).Enabled = True
         SetToolbarEnabled(False)
         ' The flag is raised only while the editor's visibility changes.
-        _isRefreshing = True
+        _isHidingEditor = True
         Editor.Visible = False
-        _isRefreshing = False
+        _isHidingEditor = False
         BrowserHost.BringToFront()
         BrowserHost.Visible = True
         BrowserHost.Location = BrowserHost.Location
@@ -592,9 +592,9 @@ Partial Friend Class PadForm
         ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Spelling", FontToolbarButton.Standard)).Enabled = True
         SetToolbarEnabled(True)
         ' The flag is raised only while the browser's visibility changes.
-        _isBold = True
+        _isHidingBrowser = True
         BrowserHost.Visible = False
-        _isBold = False
+        _isHidingBrowser = False
         Editor.BringToFront()
         Editor.Visible = True
         StatusBarControl.SendToBack()

@@ -34,8 +34,8 @@ Partial Friend Class PadForm
     ''' </summary>
     Private DraggedNode As System.Windows.Forms.TreeNode
     Private DropTargetNode As System.Windows.Forms.TreeNode
-    Private _searchPhrase As String
-    Private _bookmarkName As String
+    Private _startupTopicCode As String
+    Private _lastFieldData As String
     Private _lastBookmarkItem As System.Windows.Forms.MenuItem
     Private _clickedMenuItem As System.Windows.Forms.MenuItem
     Private _activeTopic As String
@@ -46,7 +46,7 @@ Partial Friend Class PadForm
     Private _highlightColor As System.Drawing.Color
     Private _baseHost As String
     Private _alwaysOnTop As Boolean
-    Private _isLoaded2 As Boolean
+    Private _isLoadHandled As Boolean
     ''' <summary>
     ''' These start at 0, which is also a valid selection start at the beginning of the text, so a
     ''' zero does not by itself mean nothing was saved.
@@ -60,8 +60,8 @@ Partial Friend Class PadForm
     Private _dragSourceStart As Integer
     Private _dragSourceLength As Integer
     Private _dragStartPosition As Integer
-    Private _clockPanel As System.Windows.Forms.StatusBarPanel
-    Private _isHighlighted As Boolean
+    Private _clickedStatusPanel As System.Windows.Forms.StatusBarPanel
+    Private _panelClickHandled As Boolean
     Private _searchBox As AppBasic.SearchWithHistory
 
 #End Region
