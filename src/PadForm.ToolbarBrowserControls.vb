@@ -1,0 +1,80 @@
+Option Strict Off
+Option Explicit On
+Partial Friend Class PadForm
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    Friend WithEvents _menuBookmarksRemove As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuBookmarksSeparator As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileImportRtf As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileSeparatorThree As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemAddBookmark As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemSeparatorThree As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuRtfImportRtf As System.Windows.Forms.MenuItem
+    Friend WithEvents StatusBarControl As AppBasic.ProgressStatusBar
+    Friend WithEvents ProgressIndicator As AppBasic.ProgressPanel
+    Friend WithEvents _systemStatusPanel As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents _rightMostStatusPanel As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents _toolBarNewBranch As System.Windows.Forms.ToolBarButton
+    Friend WithEvents _toolBarRedo As System.Windows.Forms.ToolBarButton
+    Friend WithEvents _menuEditFindTopic As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuToolsSpelling As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuToolsSeparatorTwo As System.Windows.Forms.MenuItem
+    Friend WithEvents BrowserHost As WinOnly.WebOCHostCtrl
+    Friend WithEvents _menuTemplates As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplatesSelect As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplatesSeparator As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplateToRtf As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuEditFindTemplateTopic As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileImport As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileExport As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileImportWizard As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileExportTempData As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileExportWizard As System.Windows.Forms.MenuItem
+    Friend WithEvents _contextMenuHtml As System.Windows.Forms.ContextMenu
+    Friend WithEvents _menuHtmlView As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuHtmlPrint As System.Windows.Forms.MenuItem
+    Friend WithEvents _fieldLineTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents _menuTemplatesOrganise As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemTemplate As System.Windows.Forms.MenuItem
+    Friend WithEvents _timer As System.Windows.Forms.Timer
+    Friend WithEvents _menuItemSetAsStartup As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuHelpTopics As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFileExportRtf As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplatesRapidEntry As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuHelpSubscribe As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuHelpEnterCode As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplateTextSize As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplateTextSizeLarger As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuTemplateTextSizeSmaller As System.Windows.Forms.MenuItem
+    Friend WithEvents ColorPickerDialog As System.Windows.Forms.ColorDialog
+    Friend WithEvents _menuRtfInsertGraphics As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuRtfBullets As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuHelpInstallPack As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuEditDelete As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemMoveToRoot As System.Windows.Forms.MenuItem
+    Friend WithEvents _contextMenuHighlight As System.Windows.Forms.ContextMenu
+    Friend WithEvents _menuItemMoveBranchDown As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemMoveBranchUp As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemSeparatorTwo As System.Windows.Forms.MenuItem
+    Friend WithEvents MoveBranchTopItem As System.Windows.Forms.MenuItem
+    Friend WithEvents MoveBranchBottomItem As System.Windows.Forms.MenuItem
+    Friend WithEvents _enhancedMenu As WinOnly.EnhancedMenu
+    Friend WithEvents ToolCoolbar As AppBasic.Coolbar
+    Friend WithEvents FontFamilyComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents FontSizeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents _menuView As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbars As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbar1 As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbar2 As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbar3 As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbar4 As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbarReset As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewToolbarsSeparator As System.Windows.Forms.MenuItem
+    Friend WithEvents _searchComboBox As System.Windows.Forms.ComboBox
+    Private WithEvents PrintDocument As WinOnly.RichTextPrintDocument
+    Friend WithEvents _menuInsert As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFormat As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewSeparator As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuViewWordWrap As System.Windows.Forms.MenuItem
+#End Region
+End Class
