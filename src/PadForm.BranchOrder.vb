@@ -31,7 +31,7 @@ Partial Friend Class PadForm
 
         Dim CNodes As Integer
         Dim iLevel As Long
-        Dim nodeArrayCount As Integer = 0
+        Dim intRowsSinceRepaint As Integer = 0
         iLevel = 1
         ' An empty parent code with Level 1 makes the topic a root. Its descendants keep their
         ' parents but need their levels rewritten.
@@ -43,8 +43,8 @@ Partial Friend Class PadForm
         _selectedTopicCode = TreeView1.SelectedNode.Tag
         AddDebugComment("frmPad.mnuItemMoveToRoot_Click - " & CStr(iLevel) & " " & HelpLinks.GetTopicLevel(TreeView1.SelectedNode) & " " & _selectedTopicCode)
         cnSelect.Execute(SQLString)
-        Dim ResultsOfCopy As Integer
-        ResultsOfCopy = -1
+        Dim intLastIndex As Integer
+        intLastIndex = -1
         CNodes = TreeView1.SelectedNode.GetNodeCount(True)
         ' A topic with no descendants only needs the one update, so the connection is closed and
         ' the tree is rebuilt at once.
@@ -66,23 +66,23 @@ Partial Friend Class PadForm
         ProgressIndicator.Minimum = 0
         ProgressIndicator.Value = 0
         ' An upper bound of CNodes gives CNodes + 1 slots, which leaves room for every descendant.
-        Dim NewNodeArray(CNodes) As TreeNode
-        HelpLinks.CollectSubtreeNodes(TreeView1.SelectedNode.Nodes(0), NewNodeArray, ResultsOfCopy, False)
-        ' This trims the array to the last index left in ResultsOfCopy, which starts at -1.
-        ReDim Preserve NewNodeArray(ResultsOfCopy)
+        Dim descendantNodes(CNodes) As TreeNode
+        HelpLinks.CollectSubtreeNodes(TreeView1.SelectedNode.Nodes(0), descendantNodes, intLastIndex, False)
+        ' This trims the array to the last index left in intLastIndex, which starts at -1.
+        ReDim Preserve descendantNodes(intLastIndex)
         Dim objThisNode As TreeNode
-        For Each objThisNode In NewNodeArray
+        For Each objThisNode In descendantNodes
             iLevel = HelpLinks.GetTopicLevel(objThisNode)
             SQLString = "Update Topics set [Level] = " & CStr(iLevel) & " WHERE TopicCode='" & Replace(CStr(objThisNode.Tag), "'", "''") & "';"
             AddDebugComment("frmPad.mnuItemMoveToRoot_Click - " & iLevel & " " & _selectedTopicCode)
             cnSelect.Execute(SQLString)
             ProgressIndicator.Increment(1)
-            nodeArrayCount = (nodeArrayCount + 1)
+            intRowsSinceRepaint = (intRowsSinceRepaint + 1)
             ' The check runs after 11 increments, so messages are pumped after the 11th and 22nd
             ' node of 25. This lets the progress bar repaint during long moves.
-            If nodeArrayCount > 10 Then
+            If intRowsSinceRepaint > 10 Then
                 System.Windows.Forms.Application.DoEvents()
-                nodeArrayCount = 0
+                intRowsSinceRepaint = 0
             End If
         Next
         cnSelect.Close()
@@ -462,7 +462,7 @@ Partial Friend Class PadForm
         End If
     End Function
 
-    Public Sub UpdateFormattingButtons(Optional ByVal check As Boolean = False, Optional ByVal noFontSize As Boolean = False)
+    Public Sub UpdateFormattingButtons(Optional ByVal clearPushed As Boolean = False, Optional ByVal noFontSize As Boolean = False)
 
         If Editor.SelectionFont IsNot Nothing Then
             Dim boolBold As Boolean = False
@@ -472,9 +472,9 @@ Partial Friend Class PadForm
             Dim boolcanfontUnderline As Boolean
             Dim boolUnderLine As Boolean = False
 
-            ' With check True, every button is shown unpushed, but the enabled states are still
+            ' With clearPushed True, every button is shown unpushed, but the enabled states are still
             ' refreshed.
-            If check = False Then
+            If clearPushed = False Then
                 boolBold = Editor.SelectionFont.Bold
                 boolItalic = Editor.SelectionFont.Italic
                 boolUnderLine = Editor.SelectionFont.Underline

@@ -22,13 +22,13 @@ Partial Friend Class PadForm
     'For the file maintenance screen
     Private Sub ShowBranchProperties(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuItemProperties.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuItemProperties_Click")
-        Dim x As String
+        Dim strTopicCode As String
         Dim frmProps As branchprops
 
         Try
             ' Reading Tag with no node selected throws. That is caught and treated as nothing to
             ' show.
-            x = TreeView1.SelectedNode.Tag
+            strTopicCode = TreeView1.SelectedNode.Tag
         Catch
             'do nothing, it handled the error
             Exit Sub
@@ -36,7 +36,7 @@ Partial Friend Class PadForm
 
         'Refresh the Properties form
         frmProps = New branchprops(_iconResource.ilTreeIcons)
-        ' The topic code is captured in x before the dialog, so the same topic can be reselected
+        ' The topic code is captured in strTopicCode before the dialog, so the same topic can be reselected
         ' after the tree is reloaded.
         frmProps.TopicCode = TreeView1.SelectedNode.Tag
         frmProps.BranchTitle = TreeView1.SelectedNode.Text
@@ -55,7 +55,7 @@ Partial Friend Class PadForm
             SetBusyCursor(Me, False)
 
             'Now that we have the full tree back up, reselect the node after the modification
-            HelpLinks.SelectTopicNode(x, TreeView1, _viewMode)  'uses the topic code to select the node
+            HelpLinks.SelectTopicNode(strTopicCode, TreeView1, _viewMode)  'uses the topic code to select the node
             TreeView1.SelectedNode.Expand()
         End If
     End Sub
@@ -85,7 +85,7 @@ Partial Friend Class PadForm
     End Sub
     Private Sub CopyBranchHere(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuCopyBranchHere.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDCopyBranchHere_Click")
-        Dim y As Long
+        Dim lngLevel As Long
         Dim newNode As New TreeNode
         'check that we have targets
         If DropTargetNode Is Nothing Then
@@ -108,10 +108,10 @@ Partial Friend Class PadForm
                 DropTargetNode.Nodes.Add(newNode)
                 DropTargetNode.Expand()
                 '**********************************************************************
-                y = HelpLinks.GetTopicLevel(DropTargetNode) + 1
+                lngLevel = HelpLinks.GetTopicLevel(DropTargetNode) + 1
                 ' Writes the database row after the tree node is added. The new node carries the
                 ' new code, not the dragged node's tag.
-                HelpLinks.AddNewTopic(y, DraggedNode.Text, _newTopicCode, _parentTopicCode, DraggedNode.Tag, DraggedNode.ImageIndex, "", _lockingFlag, 0, "Default")
+                HelpLinks.AddNewTopic(lngLevel, DraggedNode.Text, _newTopicCode, _parentTopicCode, DraggedNode.Tag, DraggedNode.ImageIndex, "", _lockingFlag, 0, "Default")
                 SetBusyCursor(Me, False)
             End If
         End If
@@ -120,7 +120,7 @@ Partial Friend Class PadForm
         ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDLinkBranchHere_Click")
         Dim dbTopicPaste As New ADODB.Connection
         Dim strSQLq As String
-        Dim y As Long
+        Dim lngLevel As Long
         Dim newNode As New TreeNode
         'check that we have targets
         If DropTargetNode Is Nothing Then
@@ -139,7 +139,7 @@ Partial Friend Class PadForm
                 'new branch level = parent level +1
                 _parentTopicCode = DropTargetNode.Tag
                 ' The new row's [Level] is one more than the value returned for the drop target.
-                y = HelpLinks.GetTopicLevel(DropTargetNode) + 1
+                lngLevel = HelpLinks.GetTopicLevel(DropTargetNode) + 1
                 TopicSuffix = HelpLinks.GetLinkCode(DraggedNode.Tag)
                 ' The new code keeps the dragged topic's suffix and takes a new prefix.
                 _newTopicCode = HelpLinks.GetNextTopicPrefix() & TopicSuffix
@@ -152,7 +152,7 @@ Partial Friend Class PadForm
                 '***** now we start with the INSERT INTO ... SELECT FROM style of queries
                 '**********************************************************************
                 strSQLq = "INSERT INTO Topics ( [Level], Title, TopicCode, ParentTopicCode, SeqNum, InUse, ImgIdx ) " _
-                    & "SELECT " & y & " AS Expr1, Title, '" & SqlText(_newTopicCode) & "' AS Expr3, '" _
+                    & "SELECT " & lngLevel & " AS Expr1, Title, '" & SqlText(_newTopicCode) & "' AS Expr3, '" _
                     & SqlText(_parentTopicCode) & "' AS Expr4, SeqNum, InUse, ImgIdx FROM Topics WHERE TopicCode='" & SqlText(DraggedNode.Tag) & "';"
 
                 dbTopicPaste.Execute(strSQLq)
@@ -169,8 +169,8 @@ Partial Friend Class PadForm
         Dim iCounter As Integer
         Dim strSQLq As String
         Dim dbCon As New ADODB.Connection
-        Dim TstObj As TreeNode
-        Dim tstArray() As TreeNode
+        Dim descendantNode As TreeNode
+        Dim descendantNodes() As TreeNode
 
         'check for the trivial case...that no nodes are selected
         If TreeView1.SelectedNode Is Nothing Then
@@ -204,9 +204,9 @@ Partial Friend Class PadForm
         ProgressIndicator.Value = 0
         ' ReDim gives indexes 0 to the descendant count, one slot more than needed. iCounter
         ' starts at -1 and goes into the call below.
-        ReDim tstArray(iNumOfBranchesToDelete)
+        ReDim descendantNodes(iNumOfBranchesToDelete)
         'get array of trees that will be deleted
-        HelpLinks.CollectSubtreeNodes(TreeView1.SelectedNode.Nodes(0), tstArray, iCounter, False)
+        HelpLinks.CollectSubtreeNodes(TreeView1.SelectedNode.Nodes(0), descendantNodes, iCounter, False)
 
         'first delete the selected node
         strSQLq = "Delete * from Topics where TopicCode = '" & SqlText(TreeView1.SelectedNode.Tag) & "';"
@@ -220,13 +220,13 @@ Partial Friend Class PadForm
         End If
         ' Trims the array to indexes 0..iCounter. If iCounter is still -1, the array is empty and
         ' the loop does nothing.
-        ReDim Preserve tstArray(iCounter)
-        For Each TstObj In tstArray
-            strSQLq = "Delete * from Topics where TopicCode = '" & SqlText(TstObj.Tag) & "';"
+        ReDim Preserve descendantNodes(iCounter)
+        For Each descendantNode In descendantNodes
+            strSQLq = "Delete * from Topics where TopicCode = '" & SqlText(descendantNode.Tag) & "';"
             dbCon.Execute(strSQLq)
-            iNumOfBranchesToDelete = HelpLinks.CountContentLinks(TstObj.Tag)
+            iNumOfBranchesToDelete = HelpLinks.CountContentLinks(descendantNode.Tag)
             If iNumOfBranchesToDelete = 1 Then
-                strSQLq = "Delete * from TopicDetail where TopicCode = '" & SqlText(HelpLinks.GetLinkCode(TstObj.Tag)) & "';"
+                strSQLq = "Delete * from TopicDetail where TopicCode = '" & SqlText(HelpLinks.GetLinkCode(descendantNode.Tag)) & "';"
                 dbCon.Execute(strSQLq)
             End If
             ProgressIndicator.Increment(1)
@@ -254,9 +254,9 @@ Partial Friend Class PadForm
     Private Sub HandleLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles Editor.LinkClicked
         ProbHand.BugFuncs.AddDebugComment("frmPad.RichTextBox1_LinkClicked")
         Const coshttp As String = "http://"
-        Dim strMsg As String = (coshttp & _baseHost & ":").ToUpper()
-        If InStrGet(e.LinkText.ToUpper(), strMsg) > 0 Then
-            _newTopicCode = e.LinkText.ToUpper().Replace(strMsg, "")
+        Dim strLinkPrefix As String = (coshttp & _baseHost & ":").ToUpper()
+        If InStrGet(e.LinkText.ToUpper(), strLinkPrefix) > 0 Then
+            _newTopicCode = e.LinkText.ToUpper().Replace(strLinkPrefix, "")
             _newTopicCode = _newTopicCode.Trim
             ' Saves the current document before jumping so edits aren't lost.
             SaveCurrentRtf()
@@ -271,7 +271,7 @@ Partial Friend Class PadForm
     ''' <summary>
     ''' show a tip of the day form
     ''' </summary>
-    Private Sub ShowTipOfTheDay(Optional ByVal e As Boolean = False)
+    Private Sub ShowTipOfTheDay(Optional ByVal overrideStartup As Boolean = False)
         ' Create and display the Tip of the Day
         Dim objToDiplay As TipOfTheDay = New TipOfTheDay
         With objToDiplay
@@ -280,7 +280,7 @@ Partial Friend Class PadForm
             ' The stored last tip number is read with a default of "0". It is written back after
             ' Display so the next run carries on from it.
             objToDiplay.LastTipNum = CInt(AppBasic.apphealth.GetSetting("Last Tip of the Day", "0"))
-            .OverideStartup = e
+            .OverideStartup = overrideStartup
             .Display()
             AppBasic.apphealth.SaveSetting("Last Tip of the Day", CStr(objToDiplay.LastTipNum))
         End With
@@ -391,8 +391,8 @@ Partial Friend Class PadForm
     Private Sub MoveBranchHere(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuMoveBranchHere.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDMoveBranchHere_Click")
         Dim dbTopicMove As New ADODB.Connection
-        Dim m_sql As String
-        Dim y As Long
+        Dim strSQL As String
+        Dim lngLevel As Long
         'check that we have targets
         If DropTargetNode Is Nothing Then
             Exit Sub
@@ -406,10 +406,10 @@ Partial Friend Class PadForm
                 dbTopicMove.Open(gstrConnectionString)
 
                 'first we need to get the proper parent data
-                y = HelpLinks.GetTopicLevel(DropTargetNode) + 1
+                lngLevel = HelpLinks.GetTopicLevel(DropTargetNode) + 1
                 'now update this record in the database
-                m_sql = "UPDATE Topics SET ParentTopicCode = '" & SqlText(DropTargetNode.Tag) & "', [Level] = " & y & " WHERE TopicCode='" & SqlText(DraggedNode.Tag) & "';"
-                dbTopicMove.Execute(m_sql)
+                strSQL = "UPDATE Topics SET ParentTopicCode = '" & SqlText(DropTargetNode.Tag) & "', [Level] = " & lngLevel & " WHERE TopicCode='" & SqlText(DraggedNode.Tag) & "';"
+                dbTopicMove.Execute(strSQL)
                 dbTopicMove.Close()
                 DraggedNode.Remove()
                 SetBusyCursor(Me, False)
@@ -509,21 +509,21 @@ Partial Friend Class PadForm
     End Sub
     Private Sub RebuildBookmarksMenu()
         ProbHand.BugFuncs.AddDebugComment("frmPad.RefreshBookMarksMenu")
-        Dim o As New InitalXMLConfig(InitalXMLConfig.XmlConfigType.LocalUserGroup, lstrDBID, "")
-        Dim x As Boolean = False
+        Dim objBookmarks As New InitalXMLConfig(InitalXMLConfig.XmlConfigType.LocalUserGroup, lstrDBID, "")
+        Dim booFound As Boolean = False
         Dim z As Integer
         Dim i As Integer
         Dim tmpMenuItems() As MenuItem
-        Dim strModified As String
-        Dim strImgIdx As String
+        Dim strBookmarkImgIdx As String
+        Dim strBookmarkName As String
         Dim h As EventHandler
 
         '***** local variables
-        Dim xintImgIdx As Long
+        Dim lngItemCount As Long
         Dim xlngImgNum As Long
-        Dim m_sImgIdx As Integer
+        Dim intImgIdx As Integer
 
-        With o
+        With objBookmarks
 
             h = New EventHandler(AddressOf Me.OpenBookmark)
 
@@ -535,76 +535,76 @@ Partial Friend Class PadForm
             Me._enhancedMenu.SetImageIndex(Me._menuBookmarksRemove, -1)
             Me._enhancedMenu.SetImageIndex(Me._menuBookmarksSeparator, -1)
 
-            xintImgIdx = strman.Val(.GetValue("ItemCount", ""))
+            lngItemCount = strman.Val(.GetValue("ItemCount", ""))
 
             ' The upper bound is inclusive, so ItemCount plus one indexes are read. Entries with
             ' an empty name are skipped, which leaves gaps harmless.
-            For z = 0 To CInt(xintImgIdx)
-                strImgIdx = .GetValue("BookmarkName" & "-" & z, "")
-                strModified = .GetValue("BookmarkImgIdx" & "-" & z, "")
-                If strImgIdx <> "" Then
-                    x = True
+            For z = 0 To CInt(lngItemCount)
+                strBookmarkName = .GetValue("BookmarkName" & "-" & z, "")
+                strBookmarkImgIdx = .GetValue("BookmarkImgIdx" & "-" & z, "")
+                If strBookmarkName <> "" Then
+                    booFound = True
                     ReDim Preserve tmpMenuItems(i)
                     tmpMenuItems(i) = New MenuItem
                     AddHandler tmpMenuItems(i).Click, h
                     Try
                         ' A missing or non-numeric image index falls back to 0.
-                        xlngImgNum = CLng(strModified)
+                        xlngImgNum = CLng(strBookmarkImgIdx)
                     Catch
                         xlngImgNum = 0
                     End Try
 
                     'offset the index so that it does not collide with the lower indexed imagelist icons
-                    m_sImgIdx = IPIconsPack.ResFuncs.GetImgIdx(CInt(xlngImgNum))
-                    tmpMenuItems(i) = New MenuItem(strImgIdx, h, Shortcut.None)
+                    intImgIdx = IPIconsPack.ResFuncs.GetImgIdx(CInt(xlngImgNum))
+                    tmpMenuItems(i) = New MenuItem(strBookmarkName, h, Shortcut.None)
                     ' Bookmark icons are placed 1000 above the other image list icons. For
                     ' example, image 3 maps to 1003.
-                    Me._enhancedMenu.SetImageIndex(tmpMenuItems(i), m_sImgIdx + 1000)
+                    Me._enhancedMenu.SetImageIndex(tmpMenuItems(i), intImgIdx + 1000)
                     i = i + 1
                 End If
             Next
-            ' x turns True only when at least one bookmark was found. Without it, tmpMenuItems
+            ' booFound turns True only when at least one bookmark was found. Without it, tmpMenuItems
             ' would still be Nothing here.
-            If x Then
+            If booFound Then
                 Me._menuBookmarks.MenuItems.AddRange(tmpMenuItems)
             End If
         End With
-        o = Nothing
+        objBookmarks = Nothing
     End Sub
     Private Sub OpenBookmark(ByVal sender As Object, ByVal e As EventArgs)
         '***** Set the msgMsg whenever any of the menu items is clicked
         'treats them all as one event handler
         ProbHand.BugFuncs.AddDebugComment("frmPad.MenuItemClick")
-        Dim ctrImgIdx As AppBasic.InitalXMLConfig
-        Dim lc As String
-        Dim em As String
-        Dim x As Long
-        Dim y As String
+        Dim objBookmarks As AppBasic.InitalXMLConfig
+        Dim strTopicCode As String
+        Dim strName As String
+        Dim lngItemCount As Long
+        Dim strCaption As String
         Dim z As Integer
-        ctrImgIdx = New AppBasic.InitalXMLConfig(AppBasic.InitalXMLConfig.XmlConfigType.LocalUserGroup, lstrDBID, "")
+        objBookmarks = New AppBasic.InitalXMLConfig(AppBasic.InitalXMLConfig.XmlConfigType.LocalUserGroup, lstrDBID, "")
 
-        With ctrImgIdx
+        With objBookmarks
             _lastBookmarkItem = CType(sender, MenuItem)
-            x = strman.Val(.GetValue("ItemCount", ""))
+            lngItemCount = strman.Val(.GetValue("ItemCount", ""))
             ' Bookmarks are matched by menu caption. When two share a name, the lowest index wins.
-            ' With no match, lc stays unset.
-            For z = 0 To CInt(x)
-                em = .GetValue("BookmarkName" & "-" & z, "")
-                If em <> "" Then
-                    y = Me._lastBookmarkItem.Text
-                    If y = em Then
-                        lc = .GetValue("Bookmarks" & "-" & z, "")
+            ' With no match, strTopicCode stays unset.
+            For z = 0 To CInt(lngItemCount)
+                strName = .GetValue("BookmarkName" & "-" & z, "")
+                If strName <> "" Then
+                    strCaption = Me._lastBookmarkItem.Text
+                    If strCaption = strName Then
+                        strTopicCode = .GetValue("Bookmarks" & "-" & z, "")
                         Exit For
                     End If
                 End If
             Next z
-        End With   'ctrImgIdx
-        ctrImgIdx = Nothing
+        End With   'objBookmarks
+        objBookmarks = Nothing
 
 
         '***** go do the refresh of things
         SaveCurrentRtf()
-        HelpLinks.SelectTopicNode((lc), TreeView1, PadLayout.Normal)
+        HelpLinks.SelectTopicNode((strTopicCode), TreeView1, PadLayout.Normal)
     End Sub
     Private Sub AddBookmark(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuBookmarksAdd.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuBookmarksAdd_Click")

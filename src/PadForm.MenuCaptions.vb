@@ -234,8 +234,6 @@ Partial Friend Class PadForm
 
     Private Sub InstallPackClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuHelpInstallPack.Click
 
-        Dim LangText As System.Resources.ResourceManager
-
         AddDebugComment("frmPad.mnuHelpInstallPack_Click")
         System.Windows.Forms.Application.DoEvents()
         ' If another instance is running, the install stops without a message.
@@ -259,9 +257,7 @@ Partial Friend Class PadForm
         ' The temp folder sits beside the entry executable and is named down to the second. Two
         ' installs started within the same second share one folder.
         gstrCFUTempDir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetEntryAssembly.Location.ToString) & "\Temp-" & datMyDate.ToString("dddd-dd-MMM-yyyy-HH-mm-ss")
-        ' This local LangText hides the form field, so both install messages come from the
-        ' AppBasic resources, not the Pad captions.
-        LangText = New System.Resources.ResourceManager("AppBasic.AppBasic", System.Reflection.Assembly.Load("AppBasic"))
+        ' Both install messages come from the AppBasic resources, not the Pad captions.
         Try
             System.IO.Directory.CreateDirectory(gstrCFUTempDir & "\unzip")
             ' Any failure from here on, such as a bad zip or a missing addon.dat, ends in the same
@@ -287,7 +283,7 @@ Partial Friend Class PadForm
             ' The busy cursor is cleared before the message box so it does not show a wait cursor.
             Busy(Me, False)
             System.Windows.Forms.Application.DoEvents()
-            System.Windows.Forms.MessageBox.Show(LangText.GetString("CFU_ProgRestart"), ProductName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
+            System.Windows.Forms.MessageBox.Show(StandTextResources.GetString("CFU_ProgRestart"), ProductName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
             Me.Close()
             Try
                 Me.Close()
@@ -295,7 +291,7 @@ Partial Friend Class PadForm
             End Try
         Catch excEx As Exception
             Busy(Me, False)
-            System.Windows.Forms.MessageBox.Show(LangText.GetString("CFU_DownloadIncompatible"), ProductName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Warning)
+            System.Windows.Forms.MessageBox.Show(StandTextResources.GetString("CFU_DownloadIncompatible"), ProductName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Warning)
             Try
                 ' A broken pack leaves the temp folder behind, so the whole folder is removed. After
                 ' an incompatible pack, the folder is already gone, so this delete fails and the

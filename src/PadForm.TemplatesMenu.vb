@@ -194,8 +194,7 @@ Partial Friend Class PadForm
             Next
             _secondaryEditor.Select(0, GetTextLen(_secondaryEditor))
             Editor.SelectedRtf = _secondaryEditor.SelectedRtf
-            ' iOldSelStart holds the old start and iOldSelLength the old length, so this puts the original
-            ' selection back after the write-back.
+            ' This puts the original selection back after the write-back.
             SelectRange(Editor, iOldSelStart, iOldSelLength)
         End If
         Editor.Focus()

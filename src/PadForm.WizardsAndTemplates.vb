@@ -202,7 +202,7 @@ Partial Friend Class PadForm
         End If
     End Sub
 
-    Public Sub RunSpellCheck(ByRef e As WinOnly.WebOCHostCtrl)
+    Public Sub RunSpellCheck(ByRef objBrowser As WinOnly.WebOCHostCtrl)
         Dim DictFileName As String
         Dim PassedAWord As Boolean
 
@@ -246,7 +246,7 @@ Partial Friend Class PadForm
         ' The body always runs exactly once, because PassedAWord is set True before Loop is
         ' reached.
         Do Until PassedAWord = True
-            Doc = DirectCast(e.HtmlDocument, IHTMLDocument2)
+            Doc = DirectCast(objBrowser.HtmlDocument, IHTMLDocument2)
 
             col = Doc.forms
             ' With no forms, the count is -1, the loop is skipped, and the success message still
