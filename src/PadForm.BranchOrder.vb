@@ -25,7 +25,7 @@ Partial Friend Class PadForm
         Dim cnSelect As Connection
         Dim SQLString As String
         cnSelect = New Connection
-        SetBusyCursor((Me), True)
+        SetBusyCursor(Me, True)
         cnSelect = New Connection
         cnSelect.Open(gstrConnectionString)
 
@@ -58,7 +58,7 @@ Partial Friend Class PadForm
                 StatusBarControl.Panels(0).Text = LangText.GetString("Pad_Viewing") & " - " & TreeView1.SelectedNode.FullPath
             Catch
             End Try
-            SetBusyCursor((Me), False)
+            SetBusyCursor(Me, False)
             Exit Sub
         End If
         AddDebugComment("frmPad.mnuItemMoveToRoot_Click - cNodes=" & CNodes)
@@ -95,7 +95,7 @@ Partial Friend Class PadForm
             StatusBarControl.Panels(0).Text = LangText.GetString("Pad_Viewing") & " - " & TreeView1.SelectedNode.FullPath
         Catch
         End Try
-        SetBusyCursor((Me), False)
+        SetBusyCursor(Me, False)
         AddDebugComment("frmPad.mnuItemMoveToRoot_Click - Done")
     End Sub
 
@@ -185,7 +185,7 @@ Partial Friend Class PadForm
     End Function
 
     Private Sub OnFontNameChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FontFamilyComboBox.SelectedIndexChanged
-        If HelpLinks.IsDialogOpen((Me), LangText.GetString("Pad_mnuEditFindReplace").Replace("&", "")) = True Then Exit Sub
+        If HelpLinks.IsDialogOpen(Me, LangText.GetString("Pad_mnuEditFindReplace").Replace("&", "")) = True Then Exit Sub
         AddDebugComment("frmPad.cboFontName_SelectedIndexChanged")
         Try
             Dim strFontName As String
@@ -207,7 +207,7 @@ Partial Friend Class PadForm
     End Sub
 
     Private Sub OnFontSizeChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FontSizeComboBox.SelectedIndexChanged
-        If HelpLinks.IsDialogOpen((Me), LangText.GetString("Pad_mnuEditFindReplace").Replace("&", "")) = True Then Exit Sub
+        If HelpLinks.IsDialogOpen(Me, LangText.GetString("Pad_mnuEditFindReplace").Replace("&", "")) = True Then Exit Sub
         AddDebugComment("frmPad.cboFontSize_SelectedIndexChanged")
         Try
 
@@ -243,12 +243,12 @@ Partial Friend Class PadForm
         ' Sequence moves only make sense under SEQNUM order, and a refusal here leaves the tree
         ' untouched.
         If ConfirmSortOrderChange() = False Then Exit Sub
-        ChangeTopicSeqNum((TreeView1.SelectedNode.Tag), gintMoveBranchIncr, True)
+        ChangeTopicSeqNum(TreeView1.SelectedNode.Tag, gintMoveBranchIncr, True)
     End Sub
 
     Private Sub OnMoveBranchDownClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuItemMoveBranchDown.Click
         If ConfirmSortOrderChange() = False Then Exit Sub
-        ChangeTopicSeqNum((TreeView1.SelectedNode.Tag), gintMoveBranchIncr, False)
+        ChangeTopicSeqNum(TreeView1.SelectedNode.Tag, gintMoveBranchIncr, False)
     End Sub
 
     Private Sub ChangeTopicSeqNum(ByVal strTopicCode As String, ByVal intIncrement As Integer, ByVal blnDescending As Boolean)
@@ -327,13 +327,13 @@ Partial Friend Class PadForm
 
         cnSelect.Close()
 
-        SetBusyCursor((Me), True)
+        SetBusyCursor(Me, True)
         ' The flag is raised only while the tree is rebuilt from the new SeqNum values.
         _suppressRefresh = True
         ' The topic is flagged as changing so that it can be refreshed again
         HelpLinks.PopulateTree(TreeView1, _topicRecords, False, gstrSortOrder)
         _suppressRefresh = False
-        SetBusyCursor((Me), False)
+        SetBusyCursor(Me, False)
 
         ' Re-select the topic in the redisplayed tree
         HelpLinks.SelectTopicNode(strTopicCode, TreeView1, _viewMode)
@@ -342,12 +342,12 @@ Partial Friend Class PadForm
 
     Private Sub OnMoveTopicToTopClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MoveBranchTopItem.Click
         If ConfirmSortOrderChange() = False Then Exit Sub
-        SetTopicSeqAtEnd((TreeView1.SelectedNode.Tag), True)
+        SetTopicSeqAtEnd(TreeView1.SelectedNode.Tag, True)
     End Sub
 
     Private Sub OnMoveTopicToBottomClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MoveBranchBottomItem.Click
         If ConfirmSortOrderChange() = False Then Exit Sub
-        SetTopicSeqAtEnd((TreeView1.SelectedNode.Tag), False)
+        SetTopicSeqAtEnd(TreeView1.SelectedNode.Tag, False)
     End Sub
 
     Private Sub SetTopicSeqAtEnd(ByVal strTopicCode As String, ByVal blnToTop As Boolean)
@@ -392,11 +392,11 @@ Partial Friend Class PadForm
         cnSelect.Execute("update Topics set Seqnum=" & CStr(intNewSeqNum) & " where TopicCode='" & Replace(strTopicCode, "'", "''") & "';")
         cnSelect.Close()
 
-        SetBusyCursor((Me), True)
+        SetBusyCursor(Me, True)
         _suppressRefresh = True
         HelpLinks.PopulateTree(TreeView1, _topicRecords, False, gstrSortOrder)
         _suppressRefresh = False
-        SetBusyCursor((Me), False)
+        SetBusyCursor(Me, False)
 
         HelpLinks.SelectTopicNode(strTopicCode, TreeView1, _viewMode)
     End Sub

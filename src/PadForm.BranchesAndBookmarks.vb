@@ -604,7 +604,7 @@ Partial Friend Class PadForm
 
         '***** go do the refresh of things
         SaveCurrentRtf()
-        HelpLinks.SelectTopicNode((strTopicCode), TreeView1, PadLayout.Normal)
+        HelpLinks.SelectTopicNode(strTopicCode, TreeView1, PadLayout.Normal)
     End Sub
     Private Sub AddBookmark(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuBookmarksAdd.Click
         ProbHand.BugFuncs.AddDebugComment("frmPad.mnuBookmarksAdd_Click")

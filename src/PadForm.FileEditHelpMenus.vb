@@ -478,7 +478,7 @@ Partial Friend Class PadForm
 
         ShowBrowser()
         ' Spelling has no meaning on the startup page, so its button is turned off.
-        CType(ToolCoolbar.Bands(0), ToolBar).Buttons(FindToolbarButtonIndex("Spelling", FontToolbarButton.None)).Enabled = False
+        ToolCoolbar.Bands(0).Buttons(FindToolbarButtonIndex("Spelling", FontToolbarButton.None)).Enabled = False
         _viewMode = PadLayout.STARTUP
         StatusBarControl.Panels(0).Text = LangText.GetString("Pad_Viewing") & " - Startup Document"
         Cursor = Cursors.Default

@@ -370,7 +370,7 @@ Partial Friend Class PadForm
             strSQLStatement = "UPDATE Topics SET ParentTopicCode = '" & SqlQuote(DropTargetNode.Tag) & "'" & ", [Level] = " & lngNewIndentLevel & " WHERE TopicCode='" & SqlQuote(DraggedNode.Tag) & "';"
             dbConnection.Execute(strSQLStatement)
 
-            ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDMoveHere_Click - " & CType(lngNewIndentLevel, String) & " " & DropTargetNode.Tag & " " & DraggedNode.Tag)
+            ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDMoveHere_Click - " & lngNewIndentLevel & " " & DropTargetNode.Tag & " " & DraggedNode.Tag)
 
             Dim iArrayCounter As Integer = -1
             ' The array is sized to every node under the target, which is an upper bound. It is
@@ -388,7 +388,7 @@ Partial Friend Class PadForm
             For Each tn2 As TreeNode In til
                 lngNewIndentLevel = HelpLinks.GetTopicLevel(tn2)
                 strSQLStatement = "Update Topics set [Level] = " & lngNewIndentLevel & " WHERE TopicCode='" & SqlQuote(tn2.Tag) & "';"
-                ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDMoveHere_Click - " & CType(lngNewIndentLevel, String) & " " & tn2.Tag)
+                ProbHand.BugFuncs.AddDebugComment("frmPad.ctmNDMoveHere_Click - " & lngNewIndentLevel & " " & tn2.Tag)
                 dbConnection.Execute(strSQLStatement)
                 ProgressIndicator.Increment(1)
                 iProgressCounter = iProgressCounter + 1
