@@ -18,7 +18,7 @@ Partial Friend Class PadForm
     ''' </summary>
     Private _documentWordWrap As Boolean
     Private _isLoaded As Boolean
-    Private _currentFilePath2 As String
+    Private _addedQuickLaunch As String
     Private _isModified As Boolean
     Private _newTopicCode As String
     Private _parentTopicCode As String
@@ -38,7 +38,7 @@ Partial Friend Class PadForm
     Private _lastFieldData As String
     Private _lastBookmarkItem As System.Windows.Forms.MenuItem
     Private _clickedMenuItem As System.Windows.Forms.MenuItem
-    Private _activeTopic As String
+    Private _cfuCode As String
     ''' <summary>
     ''' A Color field defaults to Color.Empty, which differs from every named color including black.
     ''' Test IsEmpty to tell whether a color has been set.

@@ -81,7 +81,7 @@ Partial Friend Class PadForm
 
             UpdateHighlightButton()
 
-            _currentFilePath2 = .GetValue("Added Quick Launch", "FALSE").ToString.ToUpper
+            _addedQuickLaunch = .GetValue("Added Quick Launch", "FALSE").ToString.ToUpper
             _documentWordWrap = CBool(.GetValue("Document Word Wrap", "FALSE"))
 
             ' A missing or unreadable font size, or a failure to apply it, is ignored.
@@ -89,7 +89,7 @@ Partial Friend Class PadForm
                 BrowserHost.SetFontSize(CInt(.GetValue("Browser Font Size", 0)))
             Catch
             End Try
-            _activeTopic = .GetValue("CFU Code", "10")
+            _cfuCode = .GetValue("CFU Code", "10")
             If .GetValue("DictionaryFile", "") = "" Then  '5/Jan/04
                 SetDefaultDictionary()
             End If
