@@ -340,12 +340,12 @@ Partial Friend Class PadForm
 
     End Sub
 
-    Private Sub OnMoveTopicToTopClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MoveBranchTopItem.Click
+    Private Sub OnMoveTopicToTopClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuItemMoveBranchTop.Click
         If ConfirmSortOrderChange() = False Then Exit Sub
         SetTopicSeqAtEnd(TreeView1.SelectedNode.Tag, True)
     End Sub
 
-    Private Sub OnMoveTopicToBottomClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MoveBranchBottomItem.Click
+    Private Sub OnMoveTopicToBottomClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuItemMoveBranchBottom.Click
         If ConfirmSortOrderChange() = False Then Exit Sub
         SetTopicSeqAtEnd(TreeView1.SelectedNode.Tag, False)
     End Sub

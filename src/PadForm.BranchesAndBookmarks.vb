@@ -342,7 +342,7 @@ Partial Friend Class PadForm
             _menuNodeMoveHere.Enabled = True
 
             If DropTargetNode IsNot Nothing Then
-                ' Item 31 is turned off when either test below returns True for the drop target.
+                ' Move Here is turned off when either test below returns True for the drop target.
                 If HelpLinks.IsDescendantOfTopic(DropTargetNode, TreeView1.SelectedNode.Tag) Then
                     'if the target is a child of the select node
                     _menuNodeMoveHere.Enabled = False

@@ -29,10 +29,10 @@ Partial Friend Class PadForm
         Me._menuItemDeleteBranches = New System.Windows.Forms.MenuItem
         Me._menuItemMoveToRoot = New System.Windows.Forms.MenuItem
         Me._menuItemSeparator = New System.Windows.Forms.MenuItem
-        Me.MoveBranchTopItem = New System.Windows.Forms.MenuItem
+        Me._menuItemMoveBranchTop = New System.Windows.Forms.MenuItem
         Me._menuItemMoveBranchUp = New System.Windows.Forms.MenuItem
         Me._menuItemMoveBranchDown = New System.Windows.Forms.MenuItem
-        Me.MoveBranchBottomItem = New System.Windows.Forms.MenuItem
+        Me._menuItemMoveBranchBottom = New System.Windows.Forms.MenuItem
         Me._menuItemSeparatorTwo = New System.Windows.Forms.MenuItem
         Me._menuItemAddBookmark = New System.Windows.Forms.MenuItem
         Me._menuItemSetAsStartup = New System.Windows.Forms.MenuItem
@@ -90,16 +90,16 @@ Partial Friend Class PadForm
         Me._menuInsert = New System.Windows.Forms.MenuItem
         Me.InsertDateTime = New System.Windows.Forms.MenuItem
         Me.InsertSymbol = New System.Windows.Forms.MenuItem
-        Me.InsertSeparator = New System.Windows.Forms.MenuItem
+        Me._menuInsertSeparator = New System.Windows.Forms.MenuItem
         Me.InsertBullets = New System.Windows.Forms.MenuItem
         Me.InsertGraphics = New System.Windows.Forms.MenuItem
-        Me.InsertDivider = New System.Windows.Forms.MenuItem
+        Me._menuInsertSeparatorTwo = New System.Windows.Forms.MenuItem
         Me.InsertLinkToFile = New System.Windows.Forms.MenuItem
         Me.InsertQuickLink = New System.Windows.Forms.MenuItem
         Me.InsertHyperlink = New System.Windows.Forms.MenuItem
         Me._menuFormat = New System.Windows.Forms.MenuItem
         Me.FormatFont = New System.Windows.Forms.MenuItem
-        Me.FormatDivider = New System.Windows.Forms.MenuItem
+        Me._menuFormatSeparator = New System.Windows.Forms.MenuItem
         Me.FormatChangeCase = New System.Windows.Forms.MenuItem
         Me.FormatChangeCaseUpper = New System.Windows.Forms.MenuItem
         Me.FormatChangeCaseLower = New System.Windows.Forms.MenuItem
@@ -375,7 +375,7 @@ Partial Friend Class PadForm
         '
         'AddGroupContextMenu
         '
-        Me.AddGroupContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.AddItemMenu, Me._menuItemTemplate, Me._menuItemRename, Me._menuItemDelete, Me._menuItemDeleteBranches, Me._menuItemMoveToRoot, Me._menuItemSeparator, Me.MoveBranchTopItem, Me._menuItemMoveBranchUp, Me._menuItemMoveBranchDown, Me.MoveBranchBottomItem, Me._menuItemSeparatorTwo, Me._menuItemAddBookmark, Me._menuItemSetAsStartup, Me._menuItemSeparatorThree, Me._menuItemProperties})
+        Me.AddGroupContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.AddItemMenu, Me._menuItemTemplate, Me._menuItemRename, Me._menuItemDelete, Me._menuItemDeleteBranches, Me._menuItemMoveToRoot, Me._menuItemSeparator, Me._menuItemMoveBranchTop, Me._menuItemMoveBranchUp, Me._menuItemMoveBranchDown, Me._menuItemMoveBranchBottom, Me._menuItemSeparatorTwo, Me._menuItemAddBookmark, Me._menuItemSetAsStartup, Me._menuItemSeparatorThree, Me._menuItemProperties})
         Me.AddGroupContextMenu.RightToLeft = CType(resources.GetObject("ContextMenuAddGroup.RightToLeft"), System.Windows.Forms.RightToLeft)
         '
         'AddItemMenu
@@ -455,16 +455,16 @@ Partial Friend Class PadForm
         Me._menuItemSeparator.Text = resources.GetString("MenuItem10.Text")
         Me._menuItemSeparator.Visible = CType(resources.GetObject("MenuItem10.Visible"), Boolean)
         '
-        'MoveBranchTopItem
+        '_menuItemMoveBranchTop
         '
-        Me.MoveBranchTopItem.Enabled = CType(resources.GetObject("mnuItemMoveBranchTop.Enabled"), Boolean)
-        Me._enhancedMenu.SetImageIndex(Me.MoveBranchTopItem, -1)
-        Me.MoveBranchTopItem.Index = 7
-        Me.MoveBranchTopItem.OwnerDraw = True
-        Me.MoveBranchTopItem.Shortcut = CType(resources.GetObject("mnuItemMoveBranchTop.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.MoveBranchTopItem.ShowShortcut = CType(resources.GetObject("mnuItemMoveBranchTop.ShowShortcut"), Boolean)
-        Me.MoveBranchTopItem.Text = resources.GetString("mnuItemMoveBranchTop.Text")
-        Me.MoveBranchTopItem.Visible = CType(resources.GetObject("mnuItemMoveBranchTop.Visible"), Boolean)
+        Me._menuItemMoveBranchTop.Enabled = CType(resources.GetObject("mnuItemMoveBranchTop.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemMoveBranchTop, -1)
+        Me._menuItemMoveBranchTop.Index = 7
+        Me._menuItemMoveBranchTop.OwnerDraw = True
+        Me._menuItemMoveBranchTop.Shortcut = CType(resources.GetObject("mnuItemMoveBranchTop.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemMoveBranchTop.ShowShortcut = CType(resources.GetObject("mnuItemMoveBranchTop.ShowShortcut"), Boolean)
+        Me._menuItemMoveBranchTop.Text = resources.GetString("mnuItemMoveBranchTop.Text")
+        Me._menuItemMoveBranchTop.Visible = CType(resources.GetObject("mnuItemMoveBranchTop.Visible"), Boolean)
         '
         '_menuItemMoveBranchUp
         '
@@ -488,16 +488,16 @@ Partial Friend Class PadForm
         Me._menuItemMoveBranchDown.Text = resources.GetString("mnuItemMoveBranchDown.Text")
         Me._menuItemMoveBranchDown.Visible = CType(resources.GetObject("mnuItemMoveBranchDown.Visible"), Boolean)
         '
-        'MoveBranchBottomItem
+        '_menuItemMoveBranchBottom
         '
-        Me.MoveBranchBottomItem.Enabled = CType(resources.GetObject("mnuItemMoveBranchBottom.Enabled"), Boolean)
-        Me._enhancedMenu.SetImageIndex(Me.MoveBranchBottomItem, -1)
-        Me.MoveBranchBottomItem.Index = 10
-        Me.MoveBranchBottomItem.OwnerDraw = True
-        Me.MoveBranchBottomItem.Shortcut = CType(resources.GetObject("mnuItemMoveBranchBottom.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.MoveBranchBottomItem.ShowShortcut = CType(resources.GetObject("mnuItemMoveBranchBottom.ShowShortcut"), Boolean)
-        Me.MoveBranchBottomItem.Text = resources.GetString("mnuItemMoveBranchBottom.Text")
-        Me.MoveBranchBottomItem.Visible = CType(resources.GetObject("mnuItemMoveBranchBottom.Visible"), Boolean)
+        Me._menuItemMoveBranchBottom.Enabled = CType(resources.GetObject("mnuItemMoveBranchBottom.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuItemMoveBranchBottom, -1)
+        Me._menuItemMoveBranchBottom.Index = 10
+        Me._menuItemMoveBranchBottom.OwnerDraw = True
+        Me._menuItemMoveBranchBottom.Shortcut = CType(resources.GetObject("mnuItemMoveBranchBottom.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuItemMoveBranchBottom.ShowShortcut = CType(resources.GetObject("mnuItemMoveBranchBottom.ShowShortcut"), Boolean)
+        Me._menuItemMoveBranchBottom.Text = resources.GetString("mnuItemMoveBranchBottom.Text")
+        Me._menuItemMoveBranchBottom.Visible = CType(resources.GetObject("mnuItemMoveBranchBottom.Visible"), Boolean)
         '
         '_menuItemSeparatorTwo
         '
@@ -1087,7 +1087,7 @@ Partial Friend Class PadForm
         Me._menuInsert.Enabled = CType(resources.GetObject("mnuInsert.Enabled"), Boolean)
         Me._enhancedMenu.SetImageIndex(Me._menuInsert, -1)
         Me._menuInsert.Index = 3
-        Me._menuInsert.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.InsertDateTime, Me.InsertSymbol, Me.InsertSeparator, Me.InsertBullets, Me.InsertGraphics, Me.InsertDivider, Me.InsertLinkToFile, Me.InsertQuickLink, Me.InsertHyperlink})
+        Me._menuInsert.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.InsertDateTime, Me.InsertSymbol, Me._menuInsertSeparator, Me.InsertBullets, Me.InsertGraphics, Me._menuInsertSeparatorTwo, Me.InsertLinkToFile, Me.InsertQuickLink, Me.InsertHyperlink})
         Me._menuInsert.OwnerDraw = True
         Me._menuInsert.Shortcut = CType(resources.GetObject("mnuInsert.Shortcut"), System.Windows.Forms.Shortcut)
         Me._menuInsert.ShowShortcut = CType(resources.GetObject("mnuInsert.ShowShortcut"), Boolean)
@@ -1116,16 +1116,16 @@ Partial Friend Class PadForm
         Me.InsertSymbol.Text = resources.GetString("mnuInsertSymbol.Text")
         Me.InsertSymbol.Visible = CType(resources.GetObject("mnuInsertSymbol.Visible"), Boolean)
         '
-        'InsertSeparator
+        '_menuInsertSeparator
         '
-        Me.InsertSeparator.Enabled = CType(resources.GetObject("MenuItem28.Enabled"), Boolean)
-        Me._enhancedMenu.SetImageIndex(Me.InsertSeparator, -1)
-        Me.InsertSeparator.Index = 2
-        Me.InsertSeparator.OwnerDraw = True
-        Me.InsertSeparator.Shortcut = CType(resources.GetObject("MenuItem28.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.InsertSeparator.ShowShortcut = CType(resources.GetObject("MenuItem28.ShowShortcut"), Boolean)
-        Me.InsertSeparator.Text = resources.GetString("MenuItem28.Text")
-        Me.InsertSeparator.Visible = CType(resources.GetObject("MenuItem28.Visible"), Boolean)
+        Me._menuInsertSeparator.Enabled = CType(resources.GetObject("MenuItem28.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuInsertSeparator, -1)
+        Me._menuInsertSeparator.Index = 2
+        Me._menuInsertSeparator.OwnerDraw = True
+        Me._menuInsertSeparator.Shortcut = CType(resources.GetObject("MenuItem28.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuInsertSeparator.ShowShortcut = CType(resources.GetObject("MenuItem28.ShowShortcut"), Boolean)
+        Me._menuInsertSeparator.Text = resources.GetString("MenuItem28.Text")
+        Me._menuInsertSeparator.Visible = CType(resources.GetObject("MenuItem28.Visible"), Boolean)
         '
         'InsertBullets
         '
@@ -1149,16 +1149,16 @@ Partial Friend Class PadForm
         Me.InsertGraphics.Text = resources.GetString("mnuInsertGraphics.Text")
         Me.InsertGraphics.Visible = CType(resources.GetObject("mnuInsertGraphics.Visible"), Boolean)
         '
-        'InsertDivider
+        '_menuInsertSeparatorTwo
         '
-        Me.InsertDivider.Enabled = CType(resources.GetObject("MenuItem20.Enabled"), Boolean)
-        Me._enhancedMenu.SetImageIndex(Me.InsertDivider, -1)
-        Me.InsertDivider.Index = 5
-        Me.InsertDivider.OwnerDraw = True
-        Me.InsertDivider.Shortcut = CType(resources.GetObject("MenuItem20.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.InsertDivider.ShowShortcut = CType(resources.GetObject("MenuItem20.ShowShortcut"), Boolean)
-        Me.InsertDivider.Text = resources.GetString("MenuItem20.Text")
-        Me.InsertDivider.Visible = CType(resources.GetObject("MenuItem20.Visible"), Boolean)
+        Me._menuInsertSeparatorTwo.Enabled = CType(resources.GetObject("MenuItem20.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuInsertSeparatorTwo, -1)
+        Me._menuInsertSeparatorTwo.Index = 5
+        Me._menuInsertSeparatorTwo.OwnerDraw = True
+        Me._menuInsertSeparatorTwo.Shortcut = CType(resources.GetObject("MenuItem20.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuInsertSeparatorTwo.ShowShortcut = CType(resources.GetObject("MenuItem20.ShowShortcut"), Boolean)
+        Me._menuInsertSeparatorTwo.Text = resources.GetString("MenuItem20.Text")
+        Me._menuInsertSeparatorTwo.Visible = CType(resources.GetObject("MenuItem20.Visible"), Boolean)
         '
         'InsertLinkToFile
         '
@@ -1198,7 +1198,7 @@ Partial Friend Class PadForm
         Me._menuFormat.Enabled = CType(resources.GetObject("mnuFormat.Enabled"), Boolean)
         Me._enhancedMenu.SetImageIndex(Me._menuFormat, -1)
         Me._menuFormat.Index = 4
-        Me._menuFormat.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.FormatFont, Me.FormatDivider, Me.FormatChangeCase, Me.FormatBackground})
+        Me._menuFormat.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.FormatFont, Me._menuFormatSeparator, Me.FormatChangeCase, Me.FormatBackground})
         Me._menuFormat.OwnerDraw = True
         Me._menuFormat.Shortcut = CType(resources.GetObject("mnuFormat.Shortcut"), System.Windows.Forms.Shortcut)
         Me._menuFormat.ShowShortcut = CType(resources.GetObject("mnuFormat.ShowShortcut"), Boolean)
@@ -1216,16 +1216,16 @@ Partial Friend Class PadForm
         Me.FormatFont.Text = resources.GetString("mnuFormatFont.Text")
         Me.FormatFont.Visible = CType(resources.GetObject("mnuFormatFont.Visible"), Boolean)
         '
-        'FormatDivider
+        '_menuFormatSeparator
         '
-        Me.FormatDivider.Enabled = CType(resources.GetObject("MenuItem36.Enabled"), Boolean)
-        Me._enhancedMenu.SetImageIndex(Me.FormatDivider, -1)
-        Me.FormatDivider.Index = 1
-        Me.FormatDivider.OwnerDraw = True
-        Me.FormatDivider.Shortcut = CType(resources.GetObject("MenuItem36.Shortcut"), System.Windows.Forms.Shortcut)
-        Me.FormatDivider.ShowShortcut = CType(resources.GetObject("MenuItem36.ShowShortcut"), Boolean)
-        Me.FormatDivider.Text = resources.GetString("MenuItem36.Text")
-        Me.FormatDivider.Visible = CType(resources.GetObject("MenuItem36.Visible"), Boolean)
+        Me._menuFormatSeparator.Enabled = CType(resources.GetObject("MenuItem36.Enabled"), Boolean)
+        Me._enhancedMenu.SetImageIndex(Me._menuFormatSeparator, -1)
+        Me._menuFormatSeparator.Index = 1
+        Me._menuFormatSeparator.OwnerDraw = True
+        Me._menuFormatSeparator.Shortcut = CType(resources.GetObject("MenuItem36.Shortcut"), System.Windows.Forms.Shortcut)
+        Me._menuFormatSeparator.ShowShortcut = CType(resources.GetObject("MenuItem36.ShowShortcut"), Boolean)
+        Me._menuFormatSeparator.Text = resources.GetString("MenuItem36.Text")
+        Me._menuFormatSeparator.Visible = CType(resources.GetObject("MenuItem36.Visible"), Boolean)
         '
         'FormatChangeCase
         '

@@ -13,8 +13,7 @@ Partial Friend Class PadForm
 #Region "Control Variables"
 
     ''' <summary>
-    ''' All Boolean fields start False. Fields whose names differ only by a trailing 2 are separate,
-    ''' so setting one leaves the other unchanged.
+    ''' All Boolean fields start False.
     ''' </summary>
     Private _documentWordWrap As Boolean
     Private _isLoaded As Boolean

@@ -128,8 +128,7 @@ Partial Friend Class PadForm
 
     Private Sub HandleTextLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Editor.Leave
         BugFuncs.AddDebugComment("frmPad.RichTextBox1_Leave")
-        ' Skipped during a refresh so that leaving the editor does not write while a topic is
-        ' being reloaded.
+        ' Skipped while ShowBrowser hides the editor, so that the switch does not write.
         If _isHidingEditor = False Then
             SaveCurrentRtf()
         End If
@@ -264,7 +263,7 @@ Partial Friend Class PadForm
 
         Try
             ' Inside Try so that a Nothing argument does not stop the method at this point. The
-            ' content is compared upper-cased from here on.
+            ' template ID is compared upper-cased from here on.
             strTemplateID = strTemplateID.ToUpper
         Catch
         End Try
@@ -337,7 +336,7 @@ Partial Friend Class PadForm
                 _lockingFlag = HelpLinks.GetLockingText(NewCodeL)
 
                 Try
-                    ' The detail text is set only when content is non-blank. Otherwise it stays
+                    ' The detail text is set only when the template ID is non-blank. Otherwise it stays
                     ' Nothing and is bound as an empty string.
                     If strTemplateID.Trim <> "" Then objNewDetailContent = "<emaNtcatnoC></emaNtcatnoC>"
                 Catch
@@ -357,7 +356,7 @@ Partial Friend Class PadForm
                 _suppressRefresh = False
                 Cursor = Cursors.Default
 
-                ' Blank only when the default content is also blank. In that case the first root
+                ' Blank only when the default template ID is also blank. In that case the first root
                 ' is shown before moving to the new node.
                 If strTemplateID = "" Then
                     If Not (_topicRecords(0).Value = "") Then
@@ -623,7 +622,7 @@ Partial Friend Class PadForm
                 _lockingFlag = HelpLinks.UpdateDBToRTFB(HelpLinks.GetLinkCode(_selectedTopicCode), Editor, BrowserHost, Me, lstrTemplateFile, lbooProgramTemplate, lstrFieldData, llngNodeLevel)
                 ' The content was just loaded from the database, so there is nothing to save yet.
                 _isDirty = False
-                ' Non-empty print content means the topic is shown in the browser instead of the
+                ' A non-empty template file means the topic is shown in the browser instead of the
                 ' editor.
                 If lstrTemplateFile <> "" Then
                     If lstrFieldData <> "" Then _pendingFieldData = lstrFieldData

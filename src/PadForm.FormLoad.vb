@@ -476,7 +476,7 @@ Partial Friend Class PadForm
             Base.glngLastTopicNum = HelpLinks.GetLastTopicNum() + 1
             'FLEX:8 & Max 7 chars
             _newTopicCode = "T" & AppBasic.strman.FormatNumberGet(Base.glngLastTopicNum, "0000000")
-            'Prefix Client Release
+            'Next topic prefix
             _newTopicCode = CStr(HelpLinks.GetNextTopicPrefix()) & "T" & AppBasic.strman.FormatNumberGet(Base.glngLastTopicNum, "0000000")
 
             TreeView1.BeginUpdate()

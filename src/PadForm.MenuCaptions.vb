@@ -60,10 +60,10 @@ Partial Friend Class PadForm
         _enhancedMenu.SetImageIndex(_menuItemMoveBranchUp, 22)
         _menuItemMoveBranchDown.Text = LangText.GetString("Pad_TlbrExtraTipMoveBranchDown")
         _enhancedMenu.SetImageIndex(_menuItemMoveBranchDown, 23)
-        MoveBranchTopItem.Text = LangText.GetString("Pad_TlbrExtraTipMoveBranchTop")
-        _enhancedMenu.SetImageIndex(MoveBranchTopItem, 24)
-        MoveBranchBottomItem.Text = LangText.GetString("Pad_TlbrExtraTipMoveBranchBottom")
-        _enhancedMenu.SetImageIndex(MoveBranchBottomItem, 25)
+        _menuItemMoveBranchTop.Text = LangText.GetString("Pad_TlbrExtraTipMoveBranchTop")
+        _enhancedMenu.SetImageIndex(_menuItemMoveBranchTop, 24)
+        _menuItemMoveBranchBottom.Text = LangText.GetString("Pad_TlbrExtraTipMoveBranchBottom")
+        _enhancedMenu.SetImageIndex(_menuItemMoveBranchBottom, 25)
         _menuItemSeparator.Text = "-"
         _menuItemAddBookmark.Text = LangText.GetString("Pad_mnuItemAddBookmark")
         _menuItemSetAsStartup.Text = LangText.GetString("Pad_mnuItemSetAsStartup")
@@ -122,8 +122,7 @@ Partial Friend Class PadForm
         _menuEditFindReplace.Text = LangText.GetString("Pad_mnuEditFindReplace")
         _menuEditFindTopic.Text = LangText.GetString("Pad_mnuEditFindTopic")
         _menuEditFindTemplateTopic.Text = LangText.GetString("Pad_mnuEditFindTemplateTopic")
-        ' The control names do not follow the captions. The resource key alone decides what each
-        ' item shows.
+        ' Edit > Delete shows the editor menu's Delete caption.
         _menuEditDelete.Text = LangText.GetString("Pad_mnuRTFDelete")
 
         'View Menu

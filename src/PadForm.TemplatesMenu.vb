@@ -12,7 +12,7 @@ Partial Friend Class PadForm
     ''' </summary>
     ''' <param name="FontStyle">The style you want to apply</param>
     ''' <param name="sNewFontTypeface">The new font typeface</param>
-    ''' <param name="fNewFontTypeface">The new font size as a float</param>
+    ''' <param name="fNewFontSize">The new font size as a float</param>
     ''' <remarks></remarks>
     Public Sub ApplyFontStyle(ByVal FontStyle As FontStyle, Optional ByVal sNewFontTypeface As String = Nothing, Optional ByVal fNewFontSize As Single = 0)
         _isApplyingFontStyle = True
@@ -465,8 +465,7 @@ Partial Friend Class PadForm
                 RefreshTemplatesMenu()
                 Dim bSystem As Boolean = False
                 Dim sName As String = .TempTitle
-                ' A "SYSTEM:" prefix is removed from the title shown and makes bForceAllSelected
-                ' True.
+                ' A "SYSTEM:" prefix is removed from the title shown and makes bSystem True.
                 If InStrGet(F.TempTitle, "SYSTEM:") > 0 Then
                     sName = Replace(sName, "SYSTEM:", "")
                     bSystem = True

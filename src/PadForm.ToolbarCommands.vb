@@ -166,8 +166,8 @@ Partial Friend Class PadForm
             ' The note was just loaded, so there are no unsaved edits.
             _isDirty = False
             If strDocument <> "" Then
-                ' The file path is kept only when one was returned. An empty path leaves the
-                ' previous value.
+                ' Field data is kept only when some was returned. None leaves the previous
+                ' value.
                 If strFieldData <> "" Then _pendingFieldData = strFieldData
                 AppShutdown.ShowInBrowserWindow(strDocument, Me.BrowserHost, bolProgramTemplate)
                 _viewMode = PadLayout.Normal
@@ -458,8 +458,7 @@ Partial Friend Class PadForm
         Me._lockingFlag = HelpLinks.UpdateDBToRTFB(HelpLinks.GetLinkCode(_selectedTopicCode), Me.Editor, Me.BrowserHost, Me, strDocument, bolProgramTemplate, strFieldData, -1)
         _isDirty = False
         If strDocument <> "" Then
-            ' The file path is kept only when one was returned. An empty path leaves the previous
-            ' value.
+            ' Field data is kept only when some was returned. None leaves the previous value.
             If strFieldData <> "" Then _pendingFieldData = strFieldData
             AppShutdown.ShowInBrowserWindow(strDocument, Me.BrowserHost, bolProgramTemplate)
         End If

@@ -307,7 +307,7 @@ Partial Friend Class PadForm
     End Sub
 
     Private Sub UpdateFileMenuState(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menuFile.Popup
-        ' Saving and text import are offered only while the rich-text editor is visible.
+        ' RTF and text import are offered only while the rich-text editor is visible.
         If Me.Editor.Visible = True Then
             _menuFileImportRtf.Enabled = True
             FileImportTxt.Enabled = True
@@ -411,7 +411,7 @@ Partial Friend Class PadForm
         RefreshItemTemplateMenu()
     End Sub
     Private Sub OnTemplateItemClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        Dim lstrTemplateName As String = Nothing
+        Dim lstrTemplateFile As String = Nothing
         Dim lstrTemplateID As String = Nothing
 
         BugFuncs.AddDebugComment("frmPad.TemplatesItemOnClick")
@@ -419,17 +419,17 @@ Partial Friend Class PadForm
         Dim boolProgramTemplate As Boolean = False
 
         _clickedMenuItem = CType(eventSender, System.Windows.Forms.MenuItem)
-        Call GetSelectedTemplate(_clickedMenuItem.Text, lstrTemplateID, lstrTemplateName, boolProgramTemplate)
+        Call GetSelectedTemplate(_clickedMenuItem.Text, lstrTemplateID, lstrTemplateFile, boolProgramTemplate)
         ' The browser is shown and the template appended only when AddBranch succeeds.
         If AddBranch(lstrTemplateID) Then
             ShowBrowser()
-            AppShutdown.AppendTemplateTopic(lstrTemplateName, BrowserHost, boolProgramTemplate)
+            AppShutdown.AppendTemplateTopic(lstrTemplateFile, BrowserHost, boolProgramTemplate)
 
             _viewMode = PadLayout.PADCONTENT
         End If
     End Sub
 
-    Public Sub GetSelectedTemplate(ByVal SelectedMenuItem As String, ByRef TemplateID As String, ByRef lstrTemplateName As String, ByRef boolProgramTemplate As Boolean)
+    Public Sub GetSelectedTemplate(ByVal SelectedMenuItem As String, ByRef TemplateID As String, ByRef lstrTemplateFile As String, ByRef boolProgramTemplate As Boolean)
         BugFuncs.AddDebugComment("frmPad.GetSelectedTemplateFromMenu")
 
         Dim objConfig As New AppBasic.InitalXMLConfig(AppBasic.InitalXMLConfig.XmlConfigType.User_UserPreferences, lstrDBID)
@@ -444,13 +444,13 @@ Partial Friend Class PadForm
                 ' "&10 Letter" both become "Letter".
                 TmpKeyDesc = RightGet(SelectedMenuItem, SelectedMenuItem.Length - InStrGet(SelectedMenuItem, " "))
                 If TmpKeyDesc = TmplDesc Then
-                    lstrTemplateName = objConfig.GetValue("FileName" & j.ToString, "")
+                    lstrTemplateFile = objConfig.GetValue("FileName" & j.ToString, "")
                     TemplateID = objConfig.GetValue("ID" & j.ToString, "")
                     ' The scan stops at the first match marked SYSTEM:. Otherwise later matches
                     ' overwrite the name and ID, so the last one wins. If nothing matches, both
                     ' ByRef values stay as passed in.
-                    If InStrGet(lstrTemplateName, "SYSTEM:") > 0 Then
-                        lstrTemplateName = Replace(lstrTemplateName, "SYSTEM:", "")
+                    If InStrGet(lstrTemplateFile, "SYSTEM:") > 0 Then
+                        lstrTemplateFile = Replace(lstrTemplateFile, "SYSTEM:", "")
                         ' This flag is only ever set True here, so the caller must pass it in as
                         ' False.
                         boolProgramTemplate = True

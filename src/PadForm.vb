@@ -16,12 +16,12 @@ Partial Friend Class PadForm
     Friend WithEvents _menuViewSeparatorTwo As System.Windows.Forms.MenuItem
     Friend WithEvents InsertDateTime As System.Windows.Forms.MenuItem
     Friend WithEvents InsertSymbol As System.Windows.Forms.MenuItem
-    Friend WithEvents InsertSeparator As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuInsertSeparator As System.Windows.Forms.MenuItem
     Friend WithEvents InsertBullets As System.Windows.Forms.MenuItem
     Friend WithEvents InsertGraphics As System.Windows.Forms.MenuItem
     Friend WithEvents InsertLinkToFile As System.Windows.Forms.MenuItem
     Friend WithEvents InsertHyperlink As System.Windows.Forms.MenuItem
-    Friend WithEvents FormatDivider As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuFormatSeparator As System.Windows.Forms.MenuItem
     Friend WithEvents InsertQuickLink As System.Windows.Forms.MenuItem
     Friend WithEvents FormatFont As System.Windows.Forms.MenuItem
     Friend WithEvents FormatChangeCase As System.Windows.Forms.MenuItem
@@ -29,7 +29,7 @@ Partial Friend Class PadForm
     Friend WithEvents FormatChangeCaseUpper As System.Windows.Forms.MenuItem
     Friend WithEvents FormatChangeCaseLower As System.Windows.Forms.MenuItem
     Friend WithEvents FormatChangeCaseProper As System.Windows.Forms.MenuItem
-    Friend WithEvents InsertDivider As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuInsertSeparatorTwo As System.Windows.Forms.MenuItem
     Friend WithEvents FormatChangeCaseToggle As System.Windows.Forms.MenuItem
     Friend WithEvents FileExportTxt As System.Windows.Forms.MenuItem
     Friend WithEvents FileImportTxt As System.Windows.Forms.MenuItem

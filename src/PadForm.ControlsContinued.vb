@@ -56,8 +56,8 @@ Partial Friend Class PadForm
     Friend WithEvents _menuItemMoveBranchDown As System.Windows.Forms.MenuItem
     Friend WithEvents _menuItemMoveBranchUp As System.Windows.Forms.MenuItem
     Friend WithEvents _menuItemSeparatorTwo As System.Windows.Forms.MenuItem
-    Friend WithEvents MoveBranchTopItem As System.Windows.Forms.MenuItem
-    Friend WithEvents MoveBranchBottomItem As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemMoveBranchTop As System.Windows.Forms.MenuItem
+    Friend WithEvents _menuItemMoveBranchBottom As System.Windows.Forms.MenuItem
     Friend WithEvents _enhancedMenu As WinOnly.EnhancedMenu
     Friend WithEvents ToolCoolbar As AppBasic.Coolbar
     Friend WithEvents FontFamilyComboBox As System.Windows.Forms.ComboBox
