@@ -156,6 +156,7 @@ Partial Friend Class PadForm
         ' A non-empty value means a result was chosen. The main tree is then moved to that topic
         ' and the topic is loaded.
         If oFindResults.SelectedTopicCode <> "" Then
+            SaveCurrentRtf()
             _viewMode = PadLayout.Normal
             HelpLinks.SelectTopicNode(oFindResults.SelectedTopicCode, Me.TreeView1, PadLayout.Normal)
             ' This reads the node that the call above selected. It must come after that call.

@@ -82,16 +82,23 @@ Public Class FindingTests
         TestPad.NewPad()
         Dim lfrm As PadForm = TestPad.OpenWindow()
         AddTopic(lfrm, "Apple tart", "pastry")
+        AddTopic(lfrm, "Banana", "yellow")
         Dim lstrGroups As String = ""
         TestPad.Answer(Sub(f)
                            lstrGroups = Results(f)
-                           f.Close()
+                           CType(f, FindResults).TreeView1.SelectedNode = CType(f, FindResults).TreeView1.Nodes(0).Nodes(0)
+                           Control(Of Button)(f, "Go To").PerformClick()
                        End Sub)
         lfrm._menuEditFindTopic.PerformClick()
         Assert.Equal("", lstrGroups)
+        ' Going to a result keeps what was typed in the open topic, though the menu takes no focus.
+        lfrm.Editor.Text = "yellow skin"
         lfrm._searchComboBox.Text = "TART"
         lfrm._menuEditFindTopic.PerformClick()
         Assert.Equal("Apple tart|", lstrGroups)
+        Assert.Equal("pastry", lfrm.Editor.Text.TrimEnd())
+        lfrm.TreeView1.SelectedNode = lfrm.TreeView1.Nodes(1)
+        Assert.Equal("yellow skin", lfrm.Editor.Text.TrimEnd())
         TestPad.CloseWindow(lfrm)
     End Sub
 
