@@ -237,6 +237,16 @@ Public Class ImportExportTests
         TestPad.Answer(PrintTo(IO.Path.Combine(lstrFolder, "sel.ps"), True))
         ClickButton(lfrm, 0, "Print")
         Assert.Equal("kind", PrintedText(IO.Path.Combine(lstrFolder, "sel.ps")).Trim())
+
+        ' An empty topic comes to the print dialog too.
+        TestPad.AddRoot(lfrm, "Empty")
+        Dim lstrDialog As String = ""
+        TestPad.Answer(Sub(f)
+                           lstrDialog = f.Text
+                           TestPad.Clicked("Cancel")(f)
+                       End Sub)
+        lfrm._menuFilePrint.PerformClick()
+        Assert.Equal("Print", lstrDialog)
         TestPad.CloseWindow(lfrm)
     End Sub
 

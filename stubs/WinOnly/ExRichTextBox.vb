@@ -156,6 +156,14 @@ Public Class ExRichTextBox
             Dim text As String = Me.Text
             Dim selEnd As Integer = SelectionStart + SelectionLength
             If selEnd = 0 OrElse selEnd > text.Length OrElse text(selEnd - 1) <> vbLf Then value = WithoutClosingPar(value)
+            ' So does RTF that holds no text once its closing paragraph mark is off (an empty topic's).
+            Using copy As New RichTextBox
+                copy.Rtf = value
+                If copy.TextLength = 0 Then
+                    SelectedText = ""
+                    Exit Property
+                End If
+            End Using
             _editing = True
             Try
                 MyBase.SelectedRtf = value
