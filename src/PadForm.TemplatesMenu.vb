@@ -557,9 +557,10 @@ Partial Friend Class PadForm
             _menuTemplateTextSizeSmaller.Enabled = False
         Else
             _menuTemplateToRtf.Enabled = True
-            ' In the browser view, converting to RTF is offered only when the first topic record
-            ' has a value. _topicRecords must hold at least one element when the menu opens.
-            If _topicRecords(0).Value = "" Then _menuTemplateToRtf.Enabled = False
+            ' In the browser view, converting to RTF is offered only for a topic's page (not the
+            ' startup page or help) and when the first topic record has a value. _topicRecords must
+            ' hold at least one element when the menu opens.
+            If _topicRecords(0).Value = "" OrElse _viewMode <> PadLayout.PAD Then _menuTemplateToRtf.Enabled = False
             TemplateViewSource.Enabled = True
             _menuTemplateTextSize.Enabled = True
             _menuTemplateTextSizeLarger.Enabled = True

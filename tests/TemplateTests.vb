@@ -133,6 +133,10 @@ Public Class TemplateTests
         lfrm._menuTemplateToRtf.PerformClick()
         Assert.True(lfrm.Editor.Visible)
         Assert.Equal(" : ", Detail("Chore"))
+        ' The startup page is no topic to convert.
+        lfrm._menuHelpStartup.PerformClick()
+        Raise(lfrm._menuTemplates, "OnPopup", EventArgs.Empty)
+        Assert.False(lfrm._menuTemplateToRtf.Enabled)
         TestPad.CloseWindow(lfrm)
     End Sub
 
