@@ -102,7 +102,7 @@ Friend Class SelectivePrint
     End Sub
 
     ''' <summary>All ticked topics in tree order as one document: a bold title line, then the note.</summary>
-    Private Shared Sub BuildDocument(ByVal rtb As RichTextBox, ByVal checkedNodes As List(Of TreeNode), ByVal details As Dictionary(Of String, String))
+    Private Shared Sub BuildDocument(ByVal rtb As WinOnly.ExRichTextBox, ByVal checkedNodes As List(Of TreeNode), ByVal details As Dictionary(Of String, String))
         Dim titleFont As New Font(rtb.Font.FontFamily, rtb.Font.Size + 4, FontStyle.Bold)
         For Each n As TreeNode In checkedNodes
             rtb.Select(rtb.TextLength, 0)
@@ -144,7 +144,7 @@ Friend Class SelectivePrint
 
         Select Case Filetype
             Case ExportTo.RTF
-                Using rtb As New RichTextBox
+                Using rtb As New WinOnly.ExRichTextBox
                     BuildDocument(rtb, checkedNodes, details)
                     System.IO.File.WriteAllText(lstrFile, rtb.Rtf, System.Text.Encoding.Default)
                 End Using

@@ -77,6 +77,10 @@ Public Class ImportExportTests
         AddTopic(lfrm, "Alpha", "first note")
         AddTopic(lfrm, "Beta", "second note")
         AddTopic(lfrm, "Gamma", "third note")
+        ' A topic typed in and emptied again is kept as RTF that holds no text.
+        AddTopic(lfrm, "Omega", "x")
+        lfrm.Editor.SelectAll()
+        lfrm.Editor.SelectedText = ""
         Selected(lfrm, "Alpha")
         ExportAll(lfrm._menuFileExportRtf, IO.Path.Combine(lstrFolder, "out.rtf"))
         ExportAll(lfrm.FileExportTxt, IO.Path.Combine(lstrFolder, "out.txt"))
@@ -85,12 +89,12 @@ Public Class ImportExportTests
 
         Using lrtb As New RichTextBox
             lrtb.LoadFile(IO.Path.Combine(lstrFolder, "out.rtf"))
-            Assert.Matches("Alpha\s+first note\s+Beta\s+second note\s+Gamma\s+third note", lrtb.Text)
+            Assert.Matches("Alpha\s+first note\s+Beta\s+second note\s+Gamma\s+third note\s+Omega\s*$", lrtb.Text)
         End Using
         Assert.Matches("Alpha\s+-+\s+first note\s+Beta\s+-+\s+second note\s+Gamma", IO.File.ReadAllText(IO.Path.Combine(lstrFolder, "out.txt")))
         Dim ldoc As New XmlDocument
         ldoc.Load(IO.Path.Combine(lstrFolder, "out.xml"))
-        Assert.Equal("Alpha,Beta,Gamma", String.Join(",", ldoc.SelectNodes("//Topic/Title").Cast(Of XmlNode)().Select(Function(n) n.InnerText)))
+        Assert.Equal("Alpha,Beta,Gamma,Omega", String.Join(",", ldoc.SelectNodes("//Topic/Title").Cast(Of XmlNode)().Select(Function(n) n.InnerText)))
         Assert.Contains("second note", ldoc.SelectSingleNode("//Topic[Title='Beta']/Rtf").InnerText)
     End Sub
 
