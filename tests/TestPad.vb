@@ -77,9 +77,18 @@ Friend Module TestPad
         End Using
     End Function
 
-    ''' <summary>Runs the answer after the answering timer's tick, so the dialog it opens can be answered too.</summary>
+    ''' <summary>
+    ''' Runs the answer after the answering timer's tick, so the dialog it opens can be answered too.
+    ''' An exception in it (which BeginInvoke would lose) closes the dialog, so the test goes on and fails.
+    ''' </summary>
     Friend Function Later(ByVal act As Action(Of Form)) As Action(Of Form)
-        Return Sub(f) f.BeginInvoke(act, f)
+        Return Sub(f) f.BeginInvoke(Sub()
+                                        Try
+                                            act(f)
+                                        Catch
+                                            f.Close()
+                                        End Try
+                                    End Sub)
     End Function
 
     ''' <summary>Adds a root topic of this title through File > New Root.</summary>
