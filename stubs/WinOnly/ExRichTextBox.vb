@@ -12,8 +12,9 @@ Public Class ExRichTextBox
     ' Undo history kept as whole-text RTF snapshots (the platform box's own undo loses track of
     ' RTF inserts). A change made while the box does not have the focus (a topic being loaded)
     ' starts a fresh history, as loading a document does, unless it was put in through
-    ' SelectedText or SelectedRtf (an insert made from a dialog or a tool bar); so does text put
-    ' in through Rtf, other than by Undo and Redo.
+    ' SelectedText or SelectedRtf (an insert made from a dialog or a tool bar) into a box that has
+    ' its window (a document built off screen to print or export keeps none); so does text put in
+    ' through Rtf, other than by Undo and Redo.
     Private ReadOnly _undo As New Stack(Of String)
     Private ReadOnly _redo As New Stack(Of String)
     Private _shownRtf As String
@@ -27,7 +28,7 @@ Public Class ExRichTextBox
 
     Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
         If Not _restoring Then
-            If Focused OrElse _editing Then
+            If Focused OrElse (_editing AndAlso IsHandleCreated) Then
                 If _shownRtf IsNot Nothing Then _undo.Push(_shownRtf)
             Else
                 _undo.Clear()
